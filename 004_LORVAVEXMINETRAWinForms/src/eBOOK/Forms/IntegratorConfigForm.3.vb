@@ -1,0 +1,372 @@
+Imports DevExpress.XtraWizard
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.InternalBooks
+
+Namespace eBOOK.Forms
+Partial Public Class IntegratorConfigForm
+    Inherits eBookGeneralRibbonForm
+
+    Friend WithEvents StringResources As DevExpress.XtraLayout.LayoutControlItem
+
+#Region "Properties"
+
+    Public Property IntegratorConfigInfo As CLS_IntegratorConfig_Info
+
+#End Region
+
+#Region "Private methods"
+
+    Private Sub BindControls()
+        Try
+            ' With no IntegratorConfigInfo, nothing is bound and both combos stay empty.
+            If IntegratorConfigInfo IsNot Nothing Then
+
+                'Data Bindings
+                Me.eTextBox000.DataBindings.Add("Text", Me.IntegratorConfigInfo, "Identificador")
+                Me.eTextBox001.DataBindings.Add("Text", Me.IntegratorConfigInfo, "Descripcion")
+                Me.eTextBox002.DataBindings.Add("Text", Me.IntegratorConfigInfo, "Detalle2")
+                Me.eButtonEdit002.DataBindings.Add("Text", Me.IntegratorConfigInfo, "ERPBIKey")
+                Me.eLookUpEdit003.DataBindings.Add("Text", Me.IntegratorConfigInfo, "SchedKey")
+                Me.eTextBox005.DataBindings.Add("Text", Me.IntegratorConfigInfo, "SourceFolder")
+                Me.eLookUpEdit004.DataBindings.Add("Text", Me.IntegratorConfigInfo, "DetailFolder")
+                Me.eTextBox007.DataBindings.Add("Text", Me.IntegratorConfigInfo, "SummaryFolder")
+                Me.eTextBox008.DataBindings.Add("Text", Me.IntegratorConfigInfo, "ProcessFolder")
+
+                'Fill combo with books
+                Dim tbBooks As DataTable = New CLS_Book().GetSimpleHelpTable()
+                With eLookUpEdit003.Properties
+                    ' Display and value use the same column 1, so EditValue is that column's text,
+                    ' and that value is what GetBookInfo receives when the book changes.
+                    .DisplayMember = tbBooks.Columns(1).ColumnName
+                    .ValueMember = tbBooks.Columns(1).ColumnName
+                    .DataSource = tbBooks
+                End With
+
+                'Fill combo with schedule configs
+                Dim tbSchedConfigs As DataTable = New CLS_ScheduleConfigBAL().GetSimpleHelpTable()
+                With eLookUpEdit004.Properties
+                    ' The value comes from column 1 and the display from column 2, so the bound
+                    ' text is the column 1 value, not the shown text.
+                    .ValueMember = tbSchedConfigs.Columns(1).ColumnName
+                    .DisplayMember = tbSchedConfigs.Columns(2).ColumnName
+                    .DataSource = tbSchedConfigs
+                End With
+
+                ' A new record (Id 0 or below) always starts checked; a saved record is checked
+                ' only when SummaryTypeNum is False, so the box shows the inverse of the stored
+                ' flag.
+                chkType.Checked = If(IntegratorConfigInfo.Id > 0,
+                    If(IntegratorConfigInfo.SummaryTypeNum, False, True), True)
+
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorLoadingInfo, ex.Message))
+        End Try
+    End Sub
+
+    Private Function ValidateInputs() As Boolean
+
+        Try
+
+            ' A value of only spaces counts as empty.
+            If eTextBox000.EditValue Is Nothing OrElse
+                String.IsNullOrWhiteSpace(eTextBox000.EditValue.ToString()) Then
+
+                MessageBox.Show(My.Resources.UIMessages.RequiredFields,
+                    My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                eTextBox000.Focus()
+                Return False
+
+            End If
+
+            If eTextBox001.EditValue Is Nothing OrElse
+                String.IsNullOrWhiteSpace(eTextBox001.EditValue.ToString()) Then
+
+                MessageBox.Show(My.Resources.UIMessages.RequiredFields,
+                    My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                eTextBox001.Focus()
+                Return False
+
+            End If
+
+            If eLookUpEdit003.EditValue Is Nothing OrElse
+                String.IsNullOrWhiteSpace(eLookUpEdit003.EditValue.ToString()) Then
+
+                MessageBox.Show(My.Resources.UIMessages.RequiredFields,
+                    My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                eLookUpEdit003.Focus()
+                Return False
+
+            End If
+
+            ' Only new records are checked for a duplicate identifier; a saved record keeps its
+            ' identifier. If IntegratorConfigInfo is Nothing, the exception is caught below and
+            ' the page does not advance.
+            If IntegratorConfigInfo.Id <= 0 AndAlso
+                New CLS_IntegratorConfig_BAL().IntegratorExists(eTextBox000.EditValue.ToString()) Then
+
+                MessageBox.Show(String.Format(My.Resources.UIMessages.IntegratorExists,
+                    eTextBox000.EditValue.ToString().Trim()), My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                eTextBox000.Focus()
+                Return False
+
+            End If
+
+            Return True
+
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorSavingInfo, ex.Message))
+            Return False
+        End Try
+
+    End Function
+
+#End Region
+
+#Region "Wizard events"
+
+    Private Sub LoadSubsetData(sender As Object, e As EventArgs)
+
+        ' The info is assigned before every call so the panel works on this form's instance,
+        ' including the Id set by the last save.
+        GetSubsetControl().IntegratorConfigInfo = IntegratorConfigInfo
+        GetSubsetControl().CargarDatos()
+
+    End Sub
+
+    Private Sub OnWizardPageValidating(sender As Object, e As WizardPageValidatingEventArgs)
+
+        ' Only forward moves validate and save; moving back leaves the record unsaved.
+        If e.Direction = Direction.Forward Then
+
+            Try
+
+                Cursor = Cursors.WaitCursor
+                SetProgramMessage(My.Resources.UIMessages.SavingInfo)
+
+                'Validate data
+                e.Valid = ValidateInputs()
+                ' Exit Sub inside Try still runs Finally, so the message and cursor are reset.
+                If e.Valid = False Then Exit Sub
+
+                SetProgramMessage(My.Resources.UIMessages.SavingInfo)
+                ' This runs after validation and before Save, so Save is only called for input
+                ' that passed the checks.
+                CommitBindings()
+                SetProgramMessage(My.Resources.UIMessages.SavingIntegratorInfo)
+
+                'Save header
+                Dim bal As New CLS_IntegratorConfig_BAL
+
+                ' The Id returned by Save replaces the old one, so a second forward pass skips the
+                ' duplicate check and the panels get the saved Id.
+                IntegratorConfigInfo.Id = bal.Save(IntegratorConfigInfo)
+
+            Catch ex As Exception
+                ' Any failure while saving keeps the wizard on this page.
+                e.Valid = False
+                MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorSavingInfo, ex.Message))
+            Finally
+                SetProgramMessage(String.Empty)
+                Cursor = Cursors.Default
+            End Try
+
+        End If
+
+    End Sub
+
+#End Region
+
+#Region "Form events"
+
+    Private Sub OnClearButtonPressed(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs)
+
+        Try
+
+            If e.Button.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Right Then
+                eButtonEdit002.ClosePopup()
+                eButtonEdit002.EditValue = String.Empty
+                ' Hidden after clearing; UpdateClearButtonVisibility shows it again once a value
+                ' is entered.
+                e.Button.Visible = False
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorCleaningSearch, ex.Message),
+                My.Resources.UIMessages.Exclamation, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+
+    End Sub
+
+    Private Sub UpdateClearButtonVisibility(sender As Object, e As EventArgs)
+
+        Try
+
+            ' Buttons(1) is the clear button; it shows only while there is a non-blank value, for
+            ' example hidden for "  " and shown for "A1".
+            eButtonEdit002.Properties.Buttons(1).Visible = eButtonEdit002.EditValue IsNot Nothing AndAlso
+                                                            Not String.IsNullOrWhiteSpace(eButtonEdit002.EditValue.ToString())
+
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorChangingEditValueButtons, ex.Message),
+                My.Resources.UIMessages.Exclamation, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Nothing becomes an empty string and any other value becomes its string, so the editor always
+    ''' holds a String.
+    ''' </summary>
+    Private Sub NormalizeChangingValue(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
+        Try
+
+            If e.NewValue Is Nothing Then
+                e.NewValue = String.Empty
+            Else
+                e.NewValue = e.NewValue.ToString()
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorChangingEditValueButtons, ex.Message),
+                My.Resources.UIMessages.Exclamation, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub OnBookEditValueChanging(sender As Object, e As DevExpress.XtraEditors.Controls.ChangingEventArgs)
+
+        Try
+
+            SetProgramMessage(My.Resources.UIMessages.LoadingInfo)
+
+            ' An empty book disables the view editor, so a view can only be picked once a book is
+            ' set.
+            If eLookUpEdit003.EditValue IsNot Nothing AndAlso
+                Not String.IsNullOrWhiteSpace(eLookUpEdit003.EditValue.ToString()) Then
+
+                'Fill combo with views
+                Dim dtChecksTemp As DataTable = CLS_View.GetSimpleHelpTable(
+                    CType(New CLS_Book().GetBookInfo(eLookUpEdit003.EditValue), CLS_BookInfo).Id)
+                With eButtonEdit002.Properties
+                    .DataSource = dtChecksTemp
+                    .DisplayMember = dtChecksTemp.Columns(1).ColumnName
+                    .ValueMember = dtChecksTemp.Columns(1).ColumnName
+
+                    ' OldValue is Nothing on the first assignment, so the saved ViewKey is kept;
+                    ' after that, a book change clears ViewKey and hides the clear button so a
+                    ' view from the previous book is not kept.
+                    If e.OldValue IsNot Nothing Then
+                        eButtonEdit002.Properties.Buttons(1).Visible = False
+                        IntegratorConfigInfo.ViewKey = Nothing
+                    End If
+
+                End With
+                eButtonEdit002.Enabled = True
+            Else
+                eButtonEdit002.Enabled = False
+            End If
+
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorChangingComboItems, ex.Message))
+        Finally
+            SetProgramMessage(String.Empty)
+        End Try
+
+    End Sub
+
+    Private Sub RestrictKeyPress(sender As Object, e As KeyPressEventArgs)
+        ' Control characters such as Backspace pass through; letters and digits pass; anything
+        ' else, such as a space or "-", is rejected.
+        If Char.IsControl(e.KeyChar) Then
+        ElseIf Char.IsLetterOrDigit(e.KeyChar) Then
+        Else
+            e.Handled = True
+        End If
+    End Sub
+
+#Region "Detail Buttons"
+
+    Private Sub AddSubsetItem(sender As Object, e As EventArgs)
+        GetSubsetControl().IntegratorConfigInfo = IntegratorConfigInfo
+        GetSubsetControl().Agregar()
+    End Sub
+
+    Private Sub DeleteSubsetItem(sender As Object, e As EventArgs)
+        GetSubsetControl().IntegratorConfigInfo = IntegratorConfigInfo
+        GetSubsetControl().Borrar()
+    End Sub
+
+    Private Sub EditSubsetItem(sender As Object, e As EventArgs)
+        GetSubsetControl().IntegratorConfigInfo = IntegratorConfigInfo
+        GetSubsetControl().Editar()
+    End Sub
+
+#End Region
+
+    Private Sub LoadPagesData(sender As Object, e As EventArgs)
+        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CTRL_IntegratorPages1.CargarDatos()
+    End Sub
+
+    Private Sub AddPage(sender As Object, e As EventArgs)
+        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CTRL_IntegratorPages1.Agregar()
+    End Sub
+
+    Private Sub DeletePage(sender As Object, e As EventArgs)
+        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CTRL_IntegratorPages1.Borrar()
+    End Sub
+
+    Private Sub EditPage(sender As Object, e As EventArgs)
+        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CTRL_IntegratorPages1.Editar()
+    End Sub
+
+#Region "Processes"
+
+    Private Sub ShowProcessesPanel(sender As Object, e As EventArgs)
+        Try
+#Region "Objects Buttons"
+
+            Dim NewProcessInfo As New CLS_ButtonInfo()
+            With NewProcessInfo
+                .ProgramName = CLS_ButtonInfo.eProgramName.IntegratorConfiguration.ToString()
+                .ProgramSectionName = String.Empty
+                ' Processes are tied to the integrator's Id, so a record that has not been saved
+                ' yet passes an Id of 0 or below.
+                .IdConfiguracion = IntegratorConfigInfo.Id
+            End With
+            CTRL_Processes1.ProcessInfo = NewProcessInfo
+            CTRL_Processes1.ShowGeneralInfoGroup = True
+            CTRL_Processes1.bStart = True
+            CTRL_Processes1.LoadData()
+
+#End Region
+        Catch ex As Exception
+            MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorEditingGrid, ex.Message),
+                My.Resources.UIMessages.Exclamation, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub AddProcess(sender As Object, e As EventArgs)
+        CTRL_Processes1.Add(False)
+    End Sub
+
+    Private Sub DeleteProcess(sender As Object, e As EventArgs)
+        CTRL_Processes1.Delete()
+    End Sub
+
+    Private Sub EditProcess(sender As Object, e As EventArgs)
+        CTRL_Processes1.Edit(False)
+    End Sub
+
+#End Region
+
+#End Region
+
+End Class
+End Namespace

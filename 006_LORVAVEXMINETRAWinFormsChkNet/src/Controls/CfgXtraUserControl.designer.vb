@@ -1,0 +1,2 @@
+Namespace Controls
+End Namespace
