@@ -1,0 +1,60 @@
+Imports System.Data.SqlClient
+
+Namespace DataAccess
+    ''' <summary>
+    ''' Runs SQL on SQL Server through System.Data.SqlClient. Every call takes the SQL first and then
+    ''' the connection string, opens its own connection and closes it before returning. Values that
+    ''' new code passes go in as parameters.
+    ''' </summary>
+    Public NotInheritable Class SqlHelper
+
+        Private Sub New()
+        End Sub
+
+        Private Shared Function NewCommand(ByVal SQL As String, ByVal Connection As SqlConnection, ByVal Parameters() As SqlParameter) As SqlCommand
+            Dim Command As New SqlCommand(SQL, Connection)
+            If Parameters IsNot Nothing Then
+                For Each Parameter As SqlParameter In Parameters
+                    If Parameter.Value Is Nothing Then Parameter.Value = DBNull.Value
+                    Command.Parameters.Add(Parameter)
+                Next
+            End If
+            Return Command
+        End Function
+
+        ''' <summary>Runs a statement and returns the number of rows it touched.</summary>
+        Public Shared Function ExecuteNonQuery(ByVal SQL As String, ByVal ConnectionString As String, ByVal ParamArray Parameters() As SqlParameter) As Integer
+            Using Connection As New SqlConnection(ConnectionString)
+                Connection.Open()
+                Using Command As SqlCommand = NewCommand(SQL, Connection, Parameters)
+                    Return Command.ExecuteNonQuery()
+                End Using
+            End Using
+        End Function
+
+        ''' <summary>Runs a query and returns its first result set as a table.</summary>
+        Public Shared Function ExecuteDatatable(ByVal SQL As String, ByVal ConnectionString As String, ByVal ParamArray Parameters() As SqlParameter) As DataTable
+            Using Connection As New SqlConnection(ConnectionString)
+                Connection.Open()
+                Using Command As SqlCommand = NewCommand(SQL, Connection, Parameters)
+                    Dim Table As New DataTable()
+                    Using Adapter As New SqlDataAdapter(Command)
+                        Adapter.Fill(Table)
+                    End Using
+                    Return Table
+                End Using
+            End Using
+        End Function
+
+        ''' <summary>Runs a query and returns the first column of its first row, or Nothing.</summary>
+        Public Shared Function ExecuteScalar(ByVal SQL As String, ByVal ConnectionString As String, ByVal ParamArray Parameters() As SqlParameter) As Object
+            Using Connection As New SqlConnection(ConnectionString)
+                Connection.Open()
+                Using Command As SqlCommand = NewCommand(SQL, Connection, Parameters)
+                    Return Command.ExecuteScalar()
+                End Using
+            End Using
+        End Function
+
+    End Class
+End Namespace
