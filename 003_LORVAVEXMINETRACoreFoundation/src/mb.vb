@@ -1,0 +1,7 @@
+' Stand-in for the code's hidden-string table: the text behind each id is hidden from readers
+' and is not decoded here. Each call returns a marker made from the id.
+Friend NotInheritable Class mb
+    Friend Shared Function a(ByVal id As Integer) As String
+        Return "#" & id
+    End Function
+End Class
