@@ -15,6 +15,8 @@ Namespace BusinessLayer
 
         Public Property ClientName As String
         Public Property ProjectCode As String
+        ''' <summary>The serial of the licence the project runs under.</summary>
+        Public Property LicenseSerial As String
         Public Property Server As String
         Public Property Username As String
         Public Property Password As String

@@ -11,6 +11,12 @@ Namespace Classes
         Public Property Login As String
         Public Property Nombre As String
         Public Property PuestoId As Integer
+        Public Property Iniciales As String = String.Empty
+        Public Property Nivel As Integer
+        Public Property PositionCode As String = String.Empty
+        Public Property GroupCode As String = String.Empty
+        Public Property Codigo As String
+        Public Property IdJefe As Integer
 
         ''' <summary>
         ''' Reads the user with this login from the open project's Passwords database; Nothing when

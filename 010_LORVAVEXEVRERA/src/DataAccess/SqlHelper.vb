@@ -56,5 +56,23 @@ Namespace DataAccess
             End Using
         End Function
 
+        ''' <summary>
+        ''' Creates the database on the server (logging in to master with the login given, or with
+        ''' Windows authentication when the user name is empty); True once it exists.
+        ''' </summary>
+        Public Shared Function CreateDatabase(ByVal Server As String, ByVal UserName As String, ByVal Password As String, ByVal Database As String) As Boolean
+            Dim Builder As New SqlConnectionStringBuilder()
+            Builder.DataSource = If(Server, String.Empty)
+            Builder.InitialCatalog = "master"
+            If String.IsNullOrEmpty(UserName) Then
+                Builder.IntegratedSecurity = True
+            Else
+                Builder.UserID = UserName
+                Builder.Password = If(Password, String.Empty)
+            End If
+            ExecuteNonQuery("CREATE DATABASE [" & Database.Replace("]", "]]") & "]", Builder.ConnectionString)
+            Return True
+        End Function
+
     End Class
 End Namespace

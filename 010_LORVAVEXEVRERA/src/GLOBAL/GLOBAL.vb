@@ -5,4 +5,11 @@
 Public Module [GLOBAL]
     Public Property CONFIG As BusinessLayer.CLS_Config99
     Public Property gUsuario As Classes.CLS_USUARIO
+    ''' <summary>The corporate DbMinetra connection, kept in the ConfigCorp file.</summary>
+    Public Property CONFIG_CORP As BusinessLayer.CLS_ConfigCorp
+    ''' <summary>The add-on (satellite) program running, or empty / "NULL" for the main product.</summary>
+    Public Property SateliteProductName As String = String.Empty
+    Public Property SateliteProductVersion As String = String.Empty
+    ''' <summary>When True the system configuration is read from the corporate DbMinetra.</summary>
+    Public Property LoadFromDbMinetra As Boolean
 End Module

@@ -5,6 +5,9 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Estuder.EntityObjects
 Namespace Estuder.BusinessLayer
 Public Class CLS_OptionType
 
+    ''' <summary>The option type of the programs a task list can run as a step.</summary>
+    Public Const EXEC_PROGRAM As String = "EXEC_PROGRAM"
+
     Private cx As CLS_EXEC02
     Public Sub New()
         cx = New CLS_EXEC02

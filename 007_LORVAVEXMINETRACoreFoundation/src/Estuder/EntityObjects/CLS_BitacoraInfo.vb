@@ -51,6 +51,7 @@ Namespace Estuder.EntityObjects
             Chk_Version = 13
             Bitacora = 14
             Form = 15
+            ExpirationVerification = 16
         End Enum
 
         ''' <summary>
