@@ -52,6 +52,12 @@ Namespace BusinessLayer
                 Return BuildConnectionString(DbSystem)
             End Get
         End Property
+        ''' <summary>The book database of eBook's lock and document links: the System (eBook) one.</summary>
+        Public ReadOnly Property CONN_STRING_BOOK As String
+            Get
+                Return SystemConnectionString
+            End Get
+        End Property
         ''' <summary>The Estuder database (configuration, menus, bitacora).</summary>
         Public ReadOnly Property EstuderConnectionString As String
             Get

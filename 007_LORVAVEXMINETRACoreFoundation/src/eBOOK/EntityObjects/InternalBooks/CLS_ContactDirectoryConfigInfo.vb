@@ -15,7 +15,7 @@ Namespace eBook.EntityObjects.InternalBooks
         End Class
 
         ''' <summary>
-        ''' Starts at KEY_NEW instead of zero, as does BookId.
+        ''' Starts at KEY_NEW (a record not saved yet), as does BookId.
         ''' </summary>
         Public Property Id As Integer = KEY_NEW
 
