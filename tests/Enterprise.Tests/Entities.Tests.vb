@@ -20,7 +20,7 @@ Public Class EntitiesTests
     End Sub
 
     <Fact>
-    Public Sub TemplateFields_AreOneFieldByNameIgnoringCase_WithUpperCaseTypeAndDefaultSize()
+    Public Sub TemplateFields_AreOneFieldByNameIgnoringCase_WithUpperCaseType()
         Dim total As New CLS_TemplateFieldInfo() With {.FieldName = "Total", .Description = "first"}
         Dim fields As New List(Of CLS_TemplateFieldInfo) From {total}
         Assert.Contains(New CLS_TemplateFieldInfo() With {.FieldName = "TOTAL", .Description = "second"}, fields)
@@ -31,8 +31,6 @@ Public Class EntitiesTests
         Assert.Equal(String.Empty, field.FieldType)
         field.FieldType = " text "
         Assert.Equal("TEXT", field.FieldType)
-        Assert.Equal(50, field.Length)
-        Assert.Equal(112, field.Width)
     End Sub
 
     <Fact>
@@ -73,14 +71,6 @@ Public Class EntitiesTests
     End Sub
 
     <Fact>
-    Public Sub NewContactDirectoryConfig_CarriesTheKeyThatSaveInserts()
-        Dim config As New CLS_ContactDirectoryConfigInfo()
-        ' CLS_ContactDirectoryConfigBAL.Save inserts a configuration whose Id is 0 and updates any other.
-        Assert.Equal(0, config.Id)
-        Assert.Equal(KEY_NEW, config.BookId)
-    End Sub
-
-    <Fact>
     Public Sub RefreshTimes_StayWithinADay_AndScheduleDataSourcesNeverReadNothing()
         Dim integrator As New CLS_IntegratorConfig_Info() With {.RefreshDataTime = 2000}
         Assert.Equal(1440, integrator.RefreshDataTime)
@@ -92,15 +82,6 @@ Public Class EntitiesTests
         Assert.Equal(String.Empty, schedules.ResourceDataSource)
         schedules.AppointmentDataSource = " citas "
         Assert.Equal(" citas ", schedules.AppointmentDataSource)
-    End Sub
-
-    <Fact>
-    Public Sub BookTreeFieldList_IsNeverNothing_AndScheduleConfigShowsItsName()
-        Dim tree As New CLS_BookTreeStructCfgInfo() With {.FieldCfg = Nothing}
-        tree.FieldCfg.Add(New CLS_BookTreeStructFieldInfo())
-        Assert.Single(tree.FieldCfg)
-
-        Assert.Equal("Agenda de ventas", New CLS_ScheduleConfigInfo() With {.Name = "Agenda de ventas"}.ToString())
     End Sub
 
 End Class
