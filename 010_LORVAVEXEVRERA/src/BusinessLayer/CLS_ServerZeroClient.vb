@@ -121,14 +121,13 @@ Public Class CLS_ServerZeroClient
     End Property
     Public ReadOnly Property Connecting As Boolean
         Get
-            Return IsConnected
+            Return CLI.Connecting
         End Get
     End Property
     Private ClientData As Client_Info
     ''' <summary>
     ''' Field initializers run in declaration order, so CLI must stay declared above this line or
-    ''' this read hits Nothing. The value is taken once at construction, and nothing in this class
-    ''' assigns it afterwards.
+    ''' this read hits Nothing. It holds the state at construction only; Connecting reads CLI.
     ''' </summary>
     Private IsConnected As Boolean = CLI.Connecting
 #End Region
