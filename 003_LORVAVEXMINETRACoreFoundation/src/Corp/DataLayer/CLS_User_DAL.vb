@@ -10,7 +10,7 @@ Namespace Corp.DataLayer
         Private Sub New()
         End Sub
 
-        Private Const UserSQL As String = "SELECT U.USUA_ID, U.USUA_LOGI, U.USUA_NOMB, U.USUA_INIC, U.PUES_ID, U.PUES_CODI, U.NIVEL, U.CODIGO, U.IDJEFE, " &
+        Private Const UserSQL As String = "SELECT U.USUA_ID, U.USUA_LOGI, U.USUA_NOMB, U.USUA_INIC, U.PUES_ID, U.PUES_CODI, U.NIVEL, U.CODIGO, U.USUA_JEFE, " &
                                           "(SELECT MIN(R.GroupCode) FROM REL_GROUP_USER G INNER JOIN ROLES R ON R.GROU_ID = G.Group_Id WHERE G.User_Id = U.USUA_ID) AS GroupCode " &
                                           "FROM usuario U"
 
@@ -19,7 +19,7 @@ Namespace Corp.DataLayer
             Return New CLS_USUARIO() With {
                 .Id = DB.Int(Row, "USUA_ID"), .Login = DB.Str(Row, "USUA_LOGI"), .Nombre = DB.Str(Row, "USUA_NOMB"), .Iniciales = DB.Str(Row, "USUA_INIC"),
                 .PuestoId = DB.Int(Row, "PUES_ID"), .PositionCode = DB.Str(Row, "PUES_CODI"), .Nivel = DB.Int(Row, "NIVEL"), .Codigo = DB.Str(Row, "CODIGO"),
-                .IdJefe = DB.Int(Row, "IDJEFE"), .GroupCode = DB.Str(Row, "GroupCode")}
+                .IdJefe = DB.Int(Row, "USUA_JEFE"), .GroupCode = DB.Str(Row, "GroupCode")}
         End Function
 
         Public Shared Function GetAllUsers() As DataTable
