@@ -102,8 +102,9 @@ Namespace DORVOVIK.DataLayer
                                          .IdHelp3 = Info.IdHelp3, .Ayuda1 = Info.Ayuda1, .Ayuda2 = Info.Ayuda2, .Ayuda3 = Info.Ayuda3, .InitialHour = Info.InitialHour}))
         End Function
 
+        ''' <summary>Rewrites the message; its read state is left as it is (GetMessage and SetNotReaded change it).</summary>
         Public Function Update(ByVal Info As CLS_MessageInfo) As Integer
-            Return DB.Exec("UPDATE MENSAJES77 SET MTIPO__77 = @Type, MSTATUS77 = @Status, MCVEDES77 = @Dest, MNOMORI77 = @SenderName, MFHACAP77 = @Created, MHRACAP77 = @Hour, " &
+            Return DB.Exec("UPDATE MENSAJES77 SET MTIPO__77 = @Type, MCVEDES77 = @Dest, MNOMORI77 = @SenderName, MFHACAP77 = @Created, MHRACAP77 = @Hour, " &
                            "MFHAINI77 = @Initial, MFHAFIN77 = @Final, MLINEA177 = @L1, MLINEA277 = @L2, MLINEA377 = @L3, MLINEA477 = @L4, MLINEA577 = @L5, MSENDER77 = @Sender, " &
                            "MCONFIRM77 = @Confirm, mAsunto = @Asunto, mUbicacion = @Ubicacion, ScheduleCode = @Schedule, ActivityId = @Activity, HTMLField = @Html, " &
                            "MCIDCONFIRM77 = @ConfirmId, DestinoMails = @Mails, IdHelp1 = @H1, IdHelp2 = @H2, IdHelp3 = @H3, Ayuda1 = @A1, Ayuda2 = @A2, Ayuda3 = @A3, " &
