@@ -26,7 +26,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://www.vendor.example/licenseservice/service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:18080/LicenseService/Service.asmx")>  _
         Public ReadOnly Property CHK_NETWinForms_LicenseService_Service() As String
             Get
                 ' The indexer looks the value up by name, so this string must match the property
@@ -42,7 +42,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("https://www.vendor.example/WS/vendor/ProductsService/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:18080/ProductsService/Service.asmx")>  _
         Public ReadOnly Property CHK_NETWinForms_v5_1_ProductsService_Service() As String
             Get
                 Return CType(Me("CHK_NETWinForms_v5_1_ProductsService_Service"),String)
@@ -52,7 +52,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("https://www.vendor.example/WS/vendor/LicenseService/Service.asmx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://127.0.0.1:18080/LicenseService2012/Service.asmx")>  _
         Public ReadOnly Property CHK_NETWinForms_v5_1_0_9_LicenseService2012_Service() As String
             Get
                 Return CType(Me("CHK_NETWinForms_v5_1_0_9_LicenseService2012_Service"),String)
