@@ -10,7 +10,7 @@ Imports System.IO
 Namespace Corp.BusinessLayer
     Public Class CLS_MinetraCorpWebService_BAL
 
-        Private ReadOnly endPointAddress As String = "http://203.0.113.10/CoreFoundation_DbMinetraWS_Comm/CoreFoundation_DbMinetraWS_Server.asmx"
+        Private ReadOnly endPointAddress As String = My.MySettings.Default.MinetraCorpWebService_Url
         Private ReadOnly WsMinetraCorpWebService As New CLS_WebService.SOAP(Me.endPointAddress)
         Private ReadOnly AuthHeaderUsername As String = CLS_AES.Encrypt("YOUR_WS_USERNAME")
         Private ReadOnly AuthHeaderPassword As String = CLS_AES.Encrypt("YOUR_WS_PASSWORD")
