@@ -1,5 +1,6 @@
 ' Stand-in for the SOAP web services that the suite calls (licence services, DbMinetraWS,
-' ProductsService and the EscribeXML report service): one HttpListener on 127.0.0.1, one path per
+' ProductsService, the EscribeXML report service, and the WCF services StatisticalService,
+' GuardataService and MinetraConfig): one HttpListener on 127.0.0.1, one path per
 ' service. Arguments: [port (default 18080)] [data folder (default ./data next to the program)].
 Imports System.IO
 Imports System.Net
@@ -25,6 +26,10 @@ Namespace WebServicesStandIn
             Dim products As New ProductsCatalog(Path.Combine(dataFolder, "ProductsService"), baseUrl & "ProductsService/packages/")
             services("/ProductsService/Service.asmx") = products
             services("/WS_EscribeXML/Service1.asmx") = New ReportXmlService(Path.Combine(dataFolder, "Reports"))
+            Dim wcfServices As New Dictionary(Of String, ISoapService)(StringComparer.OrdinalIgnoreCase)
+            wcfServices("/StatisticalService/Service.svc") = New StatisticsStore(Path.Combine(dataFolder, "StatisticalService"))
+            wcfServices("/GuardataService/Service.svc") = New GuardataConnection(Path.Combine(dataFolder, "GuardataService"))
+            wcfServices("/MinetraConfig/Service.svc") = New MailSettings(Path.Combine(dataFolder, "MinetraConfig"))
 
             Dim listener As New HttpListener()
             listener.Prefixes.Add(baseUrl)
@@ -32,17 +37,19 @@ Namespace WebServicesStandIn
             Console.WriteLine("web-service stand-in listening on {0} (data: {1})", baseUrl, dataFolder)
             While True
                 Dim context As HttpListenerContext = listener.GetContext()
-                ThreadPool.QueueUserWorkItem(Sub() Handle(context, services, products))
+                ThreadPool.QueueUserWorkItem(Sub() Handle(context, services, wcfServices, products))
             End While
             Return 0
         End Function
 
-        Private Sub Handle(ByVal context As HttpListenerContext, ByVal services As Dictionary(Of String, ISoapService), ByVal products As ProductsCatalog)
+        Private Sub Handle(ByVal context As HttpListenerContext, ByVal services As Dictionary(Of String, ISoapService), ByVal wcfServices As Dictionary(Of String, ISoapService), ByVal products As ProductsCatalog)
             Try
                 Dim path As String = context.Request.Url.AbsolutePath
                 Dim service As ISoapService = Nothing
                 If context.Request.HttpMethod = "POST" AndAlso services.TryGetValue(path, service) Then
                     Soap.Answer(context, service)
+                ElseIf context.Request.HttpMethod = "POST" AndAlso wcfServices.TryGetValue(path, service) Then
+                    Wcf.Answer(context, service)
                 ElseIf context.Request.HttpMethod = "GET" AndAlso path.StartsWith("/ProductsService/packages/", StringComparison.OrdinalIgnoreCase) Then
                     products.SendPackage(context, Uri.UnescapeDataString(path.Substring("/ProductsService/packages/".Length)))
                 Else

@@ -3,6 +3,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Imports DbWs = LORVAVEX.MINETRA.CoreFoundation.DbMinetraWS
 Imports Products = LORVAVEX.MINETRA.WinForms.Chk_Net.ProductsService
+Imports Statistical = LORVAVEX.MINETRA.CoreFoundation.StatisticalService
 
 ''' <summary>
 ''' The service clients against the web-service stand-in (stubs/WebServices on 127.0.0.1:18080,
@@ -87,6 +88,20 @@ Public Class ServicesTests
             Assert.False(client.ExisteRPT(name))
             Assert.True(client.EscribeXML(data, name))
             Assert.True(client.ExisteRPT(name))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StatisticalService_KeepsAProductCheck_AndGivesItsLastVerification()
+        ' Mono's WCF client has no WS message security, so the binding sends without it.
+        Dim product As String = "prod" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim address As New ServiceModel.EndpointAddress("http://127.0.0.1:18080/StatisticalService/Service.svc")
+        Using client As New Statistical.ServiceClient(New ServiceModel.WSHttpBinding(ServiceModel.SecurityMode.None), address)
+            Assert.Equal(Date.MinValue, client.GetLastProductVerification(product, "h1"))
+            Dim checkedAt As New Date(2026, 5, 4, 3, 2, 1)
+            Assert.True(client.SubmitCheck(New Statistical.CLS_ProductCheck_Info With {.Producto = product, .Hash = "h1", .FechaVerificacion = checkedAt}) > 0)
+            Assert.Equal(checkedAt, client.GetLastProductVerification(product, "h1"))
+            Assert.Equal(Date.MinValue, client.GetLastProductVerification(product, "h2"))
         End Using
     End Sub
 
