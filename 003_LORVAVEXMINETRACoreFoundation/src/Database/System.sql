@@ -124,8 +124,7 @@ CREATE TABLE dbo.BitacoraEstadisticas (
     UsrNameBita NVARCHAR(100) NULL,
     ProjectId INT NULL,
     License NVARCHAR(100) NULL,
-    SentAttempt INT NOT NULL,
-    Sent BIT NOT NULL
+    SentAttempt INT NOT NULL
 )
 GO
 CREATE TABLE dbo.TASKLIST_HDR (

@@ -32,7 +32,7 @@ Namespace Corp.BusinessLayer
             Try
                 Dim ws As New LORVAVEX.EVRERA.BusinessLayer.CLS_SupportServiceModel("complaintServiceEndpointSecure")
                 With ws
-                    .WSHttpBinding_.SendTimeout = TimeSpan.Parse("-10675199.02:48:05.4775808")
+                    .WSHttpBinding_.SendTimeout = TimeSpan.Parse("00:02:00")
                     .WSHttpBinding_.CloseTimeout = TimeSpan.Parse("00:01:00")
                     .WSHttpBinding_.OpenTimeout = TimeSpan.Parse("00:01:00")
 

@@ -7,15 +7,12 @@ Imports LORVAVEX.MINETRA.CoreFoundation.Estuder.EntityObjects
 Namespace Corp.DataLayer
     ''' <summary>
     ''' The queue of usage statistics waiting for upload (table BitacoraEstadisticas of the
-    ''' System/Estuder database). SentAttempt counts the failed uploads of an entry; Sent marks the
-    ''' ones the service took, which CleanSent removes.
+    ''' System/Estuder database). SentAttempt is 0 while an entry waits and 1 once the service took
+    ''' it; CleanSent removes the sent ones.
     ''' </summary>
     Public Class CLS_BitacoraEstadisticas_DAL
         ''' <summary>Entries read per upload.</summary>
         Public Const BatchSize As Integer = 100
-        ''' <summary>An entry is offered this many times at most.</summary>
-        Public Const MaxAttempts As Integer = 3
-
         Private _ConnectionString As String
 
         Public Property ConnectionString As String
@@ -31,19 +28,18 @@ Namespace Corp.DataLayer
                                      ByVal SatelliteProduct As String, ByVal FormName As String, ByVal Element As CLS_OptionTypeInfo.eMinetraElement, ByVal ProjectId As Integer,
                                      ByVal SatelliteVersion As String, ByVal License As String) As Integer
             Return DB.InsertIdentity("INSERT INTO BitacoraEstadisticas (UserId, CreationDate, LogType, Message, Station, ModuBita, FormBita, ElmtBita, Version, UsrNameBita, " &
-                                     "ProjectId, License, SentAttempt, Sent) VALUES (@User, @Date, @Type, @Message, @Station, @Module, @Form, @Element, @Version, @UserName, " &
-                                     "@Project, @License, 0, 0)", ConnectionString,
+                                     "ProjectId, License, SentAttempt) VALUES (@User, @Date, @Type, @Message, @Station, @Module, @Form, @Element, @Version, @UserName, " &
+                                     "@Project, @License, 0)", ConnectionString,
                                      DB.P("@User", If(User Is Nothing, 0, User.Id)), DB.P("@Date", Now), DB.P("@Type", CInt(LogType)), DB.P("@Message", LogMessage),
                                      DB.P("@Station", StationName), DB.P("@Module", SatelliteProduct), DB.P("@Form", FormName), DB.P("@Element", CInt(Element)),
                                      DB.P("@Version", SatelliteVersion), DB.P("@UserName", If(User Is Nothing, Nothing, User.Login)), DB.P("@Project", ProjectId),
                                      DB.P("@License", License))
         End Function
 
-        ''' <summary>The oldest entries not yet sent and not yet given up, at most BatchSize.</summary>
+        ''' <summary>The oldest entries not yet sent, at most BatchSize.</summary>
         Public Function GetTopBitacora() As DataTable
             Return DB.Table(String.Format("SELECT TOP {0} Id, UserId, CreationDate, LogType, Message, Station, ModuBita, FormBita, ElmtBita, Version, UsrNameBita, ProjectId, License, " &
-                                          "SentAttempt FROM BitacoraEstadisticas WHERE Sent = 0 AND SentAttempt < @Max ORDER BY Id", BatchSize),
-                            ConnectionString, DB.P("@Max", MaxAttempts))
+                                          "SentAttempt FROM BitacoraEstadisticas WHERE SentAttempt = 0 ORDER BY Id", BatchSize), ConnectionString)
         End Function
 
         Public Function GetBitacora(ByVal Row As DataRow) As CLS_BitacoraEstadisticas_Info
@@ -54,24 +50,18 @@ Namespace Corp.DataLayer
                 .License = DB.Str(Row, "License")}
         End Function
 
-        ''' <summary>
-        ''' Records an upload of the rows read by GetTopBitacora: a row the caller changed (marked
-        ''' as not taken) counts one more failed attempt; the others were taken and are marked sent.
-        ''' </summary>
+        ''' <summary>Stores the SentAttempt of each row read by GetTopBitacora (1 for the ones sent).</summary>
         Public Sub UpdateSentAttempt(ByVal dt As DataTable)
             For Each Row As DataRow In dt.Rows
-                If Row.RowState = DataRowState.Modified Then
-                    DB.Exec("UPDATE BitacoraEstadisticas SET SentAttempt = SentAttempt + 1 WHERE Id = @Id", ConnectionString, DB.P("@Id", CInt(Row("Id"))))
-                Else
-                    DB.Exec("UPDATE BitacoraEstadisticas SET Sent = 1 WHERE Id = @Id", ConnectionString, DB.P("@Id", CInt(Row("Id"))))
-                End If
+                DB.Exec("UPDATE BitacoraEstadisticas SET SentAttempt = @Attempt WHERE Id = @Id", ConnectionString,
+                        DB.P("@Attempt", CInt(Row("SentAttempt"))), DB.P("@Id", CInt(Row("Id"))))
             Next
             dt.AcceptChanges()
         End Sub
 
         ''' <summary>Removes the entries already sent.</summary>
         Public Sub CleanSent()
-            DB.Exec("DELETE FROM BitacoraEstadisticas WHERE Sent = 1", ConnectionString)
+            DB.Exec("DELETE FROM BitacoraEstadisticas WHERE SentAttempt = 1", ConnectionString)
         End Sub
     End Class
 End Namespace
