@@ -5,6 +5,24 @@ set -uo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Enterprise.sln -nologo -v:q || exit 1
+
+# SQL Server stand-in (stubs/SqlServer) on 127.0.0.1, on a fresh data folder.
+export SQL_STANDIN_PORT="${SQL_STANDIN_PORT:-14330}"
+sqldata=$(mktemp -d)
+mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe "$SQL_STANDIN_PORT" "$sqldata" >"$sqldata.log" 2>&1 &
+sqlpid=$!
+stop_standins() {
+  kill "$sqlpid" 2>/dev/null
+  wait "$sqlpid" 2>/dev/null
+  rm -rf "$sqldata" "$sqldata.log"
+}
+trap stop_standins EXIT
+for _ in $(seq 1 100); do
+  (exec 3<>"/dev/tcp/127.0.0.1/$SQL_STANDIN_PORT") 2>/dev/null && break
+  if ! kill -0 "$sqlpid" 2>/dev/null; then cat "$sqldata.log"; echo "SQL Server stand-in did not start"; exit 1; fi
+  sleep 0.2
+done
+
 log=$(mktemp)
 xvfb-run -a dotnet test Enterprise.sln --no-build -nologo 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}

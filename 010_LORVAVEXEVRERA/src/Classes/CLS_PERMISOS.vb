@@ -610,15 +610,15 @@ Public Class CLS_PERMISOS
             Dim sqlStr As New StringBuilder
             sqlStr.AppendLine(String.Format("DECLARE @UserLogin VARCHAR(30) = '{0}'", SqlText(UserLogin)))
             sqlStr.AppendLine(String.Format("DECLARE @OptionKey VARCHAR(MAX) = '{0}'", SqlText(OptionKey)))
-            sqlStr.AppendLine("SELECT CAST(CASE WHEN MAX(PermMenu.Amount) > 0 THEN 1 ELSE 0 END AS BIT) as [USE_MENU_PERMISSION] FROM (")
+            sqlStr.AppendLine("SELECT CAST(CASE WHEN COUNT(*) > 0 THEN 1 ELSE 0 END AS BIT) as [USE_MENU_PERMISSION] FROM (")
             sqlStr.AppendLine("SELECT DEFAULT_MENU_PERMISOS.O_PERMISSION [POPE_VALO]  FROM DEFAULT_MENU_PERMISOS")
             sqlStr.AppendLine("JOIN USUARIOS_MENU_PERMISOS ON DEFAULT_MENU_PERMISOS.GroupCode = USUARIOS_MENU_PERMISOS.GroupCode")
             sqlStr.AppendLine("WHERE USUARIOS_MENU_PERMISOS.LogName = @UserLogin")
             sqlStr.AppendLine("AND DEFAULT_MENU_PERMISOS.OptionKey = @OptionKey")
             sqlStr.AppendLine("UNION")
             sqlStr.AppendLine(" SELECT O_PERMISSION [POPE_VALO] FROM (")
-            sqlStr.AppendLine("  SELECT MENU_PERMISOS.O_PERMISSION, COUNT(*) OVER (PARTITION BY MENU_PERMISOS.O_PERMISSION) as [Amount] FROM MENU_PERMISOS WHERE GroupCode IN")
-            sqlStr.AppendLine("  SELECT DISTINCT R.GroupCode FROM dbo.fnGetGroupsRelated(@UserLogin) as GR JOIN dbo.ROLES as R ON GR.ID= R.[GROU_ID]")
+            sqlStr.AppendLine("  SELECT MENU_PERMISOS.O_PERMISSION, COUNT(*) OVER (PARTITION BY MENU_PERMISOS.O_PERMISSION) as [Amount] FROM MENU_PERMISOS WHERE GroupCode IN (")
+            sqlStr.AppendLine("  SELECT DISTINCT R.GroupCode FROM dbo.fnGetGroupsRelated(@UserLogin) as GR JOIN dbo.ROLES as R ON GR.ID= R.[GROU_ID])")
             sqlStr.AppendLine(" ) AS Total WHERE Total.Amount > 1")
             sqlStr.AppendLine(") as [PermMenu]")
 
