@@ -7,7 +7,13 @@ export MONO_IOMAP=all
 dotnet build Enterprise.sln -nologo -v:q || exit 1
 
 # SQL Server stand-in (stubs/SqlServer) on 127.0.0.1, on a fresh data folder.
-export SQL_STANDIN_PORT="${SQL_STANDIN_PORT:-14330}"
+# Port 14330 unless SQL_STANDIN_PORT says otherwise; when another run holds it, the next free one.
+port_busy() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
+if [ -z "${SQL_STANDIN_PORT:-}" ]; then
+  SQL_STANDIN_PORT=14330
+  while port_busy "$SQL_STANDIN_PORT"; do SQL_STANDIN_PORT=$((SQL_STANDIN_PORT + 1)); done
+fi
+export SQL_STANDIN_PORT
 sqldata=$(mktemp -d)
 mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe "$SQL_STANDIN_PORT" "$sqldata" >"$sqldata.log" 2>&1 &
 sqlpid=$!
@@ -18,8 +24,8 @@ stop_standins() {
 }
 trap stop_standins EXIT
 for _ in $(seq 1 100); do
-  (exec 3<>"/dev/tcp/127.0.0.1/$SQL_STANDIN_PORT") 2>/dev/null && break
   if ! kill -0 "$sqlpid" 2>/dev/null; then cat "$sqldata.log"; echo "SQL Server stand-in did not start"; exit 1; fi
+  port_busy "$SQL_STANDIN_PORT" && break
   sleep 0.2
 done
 

@@ -167,6 +167,8 @@ Namespace SqlServerStandIn
 
     ''' <summary>Chooses how a result column is sent: from its declared SQL type, else from its values.</summary>
     Public Module ResultTypes
+        Private ReadOnly DateText As New Text.RegularExpressions.Regex("^\d{4}-\d{2}-\d{2} \d{2}:\d{2}:\d{2}(\.\d{1,7})?$")
+
         Public Function Column(ByVal name As String, ByVal declared As String, ByVal rows As List(Of Object()), ByVal index As Integer) As ResultColumn
             Dim c As New ResultColumn() With {.Name = name, .Kind = ColumnKind.Text, .Size = 4000}
             Dim decl As String = If(declared, "").Trim().ToUpperInvariant()
@@ -258,6 +260,11 @@ Namespace SqlServerStandIn
                 End If
             ElseIf kinds.All(Function(t) t Is GetType(Long) OrElse t Is GetType(Double)) Then
                 c.Kind = ColumnKind.Float
+            End If
+            ' Dates computed by SQLite (GETDATE(), or a date column inside an expression) come as text.
+            If c.Kind = ColumnKind.Text AndAlso kinds.Count = 1 AndAlso rows.All(Function(v) IsDBNull(v(index)) OrElse DateText.IsMatch(TokenWriter.ToText(v(index)))) Then
+                c.Kind = ColumnKind.DateTime
+                Return c
             End If
             If c.Kind = ColumnKind.Text AndAlso rows.Any(Function(v) Not IsDBNull(v(index)) AndAlso TokenWriter.ToText(v(index)).Length > 4000) Then c.Size = 0
             Return c

@@ -338,13 +338,13 @@ Namespace SqlServerStandIn
 
         Private Sub WriteError(ByVal ex As Exception)
             Dim number As Integer = 50000
-            Dim message As String = ex.Message
+            Dim message As String = ex.Message.Replace("SQLite error" & vbCrLf, "").Replace("SQLite error" & vbLf, "").Trim()
             If TypeOf ex Is SqlError Then
                 number = DirectCast(ex, SqlError).Number
             Else
                 If message.Contains("no such table") Then
                     number = 208
-                    message = "Invalid object name '" & message.Substring(message.IndexOf("no such table") + 14).Trim().Trim(":"c).Trim() & "'. (" & ex.Message & ")"
+                    message = "Invalid object name '" & message.Substring(message.IndexOf("no such table") + 14).Trim().Trim(":"c).Trim() & "'."
                 ElseIf message.Contains("no such column") Then
                     number = 207
                 ElseIf message.Contains("UNIQUE constraint") OrElse message.Contains("PRIMARY KEY") Then
@@ -385,6 +385,8 @@ Namespace SqlServerStandIn
         End Sub
 
         Private Sub RunStatement(ByVal statement As List(Of Token), ByVal doneToken As Byte)
+            ColumnsOf = AddressOf TableColumns
+            DatabasePages = AddressOf Pages
             Dim w As List(Of Token) = StripSchema(Words(statement))
             Dim first As String = w(0).Text.ToUpperInvariant()
             Dim second As String = If(w.Count > 1, w(1).Text.ToUpperInvariant(), "")
@@ -422,6 +424,25 @@ Namespace SqlServerStandIn
             End Select
             _out.Done(doneToken, TokenWriter.DONE_MORE, 0, 0)
         End Sub
+
+        Private Function Pages(ByVal database As String) As Long
+            Dim found As String = FindDatabase(If(database, _database))
+            If found Is Nothing Then Throw New SqlError(911, String.Format("Database '{0}' does not exist. Make sure that the name is entered correctly.", database))
+            Return (New FileInfo(DatabaseFile(found)).Length + 8191) \ 8192
+        End Function
+
+        Private Function TableColumns(ByVal table As String) As ICollection(Of String)
+            Dim names As New List(Of String)()
+            Using cmd As New SqliteCommand("SELECT name FROM pragma_table_info(@t)", Connection())
+                cmd.Parameters.Add(New SqliteParameter("@t", table))
+                Using r As SqliteDataReader = cmd.ExecuteReader()
+                    While r.Read()
+                        names.Add(r.GetString(0))
+                    End While
+                End Using
+            End Using
+            Return names
+        End Function
 
         Private Function NewCommand(ByVal sql As String) As SqliteCommand
             Dim cmd As New SqliteCommand(sql, Connection())

@@ -239,6 +239,18 @@ Namespace SqlServerStandIn
                 Dim tok As Token = t(i)
                 Dim nxt As Token = If(i + 1 < t.Count, t(i + 1), Nothing)
                 Dim nxt2 As Token = If(i + 2 < t.Count, t(i + 2), Nothing)
+                ' Catalogue view sys.database_files, of this database or of [db].sys.database_files.
+                If tok.Is_("sys") AndAlso nxt IsNot Nothing AndAlso nxt.IsSym(".") AndAlso nxt2 IsNot Nothing AndAlso nxt2.Is_("database_files") Then
+                    addSpace(New Token(TokenKind.Word, DatabaseFiles(Nothing)))
+                    i += 3
+                    Continue While
+                End If
+                If (tok.Kind = TokenKind.Word OrElse tok.Kind = TokenKind.Ident) AndAlso nxt IsNot Nothing AndAlso nxt.IsSym(".") AndAlso nxt2 IsNot Nothing AndAlso nxt2.Is_("sys") AndAlso
+                   i + 4 < t.Count AndAlso t(i + 3).IsSym(".") AndAlso t(i + 4).Is_("database_files") Then
+                    addSpace(New Token(TokenKind.Word, DatabaseFiles(tok.Bare)))
+                    i += 5
+                    Continue While
+                End If
                 ' Schema prefixes: dbo.X, [dbo].X, master.dbo.X, master..X
                 If (tok.Kind = TokenKind.Word OrElse tok.Kind = TokenKind.Ident) AndAlso nxt IsNot Nothing AndAlso nxt.IsSym(".") Then
                     If tok.Is_("dbo") Then
@@ -249,6 +261,10 @@ Namespace SqlServerStandIn
                         i += 2
                         Continue While
                     End If
+                End If
+                If (tok.Is_("OUTER") OrElse tok.Is_("CROSS")) AndAlso nxt IsNot Nothing AndAlso nxt.Is_("APPLY") Then
+                    i = ApplyAsJoin(t, i, out, tableVariables, functions)
+                    Continue While
                 End If
                 If tok.IsSym("(") Then
                     depth += 1
@@ -385,6 +401,73 @@ Namespace SqlServerStandIn
                 addSpace(New Token(TokenKind.Word, "LIMIT " & limits(k).Value))
             Next
             Return out
+        End Function
+
+        ''' <summary>The columns of a table, for the APPLY rewrite; set by the session that translates.</summary>
+        <ThreadStatic> Public ColumnsOf As Func(Of String, ICollection(Of String))
+        ''' <summary>The size in 8 KB pages of a database's file (Nothing: the current database); set by the session.</summary>
+        <ThreadStatic> Public DatabasePages As Func(Of String, Long)
+
+        Private Function DatabaseFiles(ByVal database As String) As String
+            Return String.Format("(SELECT 1 AS file_id, 0 AS type, 'ROWS' AS type_desc, 'data' AS name, {0} AS size)", DatabasePages(database))
+        End Function
+
+        ''' <summary>
+        ''' OUTER APPLY (SELECT * FROM T [AS] a WHERE cond) [AS] b, and CROSS APPLY alike, as
+        ''' LEFT JOIN T AS b ON cond (JOIN for CROSS), with T's unqualified columns in cond qualified
+        ''' by b. Returns the index after the APPLY.
+        ''' </summary>
+        Private Function ApplyAsJoin(ByVal t As List(Of Token), ByVal i As Integer, ByVal out As List(Of Token),
+                                     ByVal tableVariables As IDictionary(Of String, String), ByVal functions As IDictionary(Of String, TableFunction)) As Integer
+            Dim unsupported As New SqlError(102, "Only APPLY (SELECT * FROM table alias WHERE condition) alias is supported here.")
+            Dim isOuter As Boolean = t(i).Is_("OUTER")
+            Dim j As Integer = i + 2
+            If j >= t.Count OrElse Not t(j).IsSym("(") Then Throw unsupported
+            Dim k As Integer = j + 1
+            Dim d As Integer = 0
+            While k < t.Count
+                If t(k).IsSym("(") Then d += 1
+                If t(k).IsSym(")") Then
+                    If d = 0 Then Exit While
+                    d -= 1
+                End If
+                k += 1
+            End While
+            Dim inner As List(Of Token) = StripSchema(t.Skip(j + 1).Take(k - j - 1).ToList())
+            Dim m As Integer = k + 1
+            If m < t.Count AndAlso t(m).Is_("AS") Then m += 1
+            If m >= t.Count OrElse inner.Count < 6 OrElse Not inner(0).Is_("SELECT") OrElse Not inner(1).IsSym("*") OrElse Not inner(2).Is_("FROM") Then Throw unsupported
+            Dim outerAlias As Token = t(m)
+            Dim table As Token = inner(3)
+            Dim p As Integer = 4
+            If inner(p).Is_("AS") Then p += 1
+            Dim innerAlias As Token = If(inner(p).Is_("WHERE"), table, inner(p))
+            If Not inner(p).Is_("WHERE") Then p += 1
+            If p >= inner.Count OrElse Not inner(p).Is_("WHERE") Then Throw unsupported
+            Dim columns As ICollection(Of String) = If(ColumnsOf Is Nothing, New List(Of String)(), ColumnsOf(table.Bare))
+            Dim cond As New List(Of Token)()
+            For q As Integer = p + 1 To inner.Count - 1
+                Dim c As Token = inner(q)
+                Dim before As Token = If(q > p + 1, inner(q - 1), Nothing)
+                Dim after As Token = If(q + 1 < inner.Count, inner(q + 1), Nothing)
+                Dim isName As Boolean = c.Kind = TokenKind.Word OrElse c.Kind = TokenKind.Ident
+                If isName AndAlso after IsNot Nothing AndAlso after.IsSym(".") AndAlso String.Equals(c.Bare, innerAlias.Bare, StringComparison.OrdinalIgnoreCase) Then
+                    cond.Add(outerAlias)
+                ElseIf isName AndAlso (before Is Nothing OrElse Not before.IsSym(".")) AndAlso (after Is Nothing OrElse Not (after.IsSym(".") OrElse after.IsSym("("))) AndAlso
+                       columns.Any(Function(x) String.Equals(x, c.Bare, StringComparison.OrdinalIgnoreCase)) Then
+                    cond.Add(outerAlias)
+                    cond.Add(New Token(TokenKind.Sym, "."))
+                    cond.Add(c)
+                Else
+                    cond.Add(c)
+                End If
+            Next
+            If out.Count > 0 Then out.Add(New Token(TokenKind.Space, " "))
+            out.Add(New Token(TokenKind.Word, If(isOuter, "LEFT JOIN ", "JOIN ") & table.Text & " AS " & outerAlias.Text & " ON ("))
+            out.Add(New Token(TokenKind.Space, " "))
+            out.AddRange(Translate(cond, tableVariables, functions))
+            out.Add(New Token(TokenKind.Sym, ")"))
+            Return m + 1
         End Function
 
         ''' <summary>True when the last SELECT at this level has no FROM yet (we are in its select list).</summary>
