@@ -508,8 +508,17 @@ Namespace SqlServerStandIn
                 End If
             Next
             Dim depth As Integer = 0
+            ' Text columns compare without case, as under SQL Server's default collation.
+            Dim pendingCollate As Boolean = False
+            Dim textTypes As String() = {"CHAR", "VARCHAR", "NCHAR", "NVARCHAR", "TEXT", "NTEXT", "SYSNAME"}
             While i < words.Count
                 Dim w As Token = words(i)
+                If pendingCollate AndAlso depth = 1 AndAlso Not w.IsSym("(") Then
+                    out.Add(New Token(TokenKind.Word, "COLLATE NOCASE"))
+                    pendingCollate = False
+                End If
+                If depth = 1 AndAlso w.Kind = TokenKind.Word AndAlso textTypes.Contains(w.Text.ToUpperInvariant()) AndAlso out.Count >= 2 AndAlso
+                   (out(out.Count - 2).IsSym(",") OrElse out(out.Count - 2).IsSym("(")) Then pendingCollate = True
                 If w.IsSym("(") Then depth += 1
                 If w.IsSym(")") Then depth -= 1
                 If w.Is_("CLUSTERED") OrElse w.Is_("NONCLUSTERED") Then
