@@ -173,6 +173,8 @@ Public Class CoreFoundationDorvovikTests
 
     <Fact>
     Public Sub FailedLoginsAreCountedPerMachineUntilReset()
+        Assert.True(DORVOVIK.BusinessLayer.CLS_LockTable.ExitsTable())
+        Assert.False(Common.BusinessLayer.CLS_SQL.TableExists("NO_SUCH_TABLE", Db.Passwords))
         For Attempt As Integer = 1 To 3
             DORVOVIK.BusinessLayer.CLS_LockTable.IncreaseLoginRetries("00-11-22-33-44-55", "PC-A")
         Next

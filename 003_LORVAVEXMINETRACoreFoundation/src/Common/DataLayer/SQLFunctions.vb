@@ -7,10 +7,17 @@ Namespace Common.DataLayer.DataAccess.SQL
         Private Sub New()
         End Sub
 
+        ''' <summary>
+        ''' Whether the table exists: a query of it that reads no row either runs or fails with
+        ''' "Invalid object name" (208).
+        ''' </summary>
         Public Shared Function TableExists(ByVal TableName As String, ByVal ConnectionString As String) As Boolean
-            Dim Count As Object = SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLES WHERE TABLE_NAME = @TableName",
-                                                          ConnectionString, New SqlParameter("@TableName", TableName))
-            Return Count IsNot Nothing AndAlso Not IsDBNull(Count) AndAlso CInt(Count) > 0
+            Try
+                SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM [" & TableName.Replace("]", "]]") & "] WHERE 1 = 0", ConnectionString)
+                Return True
+            Catch ex As SqlException When ex.Number = 208
+                Return False
+            End Try
         End Function
     End Class
 
