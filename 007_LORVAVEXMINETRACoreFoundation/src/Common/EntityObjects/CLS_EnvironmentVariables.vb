@@ -18,6 +18,9 @@ Namespace Common.EntityObjects
       ' Datos del Sistema
       MesProcesoSinf
       AnioProcesoSinf
+      ' Datos del Proyecto (variables del proyecto)
+      MINETRA_ProjectCode
+      MINETRA_ProjectName
 
     End Enum
 
