@@ -6,6 +6,14 @@ Imports System.Runtime.Serialization
 Namespace DevExpress.Utils
     Public Class ImageCollection
         Inherits Component
+        Implements System.ComponentModel.ISupportInitialize
+
+        ' The images are usable as soon as they are set: nothing waits for the end of initialisation.
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Sub New()
             Images = New ImageCollectionImages(Me)

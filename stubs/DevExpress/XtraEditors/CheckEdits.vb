@@ -9,6 +9,16 @@ Imports DevExpress.XtraEditors.Repository
 Namespace DevExpress.XtraEditors
     Public Class CheckEdit
         Inherits CheckBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _superTip As SuperToolTip
         Public Event EditValueChanged As EventHandler
@@ -65,6 +75,16 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A set of radio buttons built from Properties.Items; EditValue is the chosen item's value.</summary>
     Public Class RadioGroup
         Inherits Panel
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _selectedIndex As Integer = -1
         Private ReadOnly _buttons As New List(Of RadioButton)
@@ -137,6 +157,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class ListBoxControl
         Inherits ListBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Public Property StyleController As IStyleController
         Public Property MenuManager As IDXMenuManager
@@ -144,6 +174,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class CheckedListBoxControl
         Inherits CheckedListBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Public Property StyleController As IStyleController
     End Class

@@ -89,6 +89,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class SimpleButton
         Inherits Button
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _superTip As SuperToolTip
 
@@ -119,6 +129,16 @@ Namespace DevExpress.XtraEditors
     ''' an &lt;href=...&gt;text&lt;/href&gt; part is a link that raises HyperlinkClick.</summary>
     Public Class LabelControl
         Inherits Label
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _autoSizeMode As LabelAutoSizeMode = LabelAutoSizeMode.Default
         Private _lineVisible As Boolean
@@ -294,6 +314,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class ProgressBarControl
         Inherits ProgressBar
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Public Event EditValueChanged As EventHandler
 

@@ -51,6 +51,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class XtraScrollableControl
         Inherits ScrollableControl
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Public Sub New()
             AutoScroll = True
@@ -59,6 +69,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class PanelControl
         Inherits Panel
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _borderStyle As BorderStyles = BorderStyles.Default
 
@@ -83,5 +103,15 @@ Namespace DevExpress.XtraEditors
 
     Public Class GroupControl
         Inherits GroupBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
     End Class
 End Namespace

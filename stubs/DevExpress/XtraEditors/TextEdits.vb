@@ -44,6 +44,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class TextEdit
         Inherits TextBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _editValue As Object
         Private _settingText As Boolean
@@ -219,6 +229,16 @@ Namespace DevExpress.XtraEditors
 
     Public Class HyperLinkEdit
         Inherits LinkLabel
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _editValue As Object
         Public Event EditValueChanged As EventHandler
@@ -303,6 +323,16 @@ Namespace DevExpress.XtraEditors
     ''' chosen row.</summary>
     Public Class LookUpEdit
         Inherits ComboBox
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
+            SuspendLayout()
+        End Sub
+
+        Public Sub EndInit() Implements System.ComponentModel.ISupportInitialize.EndInit
+            ResumeLayout(True)
+        End Sub
+
 
         Private _editValue As Object
         Private _superTip As SuperToolTip

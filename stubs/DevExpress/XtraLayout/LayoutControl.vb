@@ -19,7 +19,16 @@ Namespace DevExpress.XtraLayout
 
     Public Class LayoutControl
         Inherits Panel
-        Implements IStyleController
+        Implements IStyleController, System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            BeginUpdate()
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            EndUpdate()
+        End Sub
+
 
         Private _root As LayoutControlGroup
         Private _updating As Integer

@@ -79,6 +79,18 @@ Namespace DevExpress.XtraLayout
     ''' <summary>Anything a LayoutControl places: an item, a group, a tabbed group.</summary>
     Public MustInherit Class BaseLayoutItem
         Inherits Component
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            Dim o = Owner
+            If o IsNot Nothing Then o.BeginUpdate()
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Dim o = Owner
+            If o IsNot Nothing Then o.EndUpdate()
+        End Sub
+
 
         Private _visibility As LayoutVisibility = LayoutVisibility.Always
         Private _text As String = ""

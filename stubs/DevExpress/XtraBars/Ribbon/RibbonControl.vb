@@ -505,4 +505,30 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property Ribbon As RibbonControl
         Public Property OwnerControl As Control
     End Class
+    ''' <summary>A command of the backstage view (a button or a tab); a click raises ItemClick.</summary>
+    Public Class BackstageViewItem
+        Inherits Component
+
+        Public Event ItemClick As EventHandler
+
+        Public Property Caption As String = ""
+        Public Property Name As String = ""
+        Public Property Enabled As Boolean = True
+        Public Property Visible As Boolean = True
+
+        Public Sub PerformClick()
+            If Enabled Then RaiseEvent ItemClick(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    Public Class BackstageViewButtonItem
+        Inherits BackstageViewItem
+    End Class
+
+    Public Class BackstageViewTabItem
+        Inherits BackstageViewItem
+
+        Public Property ContentControl As BackstageViewClientControl
+        Public Property Selected As Boolean
+    End Class
 End Namespace

@@ -9,6 +9,20 @@ Namespace DevExpress.XtraEditors.Repository
     ''' <summary>Settings of one editor kind. Changed tells the owning editor to apply them.</summary>
     Public Class RepositoryItem
         Inherits Component
+        Implements System.ComponentModel.ISupportInitialize
+
+        Private _initializing As Integer
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            _initializing += 1
+        End Sub
+
+        ''' <summary>Tells the editor once all the designer's settings are in.</summary>
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            _initializing = Math.Max(0, _initializing - 1)
+            If _initializing = 0 Then OnChanged()
+        End Sub
+
 
         Private _readOnly As Boolean
 

@@ -10,6 +10,16 @@ Imports DevExpress.XtraGrid.Columns
 Namespace DevExpress.XtraGrid.Views.Base
     Public Class BaseView
         Inherits Component
+        Implements System.ComponentModel.ISupportInitialize
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        ''' <summary>Shows the view's rows once the designer has set it up.</summary>
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            If _gridControl IsNot Nothing AndAlso _gridControl.MainView Is Me Then _gridControl.RefreshDataSource()
+        End Sub
+
 
         Private _gridControl As GridControl
 
