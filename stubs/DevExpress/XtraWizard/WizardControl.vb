@@ -300,6 +300,9 @@ Namespace DevExpress.XtraWizard
 
         Protected Overrides Sub InsertItem(index As Integer, item As BaseWizardPage)
             MyBase.InsertItem(index, item)
+            If TypeOf item Is WelcomeWizardPage AndAlso _owner.PendingIntroduction <> "" AndAlso DirectCast(item, WelcomeWizardPage).IntroductionText = "" Then
+                DirectCast(item, WelcomeWizardPage).IntroductionText = _owner.PendingIntroduction
+            End If
             If item.Parent IsNot _owner Then _owner.Controls.Add(item)
             _owner.OnPagesChanged()
         End Sub
@@ -369,6 +372,26 @@ Namespace DevExpress.XtraWizard
         Public Property ShowHeaderImage As Boolean = True
         Public Property UseCancelButton As Boolean = True
         Public Property WizardStyle As WizardStyle = WizardStyle.Wizard97
+        Private _introductionText As String = ""
+
+        Friend ReadOnly Property PendingIntroduction As String
+            Get
+                Return _introductionText
+            End Get
+        End Property
+
+        ''' <summary>The introduction shown on the wizard's welcome page (kept until one is added).</summary>
+        Public Property IntroductionText As String
+            Get
+                Dim welcome = Pages.OfType(Of WelcomeWizardPage)().FirstOrDefault()
+                Return If(welcome Is Nothing, _introductionText, welcome.IntroductionText)
+            End Get
+            Set(value As String)
+                _introductionText = If(value, "")
+                Dim welcome = Pages.OfType(Of WelcomeWizardPage)().FirstOrDefault()
+                If welcome IsNot Nothing Then welcome.IntroductionText = _introductionText
+            End Set
+        End Property
 
         Public Property SelectedPage As BaseWizardPage
             Get

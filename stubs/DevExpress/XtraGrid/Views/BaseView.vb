@@ -60,6 +60,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         Friend Overridable Sub Attach()
         End Sub
 
+        ''' <summary>The number of rows the view shows.</summary>
+        Public Overridable ReadOnly Property RowCount As Integer
+            Get
+                Return 0
+            End Get
+        End Property
+
         Public Overridable Sub RefreshData()
             If Grid IsNot Nothing Then Grid.Refresh()
         End Sub
@@ -185,7 +192,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
 
 #Region "Rows"
-        Public ReadOnly Property RowCount As Integer
+        Public Overrides ReadOnly Property RowCount As Integer
             Get
                 If Table Is Nothing Then Return SourceList().Count
                 Return Table.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)

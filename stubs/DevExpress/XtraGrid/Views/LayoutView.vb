@@ -6,6 +6,15 @@ Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraLayout
 
+Namespace DevExpress.XtraGrid.Views.Base
+    Public Enum GridAnimationType
+        [Default]
+        AnimateAllContent
+        AnimateFocusedItem
+        NeverAnimate
+    End Enum
+End Namespace
+
 Namespace DevExpress.XtraGrid.Views.Layout
     Public Enum LayoutViewMode
         SingleRecord
@@ -29,12 +38,6 @@ Namespace DevExpress.XtraGrid.Views.Layout
         Vertical
     End Enum
 
-    Public Enum GridAnimationType
-        [Default]
-        AnimateAllContent
-        AnimateFocusedItem
-        NeverAnimate
-    End Enum
 
     Public Enum SortFilterButtonShowMode
         [Default]
@@ -47,7 +50,7 @@ Namespace DevExpress.XtraGrid.Views.Layout
         Public Property ShowCardCaption As Boolean = True
         Public Property ShowHeaderPanel As Boolean = True
         Public Property ViewMode As LayoutViewMode = LayoutViewMode.SingleRecord
-        Public Property AnimationType As GridAnimationType = GridAnimationType.Default
+        Public Property AnimationType As DevExpress.XtraGrid.Views.Base.GridAnimationType = DevExpress.XtraGrid.Views.Base.GridAnimationType.Default
         Public Property ShowCardExpandButton As Boolean = True
     End Class
 
