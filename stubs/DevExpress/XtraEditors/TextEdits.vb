@@ -338,6 +338,7 @@ Namespace DevExpress.XtraEditors
         Private _superTip As SuperToolTip
         Private _binding As Boolean
         Private _errorText As String = ""
+        Private _boundList As IBindingList
 
         Public Event EditValueChanged As EventHandler
         Public Event EditValueChanging As ChangingEventHandler
@@ -347,6 +348,9 @@ Namespace DevExpress.XtraEditors
 
         Public Sub New()
             DropDownStyle = ComboBoxStyle.DropDownList
+            ' Its own binding context, so choosing a row here does not move other controls bound
+            ' to the same list.
+            BindingContext = New BindingContext()
             AddHandler Properties.Changed, Sub(s, e) ApplyProperties()
         End Sub
 
@@ -424,11 +428,23 @@ Namespace DevExpress.XtraEditors
             End Try
         End Sub
 
-        Protected Overrides Sub OnSelectedIndexChanged(e As EventArgs)
-            MyBase.OnSelectedIndexChanged(e)
+        ''' <summary>A choice the user makes becomes the EditValue (unless EditValueChanging cancels it).</summary>
+        Protected Overrides Sub OnSelectionChangeCommitted(e As EventArgs)
+            MyBase.OnSelectionChangeCommitted(e)
             If _binding OrElse SelectedIndex < 0 Then Return
             Dim v = If(ValueMember <> "", FilterItemOnProperty(SelectedItem, ValueMember), SelectedItem)
             If Not ChangeEditValue(v) Then ShowValue()
+        End Sub
+
+        ' Binding the list selects its first row; the shown row must stay the EditValue's.
+        Protected Overrides Sub OnBindingContextChanged(e As EventArgs)
+            MyBase.OnBindingContextChanged(e)
+            ShowValue()
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            ShowValue()
         End Sub
 
         Protected Overrides Sub OnDropDownClosed(e As EventArgs)
@@ -467,6 +483,9 @@ Namespace DevExpress.XtraEditors
                     DisplayMember = Properties.DisplayMember
                     ValueMember = Properties.ValueMember
                     If Properties.DataSource IsNot Nothing Then DataSource = Properties.DataSource
+                    If _boundList IsNot Nothing Then RemoveHandler _boundList.ListChanged, AddressOf OnListChanged
+                    _boundList = TryCast(DevExpress.Utils.DataSourceHelper.GetList(Properties.DataSource, ""), IBindingList)
+                    If _boundList IsNot Nothing Then AddHandler _boundList.ListChanged, AddressOf OnListChanged
                 End If
             Finally
                 _binding = False
@@ -478,6 +497,16 @@ Namespace DevExpress.XtraEditors
                                       AddressOf PerformButtonClick)
             If Properties.BestFitMode = BestFitMode.BestFitResizePopup Then DropDownWidth = Math.Max(Width, BestItemWidth())
             Properties.Appearance.ApplyTo(Me)
+        End Sub
+
+        ' When the list changes the combo box rebuilds its items and drops the selection: show the
+        ' EditValue's row again once it has done so.
+        Private Sub OnListChanged(sender As Object, e As ListChangedEventArgs)
+            If IsHandleCreated Then
+                BeginInvoke(New MethodInvoker(AddressOf ShowValue))
+            Else
+                ShowValue()
+            End If
         End Sub
 
         Private Function BestItemWidth() As Integer

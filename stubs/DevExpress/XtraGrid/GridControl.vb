@@ -141,7 +141,7 @@ Namespace DevExpress.XtraGrid
             _building = True
             Try
                 Columns.Clear()
-                Dim props = If(MyBase.DataSource Is Nothing, Nothing, ListBindingHelper.GetListItemProperties(MyBase.DataSource, DataMember, Nothing))
+                Dim props = If(MyBase.DataSource Is Nothing, Nothing, DevExpress.Utils.DataSourceHelper.GetItemProperties(MyBase.DataSource, DataMember))
                 For Each c In v.VisibleColumns
                     Dim p = If(props Is Nothing OrElse c.FieldName = "", Nothing, props.Find(c.FieldName, True))
                     Dim col As DataGridViewColumn
@@ -203,7 +203,7 @@ Namespace DevExpress.XtraGrid
             Dim sorted = v.Columns.FirstOrDefault(Function(c) c.SortOrder <> ColumnSortOrder.None AndAlso c.Visible)
             If sorted Is Nothing Then Return
             Dim col = Columns.Cast(Of DataGridViewColumn)().FirstOrDefault(Function(x) x.Tag Is sorted)
-            If col Is Nothing OrElse col.DataPropertyName = "" OrElse Not TypeOf ListBindingHelper.GetList(MyBase.DataSource, DataMember) Is IBindingList Then Return
+            If col Is Nothing OrElse col.DataPropertyName = "" OrElse Not TypeOf DevExpress.Utils.DataSourceHelper.GetList(MyBase.DataSource, DataMember) Is IBindingList Then Return
             Sort(col, If(sorted.SortOrder = ColumnSortOrder.Descending, ListSortDirection.Descending, ListSortDirection.Ascending))
         End Sub
 

@@ -223,12 +223,20 @@ Namespace DevExpress.XtraWizard
     Public MustInherit Class ExteriorWizardPage
         Inherits BaseWizardPage
 
+        Private ReadOnly _title As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 40}
         Private ReadOnly _intro As New Label With {.Dock = DockStyle.Top, .AutoSize = False, .Height = 60}
         Private ReadOnly _proceed As New Label With {.Dock = DockStyle.Bottom, .AutoSize = False, .Height = 22}
 
         Public Sub New()
             Controls.Add(_intro)
+            Controls.Add(_title)
             Controls.Add(_proceed)
+            _title.Font = New Font(Font.FontFamily, 14.0F, FontStyle.Bold)
+        End Sub
+
+        Protected Overrides Sub OnTextChanged(e As EventArgs)
+            MyBase.OnTextChanged(e)
+            _title.Text = Text
         End Sub
 
         Protected Property TopText As String

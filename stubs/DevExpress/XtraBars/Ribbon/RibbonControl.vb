@@ -423,7 +423,7 @@ Namespace DevExpress.XtraBars.Ribbon
                 Next
                 For Each page In ShownPages()
                     Dim tab As New TabPage(page.Text) With {.Tag = page}
-                    Dim flow As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False, .AutoScroll = True}
+                    Dim flow As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .WrapContents = False}
                     For Each g In page.Groups.Where(Function(x) x.Visible)
                         Dim box As New GroupBox With {.Text = g.Text, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Tag = g}
                         Dim buttons As New FlowLayoutPanel With {.AutoSize = True, .WrapContents = False, .Dock = DockStyle.Fill}

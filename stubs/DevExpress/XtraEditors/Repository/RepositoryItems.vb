@@ -193,7 +193,7 @@ Namespace DevExpress.XtraEditors.Repository
         ''' <summary>The display text of the data-source row whose value member equals the value.</summary>
         Public Overrides Function GetDisplayText(ByVal value As Object) As String
             If value Is Nothing OrElse IsDBNull(value) Then Return NullText
-            Dim list = ListBindingHelper.GetList(_dataSource)
+            Dim list = DevExpress.Utils.DataSourceHelper.GetList(_dataSource, "")
             If TypeOf list Is IEnumerable AndAlso _valueMember <> "" Then
                 For Each row In DirectCast(list, IEnumerable)
                     Dim props = TypeDescriptor.GetProperties(row)

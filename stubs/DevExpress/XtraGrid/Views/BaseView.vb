@@ -208,7 +208,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         ''' <summary>The list behind the grid's DataSource (a DataTable gives its DataView).</summary>
         Protected Function SourceList() As IList
             If GridControl Is Nothing OrElse GridControl.DataSource Is Nothing Then Return New ArrayList()
-            Dim l = ListBindingHelper.GetList(GridControl.DataSource, GridControl.DataMember)
+            Dim l = DevExpress.Utils.DataSourceHelper.GetList(GridControl.DataSource, GridControl.DataMember)
             Return If(TryCast(l, IList), New ArrayList())
         End Function
 
@@ -451,7 +451,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub PopulateColumns()
             IsAutoPopulating = True
             Try
-                Dim props = ListBindingHelper.GetListItemProperties(GridControl.DataSource, GridControl.DataMember, Nothing)
+                Dim props = DevExpress.Utils.DataSourceHelper.GetItemProperties(GridControl.DataSource, GridControl.DataMember)
                 Dim i = 0
                 For Each p As PropertyDescriptor In props
                     If Columns.ColumnByFieldName(p.Name) Is Nothing Then
