@@ -209,6 +209,7 @@ Namespace DevExpress.XtraGrid
 
         Protected Overrides Sub OnDataBindingComplete(e As DataGridViewBindingCompleteEventArgs)
             MyBase.OnDataBindingComplete(e)
+            If View IsNot Nothing Then View.FillUnboundCells()
             ClearSelection()
             If CurrentCell IsNot Nothing Then Rows(CurrentCell.RowIndex).Selected = True
         End Sub
@@ -216,10 +217,9 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             Dim c = TryCast(Columns(e.ColumnIndex).Tag, GridColumn)
             If c IsNot Nothing AndAlso View IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso Not Rows(e.RowIndex).IsNewRow Then
-                If c.UnboundType <> UnboundColumnType.Bound Then
-                    e.Value = View.GetRowCellValue(e.RowIndex, c)
-                    If TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn AndAlso e.Value IsNot Nothing Then e.Value = c.DisplayFormat.GetDisplayText(e.Value)
-                    e.FormattingApplied = Not TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn
+                If c.UnboundType <> UnboundColumnType.Bound AndAlso TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn Then
+                    e.Value = c.DisplayFormat.GetDisplayText(View.GetRowCellValue(e.RowIndex, c))
+                    e.FormattingApplied = True
                 ElseIf c.ColumnEdit IsNot Nothing AndAlso TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn Then
                     e.Value = c.ColumnEdit.GetDisplayText(e.Value)
                     e.FormattingApplied = True
@@ -228,24 +228,22 @@ Namespace DevExpress.XtraGrid
             MyBase.OnCellFormatting(e)
         End Sub
 
-        Protected Overrides Sub OnCellParsing(e As DataGridViewCellParsingEventArgs)
-            MyBase.OnCellParsing(e)
+        ' An edit in an unbound column is kept by the view, as the data source has no field for it.
+        Protected Overrides Sub OnCellValueChanged(e As DataGridViewCellEventArgs)
+            MyBase.OnCellValueChanged(e)
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse View Is Nothing OrElse _building Then Return
             Dim c = TryCast(Columns(e.ColumnIndex).Tag, GridColumn)
-            If c IsNot Nothing AndAlso c.UnboundType <> UnboundColumnType.Bound AndAlso View IsNot Nothing Then
-                View.SetRowCellValue(e.RowIndex, c, e.Value)
-                e.ParsingApplied = True
+            If c IsNot Nothing AndAlso c.UnboundType <> UnboundColumnType.Bound AndAlso Columns(e.ColumnIndex).DataPropertyName = "" Then
+                View.KeepUnboundValue(e.RowIndex, c, Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
             End If
         End Sub
 
         Protected Overrides Sub OnCellContentClick(e As DataGridViewCellEventArgs)
             MyBase.OnCellContentClick(e)
-            ' A check box of an unbound column keeps its value in the view.
-            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse [ReadOnly] Then Return
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
+            ' A check box takes its new value at once, not when the cell is left.
+            If TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn AndAlso IsCurrentCellDirty Then CommitEdit(DataGridViewDataErrorContexts.Commit)
             Dim c = TryCast(Columns(e.ColumnIndex).Tag, GridColumn)
-            If c IsNot Nothing AndAlso c.UnboundType <> UnboundColumnType.Bound AndAlso TypeOf Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn AndAlso Not Columns(e.ColumnIndex).ReadOnly Then
-                Dim old = View.GetRowCellValue(e.RowIndex, c)
-                View.SetRowCellValue(e.RowIndex, c, Not (old IsNot Nothing AndAlso Not IsDBNull(old) AndAlso CBool(old)))
-            End If
             If c IsNot Nothing AndAlso c.ColumnEdit IsNot Nothing Then c.ColumnEdit.RaiseClick(Me)
         End Sub
 

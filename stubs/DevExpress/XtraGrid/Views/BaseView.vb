@@ -192,9 +192,15 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
 
 #Region "Rows"
+        ''' <summary>Whether the grid shows the rows yet (it binds once it is on a form); until then
+        ''' the rows are read from the data source in its own order.</summary>
+        Private Function IsShown() As Boolean
+            Return Table IsNot Nothing AndAlso (Table.Rows.Count > 0 OrElse SourceList().Count = 0)
+        End Function
+
         Public Overrides ReadOnly Property RowCount As Integer
             Get
-                If Table Is Nothing Then Return SourceList().Count
+                If Not IsShown() Then Return SourceList().Count
                 Return Table.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow)
             End Get
         End Property
@@ -219,7 +225,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         ''' <summary>The row object (a DataRowView for a DataTable) at a handle.</summary>
         Public Overridable Function GetRow(ByVal rowHandle As Integer) As Object
             If Not IsValidRowHandle(rowHandle) Then Return Nothing
-            If Table Is Nothing Then Return SourceList()(rowHandle)
+            If Not IsShown() Then Return SourceList()(rowHandle)
             Return Table.Rows(rowHandle).DataBoundItem
         End Function
 
@@ -275,7 +281,8 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Property FocusedRowHandle As Integer
             Get
-                If Table Is Nothing OrElse Table.CurrentCell Is Nothing Then Return If(RowCount > 0 AndAlso Table Is Nothing, 0, InvalidRowHandle)
+                If Not IsShown() Then Return If(RowCount > 0, 0, InvalidRowHandle)
+                If Table.CurrentCell Is Nothing Then Return InvalidRowHandle
                 Return Table.CurrentCell.RowIndex
             End Get
             Set(value As Integer)
@@ -369,7 +376,21 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Dim p = TypeDescriptor.GetProperties(row).Find(field, True)
                 If p IsNot Nothing Then p.SetValue(row, value)
             End If
-            If Table IsNot Nothing Then Table.InvalidateRow(rowHandle)
+            If IsShown() Then
+                Dim col = Table.Columns.Cast(Of DataGridViewColumn)().FirstOrDefault(Function(c) TypeOf c.Tag Is GridColumn AndAlso String.Equals(DirectCast(c.Tag, GridColumn).FieldName, field, StringComparison.OrdinalIgnoreCase))
+                If col IsNot Nothing AndAlso col.DataPropertyName = "" Then Table.Rows(rowHandle).Cells(col.Index).Value = value
+                Table.InvalidateRow(rowHandle)
+            End If
+            RaiseEvent CellValueChanged(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>Keeps a value typed into an unbound column's cell.</summary>
+        Friend Sub KeepUnboundValue(ByVal rowHandle As Integer, ByVal column As GridColumn, ByVal value As Object)
+            Dim row = GetRow(rowHandle)
+            If row Is Nothing Then Return
+            Dim key = RowKey(row)
+            If Not _unbound.ContainsKey(key) Then _unbound(key) = New Dictionary(Of String, Object)
+            _unbound(key)(column.FieldName) = value
             RaiseEvent CellValueChanged(Me, EventArgs.Empty)
         End Sub
 
@@ -428,6 +449,18 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Public Sub InvertRowSelection(ByVal rowHandle As Integer)
             If Table IsNot Nothing AndAlso IsValidRowHandle(rowHandle) Then Table.Rows(rowHandle).Selected = Not Table.Rows(rowHandle).Selected
+        End Sub
+
+        ''' <summary>Puts the kept values of unbound columns into the grid's cells.</summary>
+        Friend Sub FillUnboundCells()
+            If Not IsShown() Then Return
+            For Each col In Table.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.DataPropertyName = "" AndAlso TypeOf c.Tag Is GridColumn)
+                Dim gc = DirectCast(col.Tag, GridColumn)
+                If gc.UnboundType = UnboundColumnType.Bound Then Continue For
+                For Each row As DataGridViewRow In Table.Rows
+                    If Not row.IsNewRow Then row.Cells(col.Index).Value = GetRowCellValue(row.Index, gc)
+                Next
+            Next
         End Sub
 
         Friend Sub RaiseSelectionChanged()
