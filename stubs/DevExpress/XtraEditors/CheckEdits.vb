@@ -51,16 +51,26 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ''' <summary>A user-defined check style shows the given pictures beside the caption.</summary>
+        Private Sub ShowGlyph()
+            If Properties.CheckStyle <> CheckStyles.UserDefined Then Return
+            Dim img = If(Checked, If(Properties.ImageOptions.ImageChecked, Properties.PictureChecked),
+                         If(Properties.ImageOptions.ImageUnchecked, Properties.PictureUnchecked))
+            Image = img
+            ImageAlign = ContentAlignment.MiddleLeft
+            TextImageRelation = If(img Is Nothing, TextImageRelation.Overlay, TextImageRelation.ImageBeforeText)
+        End Sub
+
         Protected Overrides Sub OnCheckedChanged(e As EventArgs)
             MyBase.OnCheckedChanged(e)
+            ShowGlyph()
             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
         End Sub
 
         Private Sub ApplyProperties()
             Text = Properties.Caption
             AutoCheck = Not Properties.ReadOnly
-            Appearance = If(Properties.CheckStyle = CheckStyles.UserDefined AndAlso Properties.ImageOptions.ImageChecked IsNot Nothing,
-                            System.Windows.Forms.Appearance.Normal, System.Windows.Forms.Appearance.Normal)
+            ShowGlyph()
             If Properties.GlyphAlignment = HorzAlignment.Far Then
                 CheckAlign = ContentAlignment.MiddleRight
             ElseIf Properties.GlyphAlignment = HorzAlignment.Center Then

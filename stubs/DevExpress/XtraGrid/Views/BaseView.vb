@@ -13,11 +13,12 @@ Namespace DevExpress.XtraGrid.Views.Base
         Implements System.ComponentModel.ISupportInitialize
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+            BeginUpdate()
         End Sub
 
         ''' <summary>Shows the view's rows once the designer has set it up.</summary>
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-            If _gridControl IsNot Nothing AndAlso _gridControl.MainView Is Me Then _gridControl.RefreshDataSource()
+            EndUpdate()
         End Sub
 
 
@@ -56,7 +57,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             RaiseEvent Click(Me, e)
         End Sub
 
-        ''' <summary>Called by the grid when this view becomes its main view or its data changes.</summary>
+        ''' <summary>Called by the grid when this view becomes its main view or its data changes; a
+        ''' view without columns has nothing to prepare.</summary>
         Friend Overridable Sub Attach()
         End Sub
 
@@ -71,11 +73,22 @@ Namespace DevExpress.XtraGrid.Views.Base
             If Grid IsNot Nothing Then Grid.Refresh()
         End Sub
 
+        Private _updateCount As Integer
+
+        ''' <summary>Whether BeginUpdate holds the view back from showing changes.</summary>
+        Friend ReadOnly Property IsUpdating As Boolean
+            Get
+                Return _updateCount > 0
+            End Get
+        End Property
+
         Public Sub BeginUpdate()
+            _updateCount += 1
         End Sub
 
         Public Sub EndUpdate()
-            RefreshData()
+            _updateCount = Math.Max(0, _updateCount - 1)
+            If _updateCount = 0 AndAlso _gridControl IsNot Nothing AndAlso _gridControl.MainView Is Me Then _gridControl.RefreshDataSource()
         End Sub
     End Class
 
@@ -478,7 +491,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
 #Region "Columns on the grid"
         Friend Sub OnColumnChanged(ByVal column As GridColumn)
-            If Grid IsNot Nothing AndAlso Not IsAutoPopulating Then Grid.BuildColumns()
+            If Grid IsNot Nothing AndAlso Not IsAutoPopulating AndAlso Not IsUpdating Then Grid.BuildColumns()
         End Sub
 
         Public Sub PopulateColumns()
