@@ -541,3 +541,18 @@ Public Class CoreFoundationProjectTests
         End Try
     End Sub
 End Class
+
+Public Class CoreFoundationWaitFormTests
+    <Fact>
+    Public Sub WaitFormShowsItsCaptionAndDescriptionOnItsProgressPanel()
+        Using Form As New LORVAVEX.MINETRA.CoreFoundation.WaitForm1()
+            Form.SetCaption("Cargando")
+            Form.SetDescription("Libros del proyecto")
+            Dim Panel As DevExpress.XtraWaitForm.ProgressPanel = Form.Controls(0).Controls.OfType(Of DevExpress.XtraWaitForm.ProgressPanel)().Single()
+            Assert.Equal("Cargando", Form.Caption)
+            Assert.Equal("Cargando", Panel.Caption)
+            Assert.Equal("Libros del proyecto", Panel.Description)
+            Assert.True(Panel.AutoHeight)
+        End Using
+    End Sub
+End Class
