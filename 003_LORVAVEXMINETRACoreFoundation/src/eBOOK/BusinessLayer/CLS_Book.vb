@@ -388,7 +388,7 @@ Public Class CLS_Book
 		End Try
 	End Function
 
-	Function VerifyBookStruct(ByVal BookStruct As CLS_BookStructure, ByRef BookCreated As Boolean) As Integer
+	Function VerifyBookStruct(ByVal BookStruct As CLS_BookStructure, Optional ByRef BookCreated As Boolean = False) As Integer
 		Return VerifyBookStruct(BookStruct.Book, BookStruct.Template, BookCreated)
 	End Function
 

@@ -3,6 +3,8 @@ Public Class CLS_BookInfo
     Public Enum eStatus
         Active
         Inactive
+        Released
+        Desarrollo
     End Enum
 
     ''' <summary>

@@ -1282,7 +1282,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
 
                 If Not clientB Is Nothing Then
                     If clientB.Id > 0 Then
-                        Dim tabest As New CLS_HELP
+                        Dim tabest As New eBook.DataLayer.CLS_HELP
                         Dim tabestI As New EntityObjects.CLS_TabEstInfo
                         tabestI.Description = "Banco Cliente"
                         Dim tabestRS = tabest.FindBy(tabestI)

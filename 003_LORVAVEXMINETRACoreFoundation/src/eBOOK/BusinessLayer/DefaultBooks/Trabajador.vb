@@ -8,7 +8,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
 
 Namespace eBook.BusinessLayer.DefaultBooks
 Public Class Trabajador
-    Inherits BusinessLayer.CLS_BaseDefaultBook
+    Inherits CLS_BaseDefaultBook
 
 
     ''' <summary>

@@ -3,6 +3,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 Namespace eBook.BusinessLayer.InternalBooks
 
 Public Class CLS_BookSpecialEvent
+    Inherits CLS_InternalBook
     Implements IInternalBook
 
 #Region " Public Shared Methods "

@@ -172,7 +172,7 @@ Namespace eBook.BusinessLayer.InternalBooks
       End Get
     End Property
 
-    Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection
+    Public Function GetTemplateFieldStruct() As BusinessLayer.CLS_Template_Field_Collection Implements IInternalBook.GetTemplateFieldStruct
       ' Each field sits at X = 5, stacked 20 units apart in Y (5, 25, 45, 65, 85), and TabIndex
       ' rises in the same order.
       Dim dies As BusinessLayer.CLS_Template_Field_Collection = New BusinessLayer.CLS_Template_Field_Collection

@@ -10,7 +10,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     ''' not on this class.
     ''' </summary>
     Public Class CLS_IntegradorPestanasBAL
-        Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook
+        Inherits LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook
         Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.IInternalBook
 
         Public Const m_BookName As String = "iIntegradorPestanas"
@@ -35,7 +35,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         ''' <summary>
         ''' Setting this changes the DAL instance used by every later call on this object.
         ''' </summary>
-        Public Property ConnectionString As String Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook.ConnectionString
+        Public Property ConnectionString As String Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.IInternalBook.ConnectionString
             Get
                 Return dal.ConnectionString
             End Get

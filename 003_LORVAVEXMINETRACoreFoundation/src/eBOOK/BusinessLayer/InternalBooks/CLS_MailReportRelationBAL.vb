@@ -11,7 +11,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     ''' BookDescription return "MailReportRelationBAL".
     ''' </summary>
     Public Class CLS_MailReportRelationBAL
-        Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook
+        Inherits LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook
         Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.IInternalBook
 
         Public Const m_BookName As String = "MailReportRelationBAL"
@@ -57,7 +57,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         End Property
 
         Private m_sConnectionString As String
-        Public Property ConnectionString As String Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook.ConnectionString
+        Public Property ConnectionString As String Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.IInternalBook.ConnectionString
             Get
                 Return Me.m_sConnectionString
             End Get

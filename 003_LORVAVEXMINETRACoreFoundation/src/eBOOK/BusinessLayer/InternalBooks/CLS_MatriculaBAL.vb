@@ -7,7 +7,7 @@ Namespace eBook.BusinessLayer.InternalBooks
     ''' pass straight to CLS_MatriculaDal, which also holds the connection string.
     ''' </summary>
     Public Class CLS_MatriculaBAL
-        Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook
+        Inherits LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.CLS_InternalBook
         Implements LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.IInternalBook
 
         Public Const m_BookName As String = "iMatriculaConfig"
@@ -19,7 +19,7 @@ Namespace eBook.BusinessLayer.InternalBooks
         Public Const m_FixedTableName As Boolean = True
 
 #Region " CrudEntity Implements "
-        Public Property ConnectionString As String Implements CLS_InternalBook.ConnectionString
+        Public Property ConnectionString As String Implements IInternalBook.ConnectionString
             Get
                 Return dal.ConnectionString
             End Get

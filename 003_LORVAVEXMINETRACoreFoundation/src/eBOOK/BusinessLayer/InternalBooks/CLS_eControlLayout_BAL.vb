@@ -5,7 +5,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects
 Namespace eBOOK.BusinessLayer.InternalBooks
     Public Class CLS_eControlLayout_BAL
         Inherits eBook.BusinessLayer.CLS_InternalBook
-        Implements eBook.BusinessLayer.InternalBooks.IInternalBook
+        Implements eBook.BusinessLayer.IInternalBook
 #Region "Template Version 1.0.0.0"
         Public Const TemplateVersion As String = "1.0.0.0"
 #End Region
@@ -31,7 +31,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
         ''' Private, so the name is reachable only through the IInternalBook interface. m_BookName
         ''' is the public copy.
         ''' </summary>
-        Private ReadOnly Property BookName() As String Implements eBOOK.BusinessLayer.InternalBooks.IInternalBook.BookName
+        Private ReadOnly Property BookName() As String Implements eBOOK.BusinessLayer.IInternalBook.BookName
             Get
                 Return m_BookName
             End Get
@@ -47,12 +47,12 @@ Namespace eBOOK.BusinessLayer.InternalBooks
                 Return "1.2"
             End Get
         End Property
-        ReadOnly Property FixedHeaderTable() As Boolean Implements eBook.BusinessLayer.InternalBooks.IInternalBook.FixedHeaderTable
+        ReadOnly Property FixedHeaderTable() As Boolean Implements eBook.BusinessLayer.IInternalBook.FixedHeaderTable
             Get
                 Return True
             End Get
         End Property
-        Function GetBookStructure(ByVal AssemblyName As String) As eBook.BusinessLayer.CLS_BookStructure Implements eBook.BusinessLayer.InternalBooks.IInternalBook.GetBookStructure
+        Function GetBookStructure(ByVal AssemblyName As String) As eBook.BusinessLayer.CLS_BookStructure Implements eBook.BusinessLayer.IInternalBook.GetBookStructure
             Try
                 ' Combines the fixed version with the book name, giving "1.2.eControlLayout".
                 Dim BookVersion As String = String.Format("1.2.{0}", m_BookName)
