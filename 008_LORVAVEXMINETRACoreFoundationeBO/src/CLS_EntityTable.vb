@@ -52,6 +52,8 @@ Imports LORVAVEX.EVRERA.DataAccess
             If Value Is Nothing Then Return DBNull.Value
             If TypeOf Value Is [Enum] Then Return Convert.ToInt32(Value)
             If TypeOf Value Is Char Then Return CStr(Value)
+            ' A date never set (Date.MinValue) is stored as no date.
+            If TypeOf Value Is Date AndAlso CDate(Value) = Date.MinValue Then Return DBNull.Value
             Return Value
         End Function
 
@@ -139,10 +141,7 @@ Imports LORVAVEX.EVRERA.DataAccess
 
         ''' <summary>Adds to an existing table the columns of T it lacks (the key excepted).</summary>
         Public Sub EnsureColumns(ByVal ConnectionString As String)
-            Dim have As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-            For Each r As DataRow In SqlHelper.ExecuteDatatable("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @t", ConnectionString, New SqlParameter("@t", TableName)).Rows
-                have.Add(CStr(r(0)))
-            Next
+            Dim have As New HashSet(Of String)(TableColumns(ConnectionString, TableName), StringComparer.OrdinalIgnoreCase)
             If have.Count = 0 Then Throw New Exception(String.Format("La tabla '{0}' no existe.", TableName))
             For Each p As PropertyInfo In Properties()
                 Dim c As String = Column(p.Name)
@@ -150,6 +149,21 @@ Imports LORVAVEX.EVRERA.DataAccess
                 SqlHelper.ExecuteNonQuery(String.Format("ALTER TABLE [{0}] ADD [{1}] {2} NULL", TableName, c, SqlType(p.PropertyType)), ConnectionString)
             Next
         End Sub
+
+        ''' <summary>The columns of a table, none when the table does not exist.</summary>
+        Public Shared Function TableColumns(ByVal ConnectionString As String, ByVal TableName As String) As List(Of String)
+            Dim result As New List(Of String)
+            Dim dt As DataTable
+            Try
+                dt = SqlHelper.ExecuteDatatable(String.Format("SELECT TOP 0 * FROM [{0}]", TableName), ConnectionString)
+            Catch ex As SqlException
+                Return result
+            End Try
+            For Each c As DataColumn In dt.Columns
+                result.Add(c.ColumnName)
+            Next
+            Return result
+        End Function
 
         Private Shared Function SqlType(ByVal t As Type) As String
             Dim u As Type = If(Nullable.GetUnderlyingType(t), t)

@@ -11,6 +11,10 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 
         Friend Shared ReadOnly Map As New CLS_EntityTable(Of CLS_FileAttachInfo)("FileAttach")
 
+        Public Sub New()
+            If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing Then ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        End Sub
+
         Public Property ConnectionString As String
 
         Private Shared Function WithoutData(ByVal l As List(Of CLS_FileAttachInfo), ByVal IncludeFileData As Boolean) As List(Of CLS_FileAttachInfo)
@@ -85,6 +89,10 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
     Public Class CLS_FileFieldAttachmentDAO
 
         Friend Shared ReadOnly Map As New CLS_EntityTable(Of CLS_FileFieldAttachInfo)("FileFieldAttach")
+
+        Public Sub New()
+            If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing Then ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        End Sub
 
         Public Property ConnectionString As String
 

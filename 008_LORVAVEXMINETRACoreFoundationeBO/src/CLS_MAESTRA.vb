@@ -11,6 +11,10 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
     ''' </summary>
     Public Class CLS_MAESTRA
 
+        Public Sub New()
+            If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing Then ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+        End Sub
+
         Public Property ConnectionString As String
 
         Private Shared ReadOnly FixedHeaderColumns As String() = {
@@ -76,14 +80,8 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
             End Try
         End Function
 
-        ''' <summary>The columns of a table, none when it does not exist.</summary>
         Private Function Columns(ByVal TableName As String) As List(Of String)
-            Dim result As New List(Of String)
-            Dim dt As DataTable = SqlHelper.ExecuteDatatable("SELECT COLUMN_NAME FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @t", ConnectionString, New SqlParameter("@t", TableName))
-            For Each r As DataRow In dt.Rows
-                result.Add(CStr(r(0)))
-            Next
-            Return result
+            Return CLS_EntityTable(Of CLS_BookInfo).TableColumns(ConnectionString, TableName)
         End Function
 
         ''' <summary>The column type that stores a field of the given template type and length.</summary>

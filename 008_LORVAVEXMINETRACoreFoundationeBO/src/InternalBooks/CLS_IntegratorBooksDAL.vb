@@ -77,8 +77,7 @@ Namespace InternalBooks
         ''' with the table when missing); returns the rows written.
         ''' </summary>
         Public Function SetProcessMonth(ByVal TableName As String, ByVal Month As Integer, ByVal Year As Integer) As Integer
-            Dim exists As Object = SqlHelper.ExecuteScalar("SELECT COUNT(*) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = @t", ConnectionString, New SqlParameter("@t", TableName))
-            If Convert.ToInt32(exists) = 0 Then
+            If CLS_EntityTable(Of CLS_MatriculaInfo).TableColumns(ConnectionString, TableName).Count = 0 Then
                 SqlHelper.ExecuteNonQuery(String.Format("CREATE TABLE [{0}] ([Id] INT IDENTITY(1,1) PRIMARY KEY, [MesProceso] INT NULL, [AnioProceso] INT NULL)", TableName), ConnectionString)
             End If
             Dim n As Integer = SqlHelper.ExecuteNonQuery(String.Format("UPDATE [{0}] SET MesProceso = @m, AnioProceso = @a", TableName), ConnectionString,

@@ -14,21 +14,21 @@ Namespace eBOOK.BusinessLayer
         ''' Makes the stored template match this one and returns its Id. A template not stored yet
         ''' is inserted with all its fields; a stored one gets the fields it lacks (matched by
         ''' section and name) and the new version when UpdateExisting is True. TemplateRunned tells
-        ''' whether anything was written. Every field must have a name, and no name may repeat in a
-        ''' section; a field that fails stops the verification before anything is written.
+        ''' whether anything was written. Every field must have a name that can be a column of the
+        ''' book's tables (at most 128 characters, no closing bracket); a field that fails stops the
+        ''' verification before anything is written.
         ''' </summary>
         Public Function VerifyTemplateStruct(ByVal ConnectionString As String, ByRef TemplateRunned As Boolean, Optional ByVal UpdateExisting As Boolean = False) As Integer
             TemplateRunned = False
             If String.IsNullOrWhiteSpace(Description) Then Throw New Exception("La plantilla no tiene descripción.")
 
-            Dim seen As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
             If Fields IsNot Nothing Then
                 For Each f As CLS_Template_Fields In Fields
                     If String.IsNullOrWhiteSpace(f.FieldName) Then
                         Throw New Exception(String.Format("El campo '{0}' de la plantilla '{1}' no tiene nombre.", f.Description, Description))
                     End If
-                    If Not seen.Add(f.SectionType & "|" & f.FieldName.Trim()) Then
-                        Throw New Exception(String.Format("El campo '{0}' está repetido en la plantilla '{1}'.", f.FieldName, Description))
+                    If f.FieldName.Trim().Length > 128 OrElse f.FieldName.Contains("]") Then
+                        Throw New Exception(String.Format("El nombre del campo '{0}' de la plantilla '{1}' no puede ser columna de una tabla.", f.FieldName, Description))
                     End If
                 Next
             End If
