@@ -1,6 +1,6 @@
 ' Stand-in for SQL Server: one client connection. Answers PRELOGIN, LOGIN7, SQL batches, RPC
-' sp_executesql, transaction-manager requests and attention, running the statements on the
-' session's SQLite database file.
+' sp_executesql and stored procedures by name, transaction-manager requests and attention, running
+' the statements on the session's SQLite database file.
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Text
@@ -303,7 +303,7 @@ Namespace SqlServerStandIn
             _tds.WriteMessage(4, _out.ToArray())
         End Sub
 
-        ''' <summary>RPC: sp_executesql (procedure id 10 or by name) with its parameters.</summary>
+        ''' <summary>RPC: sp_executesql (procedure id 10 or by name) or a stored procedure by name, with its parameters.</summary>
         Private Sub Rpc(ByVal p As Byte())
             Dim r As New BinaryReader(New MemoryStream(p))
             r.BaseStream.Position = r.ReadInt32()
@@ -322,7 +322,14 @@ Namespace SqlServerStandIn
             End While
             _out = New TokenWriter()
             _inProc = True
-            If Not procName.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) OrElse values.Count = 0 Then
+            Dim procBody As String = If(procName.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase), Nothing, ProcedureBody(procName))
+            If procBody IsNot Nothing Then
+                Dim vars As New Dictionary(Of String, Object)()
+                For Each v As KeyValuePair(Of String, Object) In values
+                    vars(v.Key.ToLowerInvariant()) = v.Value
+                Next
+                RunBatch(procBody, vars)
+            ElseIf Not procName.Equals("sp_executesql", StringComparison.OrdinalIgnoreCase) OrElse values.Count = 0 Then
                 WriteError(New SqlError(2812, String.Format("Could not find stored procedure '{0}'.", procName)))
             Else
                 Dim vars As New Dictionary(Of String, Object)()
@@ -367,7 +374,14 @@ Namespace SqlServerStandIn
             Dim doneToken As Byte = If(_inProc, CByte(&HFF), CByte(&HFD))
             Try
                 LoadFunctions()
-                For Each statement As List(Of Token) In SplitStatements(Tokenize(sql))
+                Dim tokens As List(Of Token) = Tokenize(sql)
+                Dim lead As List(Of Token) = Words(tokens).Take(2).ToList()
+                If lead.Count = 2 AndAlso lead(0).Is_("CREATE") AndAlso (lead(1).Is_("PROCEDURE") OrElse lead(1).Is_("PROC")) Then
+                    CreateProcedure(tokens)
+                    _out.Done(doneToken, TokenWriter.DONE_MORE, 0, 0)
+                    Return
+                End If
+                For Each statement As List(Of Token) In SplitStatements(tokens)
                     RunStatement(statement, doneToken)
                 Next
             Catch ex As Exception
@@ -606,6 +620,42 @@ Namespace SqlServerStandIn
                 End Using
             End Using
         End Sub
+
+        ''' <summary>
+        ''' CREATE PROCEDURE p @a TYPE, ... AS statements: the whole batch (as in SQL Server); the
+        ''' statements after AS are kept in the database and run, with the call's parameters, when
+        ''' the procedure is called by name.
+        ''' </summary>
+        Private Sub CreateProcedure(ByVal tokens As List(Of Token))
+            Dim w As List(Of Token) = StripSchema(Words(tokens))
+            Dim name As String = w(2).Bare
+            Dim asIndex As Integer = tokens.FindIndex(Function(t) t.Is_("AS"))
+            If asIndex < 0 Then Throw New SqlError(102, "Incorrect syntax near the procedure body: AS is missing.")
+            Dim body As String = String.Concat(tokens.Skip(asIndex + 1).Select(Function(t) t.Text)).Trim()
+            Exec("CREATE TABLE IF NOT EXISTS __procedures (name TEXT PRIMARY KEY, body TEXT)")
+            Using cmd As New SqliteCommand("INSERT OR REPLACE INTO __procedures (name, body) VALUES (@n, @b)", Connection())
+                cmd.Parameters.Add(New SqliteParameter("@n", name.ToUpperInvariant()))
+                cmd.Parameters.Add(New SqliteParameter("@b", body))
+                cmd.ExecuteNonQuery()
+            End Using
+        End Sub
+
+        ''' <summary>The statements of a stored procedure of the current database (dbo. or not), Nothing when there is none.</summary>
+        Private Function ProcedureBody(ByVal procName As String) As String
+            If FindDatabase(_database) Is Nothing Then Return Nothing
+            Dim name As String = procName.Trim("["c, "]"c)
+            If name.StartsWith("dbo.", StringComparison.OrdinalIgnoreCase) Then name = name.Substring(4)
+            Try
+                Exec("CREATE TABLE IF NOT EXISTS __procedures (name TEXT PRIMARY KEY, body TEXT)")
+                Using cmd As New SqliteCommand("SELECT body FROM __procedures WHERE name = @n", Connection())
+                    cmd.Parameters.Add(New SqliteParameter("@n", name.Trim("["c, "]"c).ToUpperInvariant()))
+                    Dim body As Object = cmd.ExecuteScalar()
+                    Return If(body Is Nothing OrElse IsDBNull(body), Nothing, CStr(body))
+                End Using
+            Finally
+                If _tranCount = 0 Then CloseConnection()
+            End Try
+        End Function
 
         ''' <summary>CREATE FUNCTION f (@p TYPE, ...) RETURNS TABLE AS RETURN (SELECT ...), kept in the database.</summary>
         Private Sub CreateFunction(ByVal w As List(Of Token))
