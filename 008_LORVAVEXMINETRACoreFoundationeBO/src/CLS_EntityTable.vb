@@ -71,6 +71,20 @@ Imports LORVAVEX.EVRERA.DataAccess
             Return If(id Is Nothing OrElse IsDBNull(id), 0, Convert.ToInt32(id))
         End Function
 
+        ''' <summary>Inserts Entity with the key it carries (for a key that is not identity); returns the key.</summary>
+        Public Function InsertWithKey(ByVal ConnectionString As String, ByVal Entity As T) As Integer
+            Dim cols As New List(Of String), pars As New List(Of SqlParameter)
+            Dim key As Object = Nothing
+            For Each p As PropertyInfo In Properties()
+                If String.Compare(p.Name, KeyProperty, True) = 0 Then key = p.GetValue(Entity, Nothing)
+                cols.Add("[" & Column(p.Name) & "]")
+                pars.Add(New SqlParameter("@p" & pars.Count, ToDb(p.GetValue(Entity, Nothing))))
+            Next
+            SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO [{0}] ({1}) VALUES ({2})", TableName, String.Join(", ", cols), String.Join(", ", pars.ConvertAll(Function(x) x.ParameterName))),
+                                      ConnectionString, pars.ToArray())
+            Return Convert.ToInt32(key)
+        End Function
+
         ''' <summary>Writes every column of Entity to the row with its key; returns the rows touched.</summary>
         Public Function Update(ByVal ConnectionString As String, ByVal Entity As T) As Integer
             Dim sets As New List(Of String), pars As New List(Of SqlParameter)

@@ -221,8 +221,9 @@ CREATE TABLE [iProcess] (
 )
 GO
 
+-- A deleted policy configuration keeps its key negated, so the key is not identity.
 CREATE TABLE [Polizas] (
-    [Num_doc] INT IDENTITY(1,1) PRIMARY KEY,
+    [Num_doc] INT NOT NULL PRIMARY KEY,
     [Code] NVARCHAR(500) NULL,
     [Nombre] NVARCHAR(500) NULL,
     [Estatus] INT NULL,

@@ -232,6 +232,16 @@ Namespace InternalBooks
             MyBase.New("Polizas")
         End Sub
 
+        ''' <summary>
+        ''' Stores a new configuration under the next key. The key is not identity, as a deleted
+        ''' configuration keeps its key negated: the next key follows the highest ever given.
+        ''' </summary>
+        Public Overloads Function Insert(ByVal Policy As CLS_PolicyConfigInfo) As Integer
+            Dim last As Object = SqlHelper.ExecuteScalar(String.Format("SELECT MAX(ABS({0})) FROM Polizas", Col("Id")), ConnectionString)
+            Policy.Id = If(last Is Nothing OrElse IsDBNull(last), 0, Convert.ToInt32(last)) + 1
+            Return Map.InsertWithKey(ConnectionString, Policy)
+        End Function
+
         ''' <summary>The configurations not deleted (a deleted one keeps its Id negated).</summary>
         Public Function GetAllConfigurations() As List(Of CLS_PolicyConfigInfo)
             Return Map.SelectWhere(ConnectionString, Col("Id") & " > 0")
