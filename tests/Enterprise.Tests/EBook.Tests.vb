@@ -223,18 +223,26 @@ End Class
 
 <Collection("GLOBAL.CONFIG")>
 Public Class EBookAttachmentsTests
-    Implements IClassFixture(Of EBookFixture)
+    Implements IClassFixture(Of EBookFixture), IDisposable
 
     Private ReadOnly Db As EBookFixture
+    Private ReadOnly Folders As New List(Of String)
 
     Public Sub New(ByVal Fixture As EBookFixture)
         Db = Fixture
         Db.Use()
     End Sub
 
-    Private Shared Function TempFile(ByVal Name As String, ByVal Size As Integer) As String
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each folder In Folders
+            Directory.Delete(folder, True)
+        Next
+    End Sub
+
+    Private Function TempFile(ByVal Name As String, ByVal Size As Integer) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "ebook-tests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
+        Folders.Add(folder)
         Dim file As String = Path.Combine(folder, Name)
         Dim data(Size - 1) As Byte
         For i As Integer = 0 To data.Length - 1
