@@ -556,3 +556,31 @@ Public Class CoreFoundationWaitFormTests
         End Using
     End Sub
 End Class
+
+''' <summary>A project whose System database holds the eBook tables (008's script), for its project variables.</summary>
+Public Class CoreFoundationEBookFixture
+    Public ReadOnly EBook As String = TestDatabase.Create("008_LORVAVEXMINETRACoreFoundationeBO/src/Database/eBook.sql", "EBook")
+End Class
+
+<Collection("GLOBAL.CONFIG")>
+Public Class CoreFoundationEnvironmentTests
+    Implements IClassFixture(Of CoreFoundationFixture), IClassFixture(Of CoreFoundationEBookFixture)
+
+    Public Sub New(ByVal Fixture As CoreFoundationFixture, ByVal EBook As CoreFoundationEBookFixture)
+        Fixture.Open()
+        [GLOBAL].CONFIG.DbSystem = TestDatabase.DatabaseOf(EBook.EBook)
+    End Sub
+
+    <Fact>
+    Public Sub EnvironmentVariablesGiveTheSessionUserAndTheProjectCodeFromTheProjectVariables()
+        Dim Variables As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProjectVariableBAL()
+        ' The program, section and variable names of the project code are hidden strings (mb markers).
+        Variables.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProjectVariableInfo() With {
+            .ProgramName = "#-2026282253", .SectionName = "#-2026282253", .VariableName = "#-2026282267", .VariableType = "N", .NumeroValue = 31})
+
+        Dim Environment As New Common.BusinessLayer.CLS_EnvironmentVariablesBAL()
+        Assert.Equal(31.0, CDbl(Environment.GetEnvironmentVariableValue(Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MINETRA_ProjectCode)))
+        Assert.Null(Environment.GetEnvironmentVariableValue(Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MINETRA_ProjectName))
+        Assert.Equal("ana", Environment.GetEnvironmentVariableValue(Common.EntityObjects.CLS_EnvironmentVariables.eVariable.Usuario))
+    End Sub
+End Class
