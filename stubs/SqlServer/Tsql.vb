@@ -218,7 +218,7 @@ Namespace SqlServerStandIn
 
         ''' <summary>
         ''' Rewrites one statement for SQLite: INSERT without INTO, TOP n, GETDATE(), ISNULL, LEN,
-        ''' SCOPE_IDENTITY()/@@IDENTITY, schema prefixes (dbo., master..), N'..', [alias]=expr
+        ''' SCOPE_IDENTITY()/@@IDENTITY, @@SERVERNAME, schema prefixes (dbo., master..), N'..', [alias]=expr
         ''' select items, table variables and inline table-valued functions.
         ''' Variables become SQLite parameters with lower-case names.
         ''' </summary>
@@ -360,6 +360,9 @@ Namespace SqlServerStandIn
                 If tok.Kind = TokenKind.Var Then
                     If tok.Text.Equals("@@IDENTITY", StringComparison.OrdinalIgnoreCase) Then
                         addSpace(New Token(TokenKind.Word, "last_insert_rowid()"))
+                    ElseIf tok.Text.Equals("@@SERVERNAME", StringComparison.OrdinalIgnoreCase) Then
+                        ' The stand-in runs on this machine, so the server's name is the machine's.
+                        addSpace(New Token(TokenKind.Word, "'" & Environment.MachineName.Replace("'", "''") & "'"))
                     ElseIf tableVariables IsNot Nothing AndAlso tableVariables.ContainsKey(tok.Text.ToLowerInvariant()) Then
                         addSpace(New Token(TokenKind.Word, tableVariables(tok.Text.ToLowerInvariant())))
                     Else
