@@ -27,7 +27,9 @@ Namespace WebServicesStandIn
                     Case "SaveDbMinetraConnection"
                         Return Soap.Result(op, Save("Connections", Soap.Param(op, "License"), Soap.ParamElement(op, "ConnectionInfo"), Nothing))
                     Case "GetDbMinetraConnection"
-                        Return Found(op, Find("Connections", Soap.Param(op, "License")))
+                        Dim serial As String = Soap.Param(op, "_strLicenseSerial")
+                        If serial Is Nothing Then Return Found(op, Find("Connections", Soap.Param(op, "License")))
+                        Return ConfigCorp(op, Find("Connections", serial))
                     Case "SaveRootUser"
                         Return Soap.Result(op, Save("RootUsers", Soap.Param(op, "License"), Soap.ParamElement(op, "SuperUserInfo"), "Id"))
                     Case "GetRootUser"
@@ -140,6 +142,20 @@ Namespace WebServicesStandIn
         Private Shared Function Found(ByVal op As XElement, ByVal row As XElement) As IEnumerable(Of XElement)
             If row Is Nothing Then Return New XElement() {}
             Return Soap.ResultOf(op, row.Elements())
+        End Function
+
+        ''' <summary>
+        ''' The corporate service's form of the stored connection: a DataSet whose ConfigCorp table
+        ''' holds the server, login and database of DbMinetra; no element when none is stored.
+        ''' </summary>
+        Private Shared Function ConfigCorp(ByVal op As XElement, ByVal row As XElement) As IEnumerable(Of XElement)
+            If row Is Nothing Then Return New XElement() {}
+            Dim ns As XNamespace = op.Name.Namespace
+            Return Soap.ResultOf(op, {New XElement(ns + "ConfigCorp",
+                                                   New XElement(ns + "DbMinetraServer", Field(row, "Server")),
+                                                   New XElement(ns + "DbMinetraUser", Field(row, "UserName")),
+                                                   New XElement(ns + "DbMinetraPassword", Field(row, "Password")),
+                                                   New XElement(ns + "DbRalriRaBase", Field(row, "Database")))})
         End Function
 
         ''' <summary>Every record whose key starts with the prefix, as an array of typeName items.</summary>

@@ -22,7 +22,9 @@ Namespace WebServicesStandIn
             services("/MinetraLicenseService/Service.asmx") = refusing
             services("/LicenseService/Service.asmx") = refusing
             services("/LicenseService2012/Service.asmx") = refusing
-            services("/DbMinetraWS/Service.asmx") = New DbMinetraStore(Path.Combine(dataFolder, "DbMinetraWS"))
+            Dim dbMinetra As New DbMinetraStore(Path.Combine(dataFolder, "DbMinetraWS"))
+            services("/DbMinetraWS/Service.asmx") = dbMinetra
+            services("/CoreFoundation_DbMinetraWS_Comm/CoreFoundation_DbMinetraWS_Server.asmx") = dbMinetra
             Dim products As New ProductsCatalog(Path.Combine(dataFolder, "ProductsService"), baseUrl & "ProductsService/packages/")
             services("/ProductsService/Service.asmx") = products
             services("/WS_EscribeXML/Service1.asmx") = New ReportXmlService(Path.Combine(dataFolder, "Reports"))

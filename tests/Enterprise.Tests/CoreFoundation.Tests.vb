@@ -540,6 +540,32 @@ Public Class CoreFoundationProjectTests
             [GLOBAL].CONFIG_CORP = Nothing
         End Try
     End Sub
+    <Fact>
+    Public Sub CorporateConnectionIsFetchedFromDbMinetraWSAndKeptInTheConfigCorpFile()
+        Dim Serial As String = "CORP-" & Guid.NewGuid().ToString("N")
+        Using Service As New DbMinetraWS.Service()
+            Service.SaveDbMinetraConnection(Serial, 1, New DbMinetraWS.CLS_SQLConnectionInfo With {.Server = TestDatabase.Server, .UserName = "sa", .Password = "test", .Database = TestDatabase.DatabaseOf(Db.DbMinetra)})
+        End Using
+        Dim Previous As String = [GLOBAL].CONFIG.LicenseSerial
+        Dim File As New CLS_ConfigCorp(String.Empty)
+        Try
+            [GLOBAL].CONFIG.LicenseSerial = Serial
+            [GLOBAL].CONFIG_CORP = Nothing
+            Assert.True(Corp.BusinessLayer.CLS_MinetraCorpWebService_BAL.HasConnectionDbMinetra())
+            File.Read()
+            Assert.Equal(TestDatabase.DatabaseOf(Db.DbMinetra), File.DbRalriRaBase)
+            Assert.Equal(TestDatabase.Server, File.DbMinetraServer)
+
+            IO.File.Delete(File.FilePath)
+            [GLOBAL].CONFIG_CORP = Nothing
+            [GLOBAL].CONFIG.LicenseSerial = "CORP-UNKNOWN"
+            Assert.False(Corp.BusinessLayer.CLS_MinetraCorpWebService_BAL.HasConnectionDbMinetra())
+        Finally
+            [GLOBAL].CONFIG.LicenseSerial = Previous
+            IO.File.Delete(File.FilePath)
+            [GLOBAL].CONFIG_CORP = Nothing
+        End Try
+    End Sub
 End Class
 
 Public Class CoreFoundationWaitFormTests
