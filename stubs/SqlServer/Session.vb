@@ -217,6 +217,59 @@ Namespace SqlServerStandIn
             If File.Exists(DatabaseFile(found) & "-journal") Then File.Delete(DatabaseFile(found) & "-journal")
         End Sub
 
+        ''' <summary>A name or path token: a bare or bracketed word, a string literal, or a variable of the batch.</summary>
+        Private Function NameOrValue(ByVal tok As Token) As String
+            Select Case tok.Kind
+                Case TokenKind.Var
+                    Dim value As Object = Nothing
+                    If Not _vars.TryGetValue(tok.Text.ToLowerInvariant(), value) Then Throw New SqlError(137, String.Format("Must declare the scalar variable ""{0}"".", tok.Text))
+                    Return Convert.ToString(value)
+                Case TokenKind.Str
+                    Return tok.Text.Substring(1, tok.Text.Length - 2).Replace("''", "'")
+                Case Else
+                    Return tok.Bare
+            End Select
+        End Function
+
+        ''' <summary>The database and the file of BACKUP DATABASE db TO DISK = path / RESTORE DATABASE db FROM DISK = path [WITH ...].</summary>
+        Private Function DiskOf(ByVal w As List(Of Token), ByVal direction As String) As KeyValuePair(Of String, String)
+            If w.Count < 7 OrElse Not w(3).Is_(direction) OrElse Not w(4).Is_("DISK") OrElse Not w(5).IsSym("=") Then
+                Throw New SqlError(102, String.Format("Incorrect syntax near '{0}'.", If(w.Count > 3, w(3).Text, w(w.Count - 1).Text)))
+            End If
+            Return New KeyValuePair(Of String, String)(NameOrValue(w(2)), NameOrValue(w(6)))
+        End Function
+
+        ''' <summary>BACKUP DATABASE db TO DISK = path: copies the database's file to the path.</summary>
+        Private Sub BackupDatabase(ByVal w As List(Of Token))
+            Dim target As KeyValuePair(Of String, String) = DiskOf(w, "TO")
+            Dim found As String = FindDatabase(target.Key)
+            If found Is Nothing Then Throw New SqlError(911, String.Format("Database '{0}' does not exist. Make sure that the name is entered correctly.", target.Key))
+            Try
+                Dim folder As String = Path.GetDirectoryName(Path.GetFullPath(target.Value))
+                If Not Directory.Exists(folder) Then Throw New DirectoryNotFoundException(folder)
+                File.Copy(DatabaseFile(found), target.Value, True)
+            Catch ex As Exception When TypeOf ex IsNot SqlError
+                Throw New SqlError(3201, String.Format("Cannot open backup device '{0}'. Operating system error: {1}", target.Value, ex.Message))
+            End Try
+        End Sub
+
+        ''' <summary>RESTORE DATABASE db FROM DISK = path [WITH REPLACE]: copies the backup file back as the database.</summary>
+        Private Sub RestoreDatabase(ByVal w As List(Of Token))
+            Dim source As KeyValuePair(Of String, String) = DiskOf(w, "FROM")
+            If Not File.Exists(source.Value) Then
+                Throw New SqlError(3201, String.Format("Cannot open backup device '{0}'. Operating system error 2(The system cannot find the file specified.).", source.Value))
+            End If
+            Dim found As String = FindDatabase(source.Key)
+            Dim replace As Boolean = w.Skip(7).Any(Function(t) t.Is_("REPLACE"))
+            If found IsNot Nothing AndAlso Not replace Then
+                Throw New SqlError(3159, String.Format("The tail of the log for the database ""{0}"" has not been backed up. Use WITH REPLACE to overwrite it.", found))
+            End If
+            If found IsNot Nothing AndAlso found.Equals(_database, StringComparison.OrdinalIgnoreCase) Then
+                Throw New SqlError(3102, String.Format("RESTORE cannot process database '{0}' because it is in use by this session.", found))
+            End If
+            File.Copy(source.Value, DatabaseFile(If(found, source.Key)), True)
+        End Sub
+
         Private Sub LoadFunctions()
             _functions = New Dictionary(Of String, TableFunction)(StringComparer.OrdinalIgnoreCase)
             If FindDatabase(_database) Is Nothing Then Return
@@ -426,6 +479,10 @@ Namespace SqlServerStandIn
                         CreateDatabase(w(2).Bare)
                     ElseIf first = "DROP" AndAlso second = "DATABASE" Then
                         DropDatabase(w(2).Bare)
+                    ElseIf first = "BACKUP" AndAlso second = "DATABASE" Then
+                        BackupDatabase(w)
+                    ElseIf first = "RESTORE" AndAlso second = "DATABASE" Then
+                        RestoreDatabase(w)
                     ElseIf first = "CREATE" AndAlso second = "FUNCTION" Then
                         CreateFunction(w)
                     ElseIf first = "SELECT" AndAlso w.Count > 2 AndAlso w(1).Kind = TokenKind.Var AndAlso w(2).IsSym("=") Then

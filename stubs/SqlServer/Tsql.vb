@@ -163,7 +163,8 @@ Namespace SqlServerStandIn
                         If firstWord = "CREATE" AndAlso Not sawMainSelect Then starts = False
                     ElseIf w = "WITH" Then
                         Dim nxt As Token = NextWord(tokens, idx + 1)
-                        starts = nxt IsNot Nothing AndAlso Not nxt.IsSym("(")
+                        ' BACKUP / RESTORE DATABASE ... WITH options belong to their statement.
+                        starts = nxt IsNot Nothing AndAlso Not nxt.IsSym("(") AndAlso firstWord <> "BACKUP" AndAlso firstWord <> "RESTORE"
                     ElseIf w = "SET" Then
                         starts = firstWord <> "UPDATE"
                     ElseIf w = "IF" Then
@@ -306,8 +307,10 @@ Namespace SqlServerStandIn
                 End If
                 If tok.Kind = TokenKind.Word AndAlso nxt IsNot Nothing AndAlso nxt.IsSym("(") Then
                     Dim name As String = tok.Text.ToUpperInvariant()
-                    If (name = "GETDATE" OrElse name = "SCOPE_IDENTITY" OrElse name = "GETUTCDATE") AndAlso nxt2 IsNot Nothing AndAlso nxt2.IsSym(")") Then
+                    If (name = "GETDATE" OrElse name = "SCOPE_IDENTITY" OrElse name = "GETUTCDATE" OrElse name = "HAS_BACKUP_DATABASE_PERMISSION") AndAlso nxt2 IsNot Nothing AndAlso nxt2.IsSym(")") Then
                         Select Case name
+                            ' Every login of the stand-in may back up (BACKUP DATABASE copies the file).
+                            Case "HAS_BACKUP_DATABASE_PERMISSION" : addSpace(New Token(TokenKind.Word, "1"))
                             Case "GETDATE" : addSpace(New Token(TokenKind.Word, "(strftime('%Y-%m-%d %H:%M:%f','now','localtime'))"))
                             Case "GETUTCDATE" : addSpace(New Token(TokenKind.Word, "(strftime('%Y-%m-%d %H:%M:%f','now'))"))
                             Case Else : addSpace(New Token(TokenKind.Word, "last_insert_rowid()"))

@@ -255,6 +255,12 @@ CREATE TABLE [iMatriculaConfig] (
 )
 GO
 
+CREATE TABLE [iAppExtAssemblyConfig] (
+    [AssemblyName] NVARCHAR(200) NOT NULL PRIMARY KEY,
+    [InstallDate] DATETIME NULL
+)
+GO
+
 CREATE TABLE [TiposAct_Sistema] (
     [NUM_DOC] INT IDENTITY(1,1) PRIMARY KEY,
     [DescrTipo] NVARCHAR(500) NULL

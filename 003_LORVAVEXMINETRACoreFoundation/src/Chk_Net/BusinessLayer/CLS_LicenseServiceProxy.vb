@@ -191,6 +191,42 @@ Namespace Chk_Net.BusinessLayer
             Return list
         End Function
 
+        ''' <summary>
+        ''' Registers a new project under its licence; the id the service gave it, 0 when it refused.
+        ''' </summary>
+        Public Function CreateProject(ByVal ProjectInfo As CLS_ProjectInfo) As Integer
+            Dim service As Object = Me.CreateService()
+            Using CType(service, IDisposable)
+                Dim item As Object = Activator.CreateInstance(service.GetType().GetMethod("CreateProject").GetParameters()(0).ParameterType)
+                item.Id = ProjectInfo.Id
+                item.ClientId = ProjectInfo.ClientId
+                item.PasswordServer = ProjectInfo.PasswordServer
+                item.EstuderServer = ProjectInfo.EstuderServer
+                item.EbookServer = ProjectInfo.EbookServer
+                item.PasswordDatabase = ProjectInfo.PasswordDatabase
+                item.EstuderDatabsase = ProjectInfo.EstuderDatabase
+                item.EbookDatabase = ProjectInfo.EbookDatabase
+                item.PasswordUser = ProjectInfo.PasswordUser
+                item.EstuderUser = ProjectInfo.EstuderUser
+                item.EbookUser = ProjectInfo.EbookUser
+                item.PasswordPassword = ProjectInfo.PasswordPassword
+                item.EstuderPassword = ProjectInfo.EstuderPassword
+                item.EbookPassword = ProjectInfo.EbookPassword
+                item.ConfigurationName = ProjectInfo.ConfigurationName
+                item.CreationDate = ProjectInfo.CreationDate
+                item.LicenseId = ProjectInfo.IdSerial
+                item.Comment = ProjectInfo.Comment
+                item.ProjectCode = ProjectInfo.ProjectKey
+                item.LibraryCategory = ProjectInfo.LibraryCategory
+                item.LibraryPrice = ProjectInfo.LibraryPrice
+                item.LibraryName = ProjectInfo.LibraryName
+                item.ProductVersion = ProjectInfo.Exe_Version
+                item.LicenseObjectId = ProjectInfo.LicenseObjectId
+                item.SerialKey = ProjectInfo.LicenseSerial
+                Return service.CreateProject(item)
+            End Using
+        End Function
+
         Public Function GetProject(ByVal ProjectId As Integer) As CLS_ProjectInfo
             Dim service As Object = Me.CreateService()
             Using CType(service, IDisposable)
@@ -224,6 +260,14 @@ Namespace Chk_Net.BusinessLayer
             Dim service As Object = Me.CreateService()
             Using CType(service, IDisposable)
                 Return service.RegisterSatellite(ProjectId, ProgramCode)
+            End Using
+        End Function
+
+        ''' <summary>Removes an add-on from the project's record in the service; True when it took it.</summary>
+        Public Function UnregisterSatellite(ByVal ProjectId As Decimal, ByVal ProgramCode As String) As Boolean
+            Dim service As Object = Me.CreateService()
+            Using CType(service, IDisposable)
+                Return service.UnregisterSatellite(ProjectId, ProgramCode)
             End Using
         End Function
 
