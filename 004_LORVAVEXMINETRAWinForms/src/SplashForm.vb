@@ -49,4 +49,9 @@ Public NotInheritable Class SplashForm
         _contentTable = value
     End Sub
 
+    ''' <summary>Shows the program's name in the title before the splash appears.</summary>
+    Private Sub SplashForm_Load(ByVal sender As Object, ByVal e As EventArgs)
+        GetTitleLabel().Text = My.TextResources.ApplicationName
+    End Sub
+
 End Class

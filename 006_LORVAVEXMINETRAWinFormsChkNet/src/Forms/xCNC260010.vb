@@ -7,7 +7,7 @@ Namespace Forms
 ''' and database names.
 ''' </summary>
 Public Class xCNC260010
-    Inherits LORVAVEX.MINETRA.WinForms.Common.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Public Sub New()
         InitializeComponent()

@@ -20,7 +20,7 @@ Namespace Common.Classes
         ''' <param name="GridControl"></param>
         ''' <param name="FileName"></param>
         ''' <remarks></remarks>
-        Public Shared Sub ExportDx2ExcelFile(ByVal GridControl As DevExpress.XtraGrid.GridControl, _
+        Public Overloads Shared Sub ExportDx2ExcelFile(ByVal GridControl As DevExpress.XtraGrid.GridControl, _
                                                ByVal FileName As String)
 
             ' GridControl.DataSource must be set, because its type is read before anything is

@@ -25,17 +25,17 @@ Namespace eBook.Controls
     Public Property Definitive As Boolean Implements iField.Definitive
     Public Property Description As String Implements iField.Description
     ''' <summary>
-    ''' Like the other Shadows members, this is not part of iField and is reached only through a
-    ''' CLS_DetailGridColumn reference; the grid still reads the base DisplayFormat.
+    ''' Like the other Shadows members, this is reached through iField or a CLS_DetailGridColumn
+    ''' reference; the grid still reads the base DisplayFormat.
     ''' </summary>
-    Public Shadows Property DisplayFormat As String
+    Public Shadows Property DisplayFormat As String Implements iField.DisplayFormat
     Public Property Documentation As String Implements iField.Documentation
     Public Property EnvironmentVariable As CLS_EnvironmentVariables.eVariable Implements iField.EnvironmentVariable
     ''' <summary>
     ''' Shadows hides GridColumn.FieldName rather than overriding it, so a caller holding this
     ''' object as a GridColumn reads and writes the grid's own FieldName, not this value.
     ''' </summary>
-    Public Shadows Property FieldName As String
+    Public Shadows Property FieldName As String Implements iField.FieldName
     Public Property FieldType As String Implements iField.FieldType
     Public Property FilterField As String Implements iField.FilterField
     Public Property Formula As String Implements iField.Formula
@@ -64,7 +64,7 @@ Namespace eBook.Controls
     ''' Brackets are needed because ReadOnly is a Visual Basic keyword; setting this does not change
     ''' the base column's ReadOnly as the grid sees it.
     ''' </summary>
-    Public Shadows Property [ReadOnly] As Boolean
+    Public Shadows Property [ReadOnly] As Boolean Implements iField.ReadOnly
     Public Property SectionType As Char Implements iField.SectionType
     Public Property SpecialFunction As String Implements iField.SpecialFunction
     Public Property SpecialValidation As String Implements iField.SpecialValidation
@@ -75,12 +75,14 @@ Namespace eBook.Controls
     ''' <summary>
     ''' This hides the base View; through a GridColumn reference the base View is returned instead.
     ''' </summary>
-    Public Shadows Property View As Integer
+    Public Shadows Property View As Integer Implements iField.View
     Public Property WebService As String Implements iField.WebService
     ''' <summary>
     ''' Kept apart from the base Width, so setting it does not resize the displayed column.
     ''' </summary>
-    Public Shadows Property Width As Integer
+    Public Shadows Property Width As Integer Implements iField.Width
+    Public Property FunctionInParameters As String Implements iField.FunctionInParameters
+    Public Property FunctionOutParameters As String Implements iField.FunctionOutParameters
 
   End Class
 

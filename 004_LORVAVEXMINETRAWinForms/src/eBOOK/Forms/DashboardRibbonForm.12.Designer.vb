@@ -1,6 +1,6 @@
 Namespace eBOOK.Forms
 Partial Class DashboardRibbonForm
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents TextBoxEditingGroup As DevExpress.DashboardWin.Bars.TextBoxEditingRibbonPageGroup
     Friend WithEvents TreemapToolsCategory As DevExpress.DashboardWin.Bars.TreemapToolsRibbonPageCategory

@@ -1,6 +1,6 @@
 Namespace eBOOK.Forms
 Partial Class DashboardRibbonForm
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.Forms.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
 
     Friend WithEvents ScatterChartToolsCategory As DevExpress.DashboardWin.Bars.ScatterChartToolsRibbonPageCategory

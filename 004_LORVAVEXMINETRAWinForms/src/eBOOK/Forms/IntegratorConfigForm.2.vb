@@ -5,7 +5,7 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.EntityObjects.InternalBooks
 
 Namespace eBOOK.Forms
 Partial Public Class IntegratorConfigForm
-    Inherits LORVAVEX.MINETRA.WinForms.eBOOK.eBookGeneralRibbonForm
+    Inherits LORVAVEX.MINETRA.WinForms.eBookGeneralRibbonForm
 
     Friend WithEvents btnEditPage As SimpleButton
 
