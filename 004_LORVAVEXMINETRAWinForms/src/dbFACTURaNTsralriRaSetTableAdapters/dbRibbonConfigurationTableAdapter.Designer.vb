@@ -162,7 +162,7 @@ Namespace dbFACTURaNTsralriRaSetTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "15.0.0.0")>  _
         Private Sub InitConnection()
             Me._connection = New Global.System.Data.SqlClient.SqlConnection()
-            Me._connection.ConnectionString = Global.LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
+            Me._connection.ConnectionString = Global.LORVAVEX.EVRERA.GLOBAL.CONFIG.EstuderConnectionString
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
