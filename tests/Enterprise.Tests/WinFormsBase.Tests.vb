@@ -184,3 +184,97 @@ Public Class WinFormsBaseTests
         End Try
     End Sub
 End Class
+
+''' <summary>
+''' Layouts saved for the signed-in user and restored through the layout book (eControlLayout) of
+''' an eBook database; the ribbon configuration read and written through its table adapter on an
+''' Estuder database.
+''' </summary>
+<Collection("GLOBAL.CONFIG")>
+Public Class WinFormsLayoutTests
+    Implements IClassFixture(Of EBookFixture)
+
+    Private ReadOnly Db As EBookFixture
+
+    Public Sub New(ByVal Fixture As EBookFixture)
+        Db = Fixture
+        Db.Use()
+    End Sub
+
+    Private Shared Function NewGrid(ByVal Host As Form) As DevExpress.XtraGrid.Views.Grid.GridView
+        Dim table As New DataTable("Clientes")
+        table.Columns.Add("Codigo", GetType(Integer))
+        table.Columns.Add("Nombre", GetType(String))
+        table.Rows.Add(1, "Uno")
+        Dim grid As New DevExpress.XtraGrid.GridControl() With {.Dock = DockStyle.Fill}
+        Dim view As New DevExpress.XtraGrid.Views.Grid.GridView()
+        grid.MainView = view
+        grid.DataSource = table
+        Host.Controls.Add(grid)
+        Host.Show()
+        Application.DoEvents()
+        Return view
+    End Function
+
+    <Fact>
+    Public Sub GridLayoutIsSavedForTheUserAndRestored()
+        Using first As New Form()
+            Dim view = NewGrid(first)
+            view.Columns("Nombre").Width = 240
+            view.Columns("Nombre").VisibleIndex = 0
+            view.Columns("Codigo").VisibleIndex = 1
+            CLS_ControlsLayouts.SaveLayout("xTEST01", "GridClientes", String.Empty, CObj(view))
+        End Using
+        Assert.Contains("240", CLS_ControlsLayouts.GetLayoutXml("xTEST01", "GridClientes", String.Empty))
+        LORVAVEX.MINETRA.CoreFoundation.eBOOK.ModFunciones.DesignMode = True
+        Try
+            Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml("xTEST01", "GridClientes", String.Empty))
+        Finally
+            LORVAVEX.MINETRA.CoreFoundation.eBOOK.ModFunciones.DesignMode = False
+        End Try
+        Using second As New Form()
+            Dim view = NewGrid(second)
+            Assert.NotEqual(240, view.Columns("Nombre").Width)
+            Assert.Equal({"Codigo", "Nombre"}, view.VisibleColumns.Select(Function(c) c.FieldName).ToArray())
+            CLS_ControlsLayouts.RestoreLayout("xTEST01", "GridClientes", String.Empty, CObj(view))
+            Assert.Equal(240, view.Columns("Nombre").Width)
+            Assert.Equal({"Nombre", "Codigo"}, view.VisibleColumns.Select(Function(c) c.FieldName).ToArray())
+        End Using
+    End Sub
+End Class
+
+<Collection("GLOBAL.CONFIG")>
+Public Class RibbonConfigurationAdapterTests
+
+    <Fact>
+    Public Sub RibbonConfigurationRowsAreReadAndWrittenThroughTheAdapter()
+        Dim estuder = TestDatabase.Create("003_LORVAVEXMINETRACoreFoundation/src/Database/System.sql", "Estuder")
+        TestDatabase.UseConfig(Nothing, Nothing, TestDatabase.DatabaseOf(estuder))
+        Using adapter As New dbFACTURaNTsralriRaSetTableAdapters.dbRibbonConfigurationTableAdapter()
+            Assert.Equal(1, adapter.Insert(0, "Inicio", Nothing, 1, 1))
+            Dim table = adapter.GetData()
+            Dim page = table.Rows.Cast(Of DataRow)().Single()
+            Assert.Equal(1, adapter.Insert(CInt(page("Id")), "Guardar", 42L, 1, 2))
+
+            Dim set1 As New dbFACTURaNTsralriRaSet()
+            Assert.Equal(2, adapter.Fill(set1.dbRibbonConfiguration))
+            Dim button = set1.dbRibbonConfiguration.Select("ItemType = 2").Single()
+            Assert.Equal(42L, CLng(button("MenuOptionId")))
+            button("Description") = "Guardar documento"
+            button("Order") = 3
+            Dim row As DataRow = set1.dbRibbonConfiguration.NewRow()
+            row("ParentId") = page("Id")
+            row("Description") = "Borrar"
+            row("ItemType") = 2
+            set1.dbRibbonConfiguration.Rows.Add(row)
+            Assert.Equal(2, adapter.Update(set1))
+
+            table = adapter.GetData()
+            Assert.Equal({"Inicio", "Guardar documento", "Borrar"}, table.Rows.Cast(Of DataRow)().OrderBy(Function(r) CInt(r("Id"))).Select(Function(r) CStr(r("Description"))).ToArray())
+            Assert.Equal(3, CInt(table.Select("Description = 'Guardar documento'").Single()("Order")))
+            Dim borrar = table.Select("Description = 'Borrar'").Single()
+            Assert.Equal(1, adapter.Delete(CInt(borrar("Id")), CInt(borrar("ParentId")), "Borrar", Nothing, Nothing, 2))
+            Assert.Equal(2, adapter.GetData().Rows.Count)
+        End Using
+    End Sub
+End Class

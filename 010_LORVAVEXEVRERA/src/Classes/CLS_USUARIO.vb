@@ -13,6 +13,11 @@ Namespace Classes
         Public Property PuestoId As Integer
         Public Property Password As String
         Public Property Iniciales As String
+        Public Property Nivel As Integer
+        Public Property PositionCode As String = String.Empty
+        Public Property GroupCode As String = String.Empty
+        Public Property Codigo As String
+        Public Property IdJefe As Integer
 
         ''' <summary>
         ''' Reads the user with this login from the open project's Passwords database; Nothing when

@@ -141,6 +141,16 @@ Namespace Chk_Net.BusinessLayer
             Return String.Empty
         End Function
 
+        ''' <summary>
+        ''' Tells the service the product version the project runs; True when it took it.
+        ''' </summary>
+        Public Function UpdateProjectVersion(ByVal ProjectId As Integer, ByVal ProductVersion As String) As Boolean
+            Dim service As Object = Me.CreateService()
+            Using CType(service, IDisposable)
+                Return service.UpdateProjectVersion(ProjectId, ProductVersion)
+            End Using
+        End Function
+
         Public Function GetSatelliteSerialKey(ByVal ProgramCode As String, ByVal SerialKey As String) As CLS_SatelliteSerialKeyInfo
             Dim service As Object = Me.CreateService()
             Using CType(service, IDisposable)
