@@ -540,6 +540,32 @@ Public Class CoreFoundationProjectTests
             [GLOBAL].CONFIG_CORP = Nothing
         End Try
     End Sub
+    <Fact>
+    Public Sub CorporateConnectionIsFetchedFromDbMinetraWSAndKeptInTheConfigCorpFile()
+        Dim Serial As String = "CORP-" & Guid.NewGuid().ToString("N")
+        Using Service As New DbMinetraWS.Service()
+            Service.SaveDbMinetraConnection(Serial, 1, New DbMinetraWS.CLS_SQLConnectionInfo With {.Server = TestDatabase.Server, .UserName = "sa", .Password = "test", .Database = TestDatabase.DatabaseOf(Db.DbMinetra)})
+        End Using
+        Dim Previous As String = [GLOBAL].CONFIG.LicenseSerial
+        Dim File As New CLS_ConfigCorp(String.Empty)
+        Try
+            [GLOBAL].CONFIG.LicenseSerial = Serial
+            [GLOBAL].CONFIG_CORP = Nothing
+            Assert.True(Corp.BusinessLayer.CLS_MinetraCorpWebService_BAL.HasConnectionDbMinetra())
+            File.Read()
+            Assert.Equal(TestDatabase.DatabaseOf(Db.DbMinetra), File.DbRalriRaBase)
+            Assert.Equal(TestDatabase.Server, File.DbMinetraServer)
+
+            IO.File.Delete(File.FilePath)
+            [GLOBAL].CONFIG_CORP = Nothing
+            [GLOBAL].CONFIG.LicenseSerial = "CORP-UNKNOWN"
+            Assert.False(Corp.BusinessLayer.CLS_MinetraCorpWebService_BAL.HasConnectionDbMinetra())
+        Finally
+            [GLOBAL].CONFIG.LicenseSerial = Previous
+            IO.File.Delete(File.FilePath)
+            [GLOBAL].CONFIG_CORP = Nothing
+        End Try
+    End Sub
 End Class
 
 Public Class CoreFoundationWaitFormTests
@@ -554,5 +580,33 @@ Public Class CoreFoundationWaitFormTests
             Assert.Equal("Libros del proyecto", Panel.Description)
             Assert.True(Panel.AutoHeight)
         End Using
+    End Sub
+End Class
+
+''' <summary>A project whose System database holds the eBook tables (008's script), for its project variables.</summary>
+Public Class CoreFoundationEBookFixture
+    Public ReadOnly EBook As String = TestDatabase.Create("008_LORVAVEXMINETRACoreFoundationeBO/src/Database/eBook.sql", "EBook")
+End Class
+
+<Collection("GLOBAL.CONFIG")>
+Public Class CoreFoundationEnvironmentTests
+    Implements IClassFixture(Of CoreFoundationFixture), IClassFixture(Of CoreFoundationEBookFixture)
+
+    Public Sub New(ByVal Fixture As CoreFoundationFixture, ByVal EBook As CoreFoundationEBookFixture)
+        Fixture.Open()
+        [GLOBAL].CONFIG.DbSystem = TestDatabase.DatabaseOf(EBook.EBook)
+    End Sub
+
+    <Fact>
+    Public Sub EnvironmentVariablesGiveTheSessionUserAndTheProjectCodeFromTheProjectVariables()
+        Dim Variables As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProjectVariableBAL()
+        ' The program, section and variable names of the project code are hidden strings (mb markers).
+        Variables.Save(New LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks.CLS_ProjectVariableInfo() With {
+            .ProgramName = "#-2026282253", .SectionName = "#-2026282253", .VariableName = "#-2026282267", .VariableType = "N", .NumeroValue = 31})
+
+        Dim Environment As New Common.BusinessLayer.CLS_EnvironmentVariablesBAL()
+        Assert.Equal(31.0, CDbl(Environment.GetEnvironmentVariableValue(Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MINETRA_ProjectCode)))
+        Assert.Null(Environment.GetEnvironmentVariableValue(Common.EntityObjects.CLS_EnvironmentVariables.eVariable.MINETRA_ProjectName))
+        Assert.Equal("ana", Environment.GetEnvironmentVariableValue(Common.EntityObjects.CLS_EnvironmentVariables.eVariable.Usuario))
     End Sub
 End Class
