@@ -95,6 +95,15 @@ CREATE TABLE dbo.RibbonConfiguration (
     ProgramCode NVARCHAR(50) NULL
 )
 GO
+CREATE TABLE dbo.dbRibbonConfiguration (
+    Id INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    ParentId INT NOT NULL,
+    Description NVARCHAR(200) NOT NULL,
+    MenuOptionId BIGINT NULL,
+    [Order] INT NULL,
+    ItemType INT NOT NULL
+)
+GO
 CREATE TABLE dbo.Bitacora (
     Id INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     UserBita INT NULL,
