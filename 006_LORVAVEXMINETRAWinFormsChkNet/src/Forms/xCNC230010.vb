@@ -285,7 +285,7 @@ Public Class xCNC230010
         MessageBox.Show("El Gestor de Bases de Datos debe tener un Soporte Gratuito")
       End If
     Catch exCode As Exception
-      MessageBox.Show(exCode.Message, Control.CaptionError, MessageBoxButtons.OK, MessageBoxIcon.Information)
+      MessageBox.Show(exCode.Message, CaptionError, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Try
   End Sub
 
