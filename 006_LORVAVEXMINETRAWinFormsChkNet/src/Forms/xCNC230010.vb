@@ -164,12 +164,12 @@ Public Class xCNC230010
             SetProgramMessage(Strings.Messages.Process.CreatingProject)
             If CreateProjectXtraUserControl.CreateProject Then
               MessageBox.Show(Strings.Messages.Answer.SystemCreateSuccessfully, Strings.Messages.Info.Information, MessageBoxButtons.OK, MessageBoxIcon.Information)
-              CreateProjectXtraUserControl.Project = CreateProjectXtraUserControl.ProjectInfo
+              DownloadSatellitesXtraUserControl1.Project = CreateProjectXtraUserControl.ProjectInfo
 
               ' The control's data is reloaded only when the products table update reports True.
               ' SaveCurrentDLLs below runs either way.
               If Classes.CLS_ProductsProcess.UpdateTableProducts(CreateProjectXtraUserControl.ProjectInfo) Then
-                CreateProjectXtraUserControl.LoadData()
+                DownloadSatellitesXtraUserControl1.LoadData()
               End If
 
               Classes.CLS_ProductsDLL.SaveCurrentDLLs()
@@ -209,9 +209,9 @@ Public Class xCNC230010
   ''' sees the new data.
   ''' </summary>
   Private Sub xtraWizardpageBasicCreateAdminUserUserControl_PageCommit(sender As Object, e As EventArgs) Handles xtraWizardpageBasicCreateAdminUserUserControl.PageCommit
-    CreateProjectXtraUserControl.LoadData()
-    CreateProjectXtraUserControl.GetActualAssemblies()
-    CreateProjectXtraUserControl.GetActualSerialKeys()
+    DownloadSatellitesXtraUserControl1.LoadData()
+    DownloadSatellitesXtraUserControl1.GetActualAssemblies()
+    DownloadSatellitesXtraUserControl1.GetActualSerialKeys()
   End Sub
 
   ''' <summary>
@@ -227,9 +227,9 @@ Public Class xCNC230010
         EVRERA.GLOBAL.CONFIG = New EVRERA.BusinessLayer.CLS_Config99(GlobalWinVariables.ClientName)
         EVRERA.GLOBAL.CONFIG.Read()
         SetProgramMessage(Strings.Messages.Process.ValidatingInitialConfiguration)
-        If CreateProjectXtraUserControl.ControlConfigurationIsValid Then
+        If BasicCreateAdminUserUserControl1.ControlConfigurationIsValid Then
           SetProgramMessage(Strings.Messages.Process.CreatingUserAdmin)
-          CreateProjectXtraUserControl.CreateUser()
+          BasicCreateAdminUserUserControl1.CreateUser()
         End If
         SetProgramMessage("Configurando los datos del cliente")
         Dim iConfig As New E_BL.CLS_ClientConfiguration
@@ -276,7 +276,7 @@ Public Class xCNC230010
   Private Sub SimpleButton_Click(sender As Object, e As EventArgs) Handles SimpleButton.Click
     Dim sDownLoadSqlExpress As String
     Try
-      If Me.CreateProjectXtraUserControl.DevExpressRepositoryItemLookUpEditIse.SelectedIndex = 0 Then
+      If Me.CreateProjectXtraUserControl.CreateOptionsRadioGroup.SelectedIndex = 0 Then
         sDownLoadSqlExpress = Me.CreateProjectXtraUserControl.DownLoadSqlExpress()
         If Not String.IsNullOrWhiteSpace(sDownLoadSqlExpress) Then
           Me.CreateProjectXtraUserControl.ServerTextEdit.Text = sDownLoadSqlExpress
@@ -291,7 +291,7 @@ Public Class xCNC230010
 
   Private Sub CreateSelectUserXtraUserControlSetNextPage(sender As Object, e As EventArgs) Handles CreateProjectXtraUserControl.ActionComplited
     Dim bnext As Boolean
-    bnext = CreateProjectXtraUserControl.SetNextPage
+    WizardControl.SetNextPage()
   End Sub
 
   ''' <summary>
@@ -299,7 +299,7 @@ Public Class xCNC230010
   ''' </summary>
   Private Sub CreateUserXtraUserControlFocus(sender As Object, e As EventArgs) Handles xtraWizardpageBasicCreateAdminUserUserControl.VisibleChanged
     Dim b As Boolean
-    b = CreateProjectXtraUserControl.InitialsTextEdit.Focus()
+    b = BasicCreateAdminUserUserControl1.InitialsTextEdit.Focus()
   End Sub
 
   Private Sub CreateProjectXtraUserControlFocus(sender As Object, e As EventArgs) Handles WizardPage1.VisibleChanged

@@ -24,8 +24,7 @@ Public Class xCNC260010
         End Get
         Set(value As CLS_LicenseServiceProxy)
             _LicenseServiceProxy = value
-            ' Only the restore control receives the proxy. The create control keeps the Nothing
-            ' set by the designer.
+            ' The create control receives it on load (xCNC260010.Load.vb).
             RestoreProjectDatabaseXtraUserControl1.LicenseServiceProxy = value
         End Set
     End Property
@@ -38,7 +37,7 @@ Public Class xCNC260010
         End Get
         Set(value As CLS_LicenseInfo)
             _LicenseInfo = value
-            ' Forwarded to the restore control only, as with the proxy.
+            ' As with the proxy.
             RestoreProjectDatabaseXtraUserControl1.LicenseInfo = value
         End Set
     End Property
