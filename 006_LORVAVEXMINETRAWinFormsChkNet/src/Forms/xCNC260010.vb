@@ -135,11 +135,10 @@ Public Class xCNC260010
     End Sub
 
     ''' <summary>
-    ''' Fires on both show and hide. The test is on the restore control's visibility, not on this
-    ''' page's, so the fields are copied whenever that control is visible.
+    ''' Fires on both show and hide; the fields are copied when this page shows.
     ''' </summary>
     Private Sub WizardPage2_VisibleChanged(sender As Object, e As EventArgs) Handles WizardPage2.VisibleChanged
-        If RestoreProjectDatabaseXtraUserControl1.Visible Then
+        If WizardPage2.Visible Then
             RestoreProjectDatabaseXtraUserControl1.Show()
             ' Connection and database names are taken from the restore step, so the project is
             ' created against the same server and databases.
