@@ -13,6 +13,11 @@ Namespace BusinessLayer
             File.WriteAllBytes(FullPath, If(Data, New Byte() {}))
         End Sub
 
+        ''' <summary>The whole text of the file.</summary>
+        Public Shared Function ReadTextFile(ByVal FullPath As String) As String
+            Return File.ReadAllText(FullPath)
+        End Function
+
         Public Shared Function GetFileAsByteArray(ByVal FullPath As String) As Byte()
             Return File.ReadAllBytes(FullPath)
         End Function

@@ -17,14 +17,6 @@ Partial Public Class DashboardRibbonForm
     Private _autoLoadDone As Boolean
     Private _dashboardFilePath As String
 
-    Public Property FromDashboard As Boolean
-
-    Public Property DashboardXMLName As String
-
-    Public Property DashboardXMLContent As String
-
-    Public Property AllQuestions As List(Of CLS_ReportQuestionInfo)
-
     Private Sub LoadDashboardOnShown(sender As Object, e As EventArgs)
 
         ' Events are disabled while loading so handlers triggered by the designer do not re-enter.
@@ -44,7 +36,7 @@ Partial Public Class DashboardRibbonForm
 
             If FromDashboard Then
 
-                GetActionButton.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
+                actionButton.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
 
                 If Not String.IsNullOrEmpty(DashboardXMLContent) Then
 
@@ -122,7 +114,7 @@ Partial Public Class DashboardRibbonForm
                 End If
 
             Else
-                GetActionButton.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
+                actionButton.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
             End If
 
         Catch ex As Exception
@@ -301,7 +293,7 @@ Partial Public Class DashboardRibbonForm
                 ' click throws.
                 _autoLoadDone = True
                 If Not _useConfiguredConnection Then
-                    GetAuxiliaryButton.PerformClick()
+                    auxiliaryButton.PerformClick()
                 End If
 
             Catch ex As Exception
@@ -408,7 +400,6 @@ Partial Public Class DashboardRibbonForm
             Dim fileInfo As FileInfo = New FileInfo(filePath)
             If Not fileInfo.Directory.Exists Then
                 fileInfo.Directory.Create()
-                System.IO.Directory.CreateDirectory(filePath)
             End If
 
             Using ms As New MemoryStream

@@ -29,7 +29,6 @@ Partial Class DashboardRibbonForm
     Friend WithEvents viewGroup As DevExpress.XtraBars.BarButtonGroup
     Friend WithEvents toggleParagraphAlignmentLeftItem As DevExpress.XtraRichEdit.UI.ToggleParagraphAlignmentLeftItem
     Friend WithEvents toggleParagraphAlignmentCenterItem As DevExpress.XtraRichEdit.UI.ToggleParagraphAlignmentCenterItem
-    Friend WithEvents _alignRightToggle As DevExpress.XtraRichEdit.UI.ToggleParagraphAlignmentRightItem
     Friend WithEvents toggleParagraphAlignmentJustifyItem As DevExpress.XtraRichEdit.UI.ToggleParagraphAlignmentJustifyItem
     Friend WithEvents spacingGroup As DevExpress.XtraBars.BarButtonGroup
     Friend WithEvents changeParagraphLineSpacingItem As DevExpress.XtraRichEdit.UI.ChangeParagraphLineSpacingItem

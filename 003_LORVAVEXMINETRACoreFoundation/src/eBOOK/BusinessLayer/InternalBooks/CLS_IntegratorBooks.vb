@@ -98,6 +98,23 @@ Namespace eBOOK.BusinessLayer
             Return dal.GetId(Name)
         End Function
 
+        ''' <summary>Every report, for the report help.</summary>
+        Public Function GetSimpleHelpTable() As DataTable
+            Return dal.GetSimpleHelpTable()
+        End Function
+
+        ''' <summary>The report with this Id; Nothing when there is none.</summary>
+        Public Function GetReport(ByVal Id As Integer) As eBook.EntityObjects.CLS_ReportInfo
+            Return dal.GetEntityObject(Id)
+        End Function
+
+        ''' <summary>The report with this name; Nothing when there is none.</summary>
+        Public Function GetReport(ByVal Name As String) As eBook.EntityObjects.CLS_ReportInfo
+            Dim Id As Integer = dal.GetId(Name)
+            If Id = 0 Then Return Nothing
+            Return dal.GetEntityObject(Id)
+        End Function
+
         Public Function GetReportVariables(ByVal ReportId As Integer) As List(Of eBook.EntityObjects.CLS_ReportQuestionInfo)
             Return dal.GetReportVariables(ReportId)
         End Function
