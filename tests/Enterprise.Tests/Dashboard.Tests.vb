@@ -16,14 +16,26 @@ Imports LORVAVEX.MINETRA.WinForms.eBOOK.Forms
 ''' </summary>
 <Collection("GLOBAL.CONFIG")>
 Public Class DashboardTests
-    Implements IClassFixture(Of EBookFixture)
+    Implements IClassFixture(Of EBookFixture), IDisposable
 
     Private ReadOnly Db As EBookFixture
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dash_" & Guid.NewGuid().ToString("N"))
 
+    ''' <summary>Closes any message box the form shows (so a failure can't hang the run) and
+    ''' keeps its text; each test expects none.</summary>
+    Private ReadOnly Messages As New List(Of String)
+    Private ReadOnly MessageWatch As New Timer() With {.Interval = 100}
+
     Public Sub New(ByVal Fixture As EBookFixture)
         Db = Fixture
         Db.Use()
+        AddHandler MessageWatch.Tick, Sub()
+                                          For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm").ToList()
+                                              Messages.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & box.Text)
+                                              box.Close()
+                                          Next
+                                      End Sub
+        MessageWatch.Start()
         If CInt(Db.Scalar("SELECT COUNT(*) FROM Reportes WHERE NOMBRE = 'Ventas'")) = 0 Then
             Db.Scalar("CREATE TABLE Ventas (Anio INT, Importe DECIMAL(18,2))")
             Db.Scalar("INSERT INTO Ventas (Anio, Importe) VALUES (2024, 10), (2024, 15), (2025, 7)")
@@ -33,6 +45,11 @@ Public Class DashboardTests
             Db.Scalar("INSERT INTO Reportes_Preguntas (VARIABLE, FilterPrompt, TIPO_DATO, DEFVALUE, ID_CONF) VALUES ('ANIO', 'Año', 'INT', '2025', @r)",
                       New SqlClient.SqlParameter("@r", reportId))
         End If
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        MessageWatch.Dispose()
+        Assert.Empty(Messages)
     End Sub
 
     ''' <summary>Runs Act on the first visible open form that Match picks, once a modal loop shows it.</summary>
@@ -125,7 +142,9 @@ Public Class DashboardTests
             Assert.Equal(2, Rows(form).Rows.Count)
             Assert.Equal(25D, Rows(form).AsEnumerable().Sum(Function(r) CDec(r("Importe"))))
             Assert.Equal({"ANIO"}, form.AllQuestions.Select(Function(q) q.FilterName))
-            Assert.Equal("", ds.Connection.ConnectionParameters.GetConnectionString().Contains("Password=test").ToString().Replace("False", ""))
+            Dim connection = CType(ds.ConnectionParameters, DevExpress.DataAccess.ConnectionParameters.MsSqlConnectionParameters)
+            Assert.Equal(TestDatabase.DatabaseOf(Db.Connection), connection.DatabaseName)
+            Assert.True(String.IsNullOrEmpty(connection.Password))
         End Using
     End Sub
 
