@@ -151,6 +151,17 @@ Namespace Chk_Net.BusinessLayer
             End Using
         End Function
 
+        ''' <summary>
+        ''' Saves the data-access security code of a licence (with its e-mail and secret question
+        ''' and answer); the service's answer.
+        ''' </summary>
+        Public Function SaveSecurityInfo(ByVal LicenseId As Integer, ByVal SecurityCode As String, ByVal Email As String, ByVal SecretQuestion As String, ByVal SecretAnswer As String) As Boolean
+            Dim service As Object = Me.CreateService()
+            Using CType(service, IDisposable)
+                Return service.SaveSecurityInfo(LicenseId, SecurityCode, Email, SecretQuestion, SecretAnswer)
+            End Using
+        End Function
+
         Public Function GetSatelliteSerialKey(ByVal ProgramCode As String, ByVal SerialKey As String) As CLS_SatelliteSerialKeyInfo
             Dim service As Object = Me.CreateService()
             Using CType(service, IDisposable)

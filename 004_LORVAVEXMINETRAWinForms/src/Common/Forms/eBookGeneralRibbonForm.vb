@@ -29,6 +29,7 @@ Public Class eBookGeneralRibbonForm
     Protected Friend WithEvents FormNameBarStaticItem As BarStaticItem
     Protected Friend WithEvents UserNameBarStaticItem As BarStaticItem
     Protected Friend WithEvents ProgramMessageBarStaticItem As BarStaticItem
+    Protected Friend WithEvents VersionBarStaticItem As BarStaticItem
     Protected Friend WithEvents ProgressBarEditItem As BarEditItem
 
     Public Sub New()
@@ -46,6 +47,7 @@ Public Class eBookGeneralRibbonForm
         FormNameBarStaticItem = New BarStaticItem() With {.Name = "FormNameBarStaticItem"}
         UserNameBarStaticItem = New BarStaticItem() With {.Name = "UserNameBarStaticItem"}
         ProgramMessageBarStaticItem = New BarStaticItem() With {.Name = "ProgramMessageBarStaticItem"}
+        VersionBarStaticItem = New BarStaticItem() With {.Name = "VersionBarStaticItem"}
         ProgressBarEditItem = New BarEditItem() With {.Name = "ProgressBarEditItem", .Edit = RepositoryItemProgressBar1, .Visibility = BarItemVisibility.Never}
         SuspendLayout()
 
@@ -53,7 +55,7 @@ Public Class eBookGeneralRibbonForm
         RibbonControl.Dock = DockStyle.Top
         RibbonControl.Images = GeneralSmallImageCollection
         RibbonControl.StatusBar = RibbonStatusBar
-        RibbonControl.Items.AddRange(New BarItem() {FormNameBarStaticItem, UserNameBarStaticItem, ProgramMessageBarStaticItem, ProgressBarEditItem})
+        RibbonControl.Items.AddRange(New BarItem() {FormNameBarStaticItem, UserNameBarStaticItem, ProgramMessageBarStaticItem, VersionBarStaticItem, ProgressBarEditItem})
 
         ClientPanel.Name = "ClientPanel"
         ClientPanel.Dock = DockStyle.Fill
@@ -64,6 +66,7 @@ Public Class eBookGeneralRibbonForm
         RibbonStatusBar.ItemLinks.Add(FormNameBarStaticItem)
         RibbonStatusBar.ItemLinks.Add(UserNameBarStaticItem)
         RibbonStatusBar.ItemLinks.Add(ProgramMessageBarStaticItem)
+        RibbonStatusBar.ItemLinks.Add(VersionBarStaticItem)
         RibbonStatusBar.ItemLinks.Add(ProgressBarEditItem)
 
         ' The client panel fills what the ribbon (top) and the status bar (bottom) leave.
