@@ -8,11 +8,11 @@ Namespace Controls
 Public Class ProxyConfigurationXtraUserControl
     Inherits XtraUserControl
 
-    Friend WithEvents ProxyServerTextEdit As New TextEdit()
-    Friend WithEvents ProxyPortTextEdit As New TextEdit()
-    Friend WithEvents ProxyUserNameTextEdit As New TextEdit()
-    Friend WithEvents ProxyPassTextEdit As New TextEdit()
-    Friend WithEvents ProxyDomainTextEdit As New TextEdit()
+    Friend WithEvents ProxyServerTextEdit As New TextEdit() With {.Name = "ProxyServerTextEdit"}
+    Friend WithEvents ProxyPortTextEdit As New TextEdit() With {.Name = "ProxyPortTextEdit"}
+    Friend WithEvents ProxyUserNameTextEdit As New TextEdit() With {.Name = "ProxyUserNameTextEdit"}
+    Friend WithEvents ProxyPassTextEdit As New TextEdit() With {.Name = "ProxyPassTextEdit"}
+    Friend WithEvents ProxyDomainTextEdit As New TextEdit() With {.Name = "ProxyDomainTextEdit"}
 
     Public Sub New()
         Dim captions As String() = {"Server", "Port", "User", "Password", "Domain"}

@@ -13,11 +13,11 @@ Public Class SecurityCodeXtraUserControl
     Public Property LicenseInfo As CLS_LicenseInfo
     Public Property LicenseServiceProxy As CLS_LicenseServiceProxy
 
-    Friend WithEvents SecurityCodeTextEdit As New TextEdit()
-    Friend WithEvents EmailTextEdit As New TextEdit()
-    Friend WithEvents SecretQuestionTextEdit As New TextEdit()
-    Friend WithEvents SecretAnswerTextEdit As New TextEdit()
-    Friend WithEvents StatusLabelControl As New LabelControl()
+    Friend WithEvents SecurityCodeTextEdit As New TextEdit() With {.Name = "SecurityCodeTextEdit"}
+    Friend WithEvents EmailTextEdit As New TextEdit() With {.Name = "EmailTextEdit"}
+    Friend WithEvents SecretQuestionTextEdit As New TextEdit() With {.Name = "SecretQuestionTextEdit"}
+    Friend WithEvents SecretAnswerTextEdit As New TextEdit() With {.Name = "SecretAnswerTextEdit"}
+    Friend WithEvents StatusLabelControl As New LabelControl() With {.Name = "StatusLabelControl"}
 
     Public Sub New()
         Dim captions As String() = {"Security code", "E-mail", "Secret question", "Secret answer"}

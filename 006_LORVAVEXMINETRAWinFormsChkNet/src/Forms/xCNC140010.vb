@@ -104,7 +104,7 @@ Partial Public Class xCNC140010
 
 #End Region
 
-    Private Sub bHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bProxy.Click
+    Private Sub bHelp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bHelp.Click
         If Me.bEnableEvents Then
             Me.bEnableEvents = False
             Try
@@ -128,7 +128,7 @@ Partial Public Class xCNC140010
         End If
     End Sub
 
-    Private Sub bProxy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bHelp.Click
+    Private Sub bProxy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles bProxy.Click
         If Me.bEnableEvents Then
 
             Me.bEnableEvents = False

@@ -89,7 +89,7 @@ Partial Class xCNC200010
         'btnSave
         '
         Me.btnSave.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnSave.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnSave.Image = Global.LORVAVEX.MINETRA.WinForms.Chk_Net.My.Resources.LayoutImages.save_16
         Me.btnSave.Location = New System.Drawing.Point(510, 290)
         Me.btnSave.Name = "btnSave"
@@ -101,7 +101,7 @@ Partial Class xCNC200010
         '
         Me.AllowGenericDocumentation = True
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.CancelButton = Me.btnSave
+        Me.CancelButton = Me.btnCancel
         Me.ClientSize = New System.Drawing.Size(607, 407)
         Me.Name = "xCNC200010"
         Me.Text = "Data Access Security"

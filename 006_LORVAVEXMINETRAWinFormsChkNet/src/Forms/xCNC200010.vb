@@ -54,7 +54,7 @@ Public Class xCNC200010
     ''' <summary>
     ''' Save security info
     ''' </summary>
-    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         ' The flag makes a second click during the save do nothing. It is reset in Finally, so the
         ' form accepts clicks again after any outcome.
         If Me.bEnableEvents Then

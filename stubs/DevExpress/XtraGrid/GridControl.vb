@@ -100,8 +100,10 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Public Sub RefreshDataSource()
-            Dim cm = TryCast(BindingContext(MyBase.DataSource, DataMember), CurrencyManager)
-            If cm IsNot Nothing Then cm.Refresh()
+            If MyBase.DataSource IsNot Nothing Then
+                Dim cm = TryCast(BindingContext(MyBase.DataSource, DataMember), CurrencyManager)
+                If cm IsNot Nothing Then cm.Refresh()
+            End If
             Attach()
         End Sub
 
