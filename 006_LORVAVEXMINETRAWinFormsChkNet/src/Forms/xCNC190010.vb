@@ -24,7 +24,7 @@ Public Class xCNC190010
     Public Sub New()
         Text = "Project"
         Name = "xCNC190010"
-        ClientSize = New Drawing.Size(460, 470)
+        ClientSize = New Drawing.Size(460, 620)
         For i As Integer = 0 To Fields.Length - 1
             ClientPanel.Controls.Add(New LabelControl() With {.Text = Fields(i), .Location = New Drawing.Point(10, 12 + i * 28), .Size = New Drawing.Size(130, 20)})
             Dim edit As New TextEdit() With {.Name = Fields(i) & "TextEdit", .Location = New Drawing.Point(145, 10 + i * 28), .Size = New Drawing.Size(290, 20)}

@@ -31,7 +31,7 @@ Public Class xCNC210010
     Public Sub New()
         Text = "Update project"
         Name = "xCNC210010"
-        ClientSize = New Drawing.Size(460, 330)
+        ClientSize = New Drawing.Size(460, 480)
         PasswordTextEdit.Properties.PasswordChar = "*"c
         Dim captions As String() = {"Project", "Server", "User", "Password", "Passwords database", "System database", "eBook database"}
         Dim edits As TextEdit() = {ProjectNameTextEdit, ServerTextEdit, UserNameTextEdit, PasswordTextEdit, PassDatabaseTextEdit, EstuderDatabaseTextEdit, eBookDatabaseTextEdit}
