@@ -18,8 +18,8 @@ Public Class CLS_ProductsProcess
     ''' Shared initializers run once, before first use of the class. If decryption fails, every
     ''' member call fails with a type initialization error.
     ''' </summary>
-    Private Shared UserNameWebService As String = CLS_Encryption.AES256_Decrypt("ENCRYPTED_WEBSERVICE_USER")
-    Private Shared PasswordWebService As String = CLS_Encryption.AES256_Decrypt("ENCRYPTED_WEBSERVICE_PASSWORD")
+    Private Shared UserNameWebService As String = CLS_Encryption.AES256_Decrypt(My.MySettings.Default.ProductsServiceUser)
+    Private Shared PasswordWebService As String = CLS_Encryption.AES256_Decrypt(My.MySettings.Default.ProductsServicePassword)
 #End Region
 
 
@@ -32,7 +32,7 @@ Public Class CLS_ProductsProcess
     Public Shared Function IsConectedToInternet() As Boolean
         Try
             ' Any lookup failure, not only a missing connection, is reported as False.
-            Dns.GetHostEntry("www.google.com")
+            Dns.GetHostEntry(My.MySettings.Default.InternetCheckHost)
             Return True
         Catch
             Return False
@@ -483,7 +483,7 @@ Public Class CLS_ProductsProcess
                 listArchivosTotalRequeridos.AddRange(listaArchivosNuevos)
             End If
 
-            Dim sats As List(Of CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites
+            Dim sats As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites
             For Each sat In sats
                 ' The product being removed is left out, so its own old version never counts as
                 ' required. Every other satellite adds the files of the version its exe on disk

@@ -824,7 +824,7 @@ Namespace Classes
                             If Not InstalacionInfo Is Nothing Then
                                 If Not InstalacionInfo.Reglas Is Nothing Then
                                     If InstalacionInfo.Reglas.Any(Function(s) s.Accion = 1) Then
-                                        Dim satellitesListDependency As List(Of CLS_SatelliteInfo) = (New CLS_SatelliteBAL).GetSatellites()
+                                        Dim satellitesListDependency As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) = (New CLS_SatelliteBAL).GetSatellites()
 
                                         Dim i As Integer = 0
                                         For i = 0 To InstalacionInfo.Reglas.Length - 1

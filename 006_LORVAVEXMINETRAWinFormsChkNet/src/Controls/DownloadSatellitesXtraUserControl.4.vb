@@ -402,7 +402,7 @@ Namespace Controls
 					SetProgramMessage("Searching the selected product, please wait...")
 
 					' Desinstalar
-					Dim tmpProduct As CLS_SatelliteInfo = New CLS_SatelliteBAL().GetSatellite(tmpProductName)
+					Dim tmpProduct As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo = New CLS_SatelliteBAL().GetSatellite(tmpProductName)
 					If tmpProduct IsNot Nothing Then
 						' Opcion
 						Dim tmpAskForUninstalling As DialogResult
@@ -410,7 +410,7 @@ Namespace Controls
 						If tmpAskForUninstalling = DialogResult.Yes Then
 							SetProgramMessage(String.Format("Uninstalling Product {0}, please wait...", tmpProductName))
 
-							If Me.DownloadLandSatellites(tmpProduct) Then
+							If Me.UnInstallSatellite(tmpProduct) Then
 								LoadData()
 								' Mensaje al Usuario
 								MessageBox.Show("Your product was successfully updated.", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -262,7 +262,7 @@ Partial Public Class DownloadSatellitesXtraUserControl
     ''' </summary>
     ''' <param name="pSateliteInfo"></param>
     ''' <returns></returns>
-    Private Function UnInstallSatellite(ByVal pSateliteInfo As CLS_SatelliteInfo) As Boolean
+    Private Function UnInstallSatellite(ByVal pSateliteInfo As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) As Boolean
         Try
             'Menu
             Dim mMenuBL As New CLS_MENU

@@ -282,7 +282,7 @@ Public Class InstallSatellitesXtraUserControl
             Dim satelliteBAL As New CLS_SatelliteBAL
             ' Only products with a satellite record can be removed, and only after the user
             ' confirms.
-            Dim satellite As CLS_SatelliteInfo = satelliteBAL.GetSatellite(programCode)
+            Dim satellite As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo = satelliteBAL.GetSatellite(programCode)
             If satellite IsNot Nothing Then
                 If MessageBox.Show(String.Format("¿Desea eliminar el producto {0}?", programCode), "Mensaje", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = System.Windows.Forms.DialogResult.Yes Then
                     SetProgramMessage(String.Format("Eliminando producto {0}", programCode))
@@ -348,10 +348,10 @@ Public Class InstallSatellitesXtraUserControl
             End If
 
             If EVRERA.[GLOBAL].CONFIG IsNot Nothing AndAlso Not String.IsNullOrEmpty(EVRERA.[GLOBAL].CONFIG.SystemConnectionString) AndAlso Me.GridControl1.DataSource IsNot Nothing AndAlso Me.Project IsNot Nothing Then
-                Dim databaseproyection As List(Of CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites()
+                Dim databaseproyection As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites()
 
                 If databaseproyection IsNot Nothing AndAlso databaseproyection.Count > 0 Then
-                    For Each databaseProy As CLS_SatelliteInfo In databaseproyection
+                    For Each databaseProy As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo In databaseproyection
                         If databaseProy IsNot Nothing Then
                             Dim iIndex As Integer
                             For iIndex = 0 To Me.LayoutView1.RowCount - 1
@@ -385,9 +385,9 @@ Public Class InstallSatellitesXtraUserControl
         End If
 
         If EVRERA.[GLOBAL].CONFIG IsNot Nothing AndAlso Not String.IsNullOrEmpty(EVRERA.[GLOBAL].CONFIG.SystemConnectionString) Then
-            Dim databaseproyection As List(Of CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites()
+            Dim databaseproyection As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites()
             If databaseproyection IsNot Nothing AndAlso databaseproyection.Count > 0 Then
-                For Each databaseProy As CLS_SatelliteInfo In databaseproyection
+                For Each databaseProy As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo In databaseproyection
                     Dim iIndex As Integer
                     For iIndex = 0 To Me.LayoutView1.RowCount - 1
                         Dim serialKey As String = databaseProy.SerialKey

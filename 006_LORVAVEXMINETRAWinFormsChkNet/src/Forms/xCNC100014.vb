@@ -3,7 +3,7 @@ Imports LORVAVEX.EVRERA.Common
 Imports DevExpress.XtraEditors
 Namespace Forms
 Public Class xCNC100014
-    Private gridCheckMarksSelection As LORVAVEX.MINETRA.WinForms.Common.GridCheckMarksSelection
+    Private gridCheckMarksSelection As LORVAVEX.MINETRA.WinForms.Common.GridCheckBoxRowSelector
     Private bgwUpdateDB As LORVAVEX.EVRERA.BackgroundTask.CLS_BackgroundCallBack
     Private ctrlLoadingSplash As LORVAVEX.EVRERA.Controls.CTRL_LoadingSplash
     Private _Project As CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo
@@ -42,7 +42,7 @@ Public Class xCNC100014
                 Me.Cursor = Cursors.WaitCursor
                 Try
 
-                    Me.Text = ProjectInfo.GetApplicationName()
+                    Me.Text = LORVAVEX.EVRERA.Common.ProjectInfo.GetApplicationName()
 
                     FormNameBarStaticItem.Caption = Me.Name
                     UserNameBarStaticItem.Caption = String.Empty

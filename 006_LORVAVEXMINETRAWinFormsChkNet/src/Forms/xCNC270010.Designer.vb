@@ -161,7 +161,7 @@ Partial Class xCNC270010
         'gdcIdProcess
         '
         Me.gdcIdProcess.Caption = "Estado"
-        Me.gdcIdProcess.FieldName = "IdProcess"
+        Me.gdcIdProcess.FieldName = "Tarea"
         Me.gdcIdProcess.Name = "gdcIdProcess"
         Me.gdcIdProcess.OptionsColumn.AllowEdit = False
         Me.gdcIdProcess.OptionsColumn.ReadOnly = True
@@ -172,7 +172,7 @@ Partial Class xCNC270010
         'gdcName
         '
         Me.gdcName.Caption = "Mensage"
-        Me.gdcName.FieldName = "Mensage"
+        Me.gdcName.FieldName = "Proceso"
         Me.gdcName.Name = "gdcName"
         Me.gdcName.OptionsColumn.AllowEdit = False
         Me.gdcName.OptionsColumn.ReadOnly = True
@@ -184,7 +184,7 @@ Partial Class xCNC270010
         '
         Me.gdcStatus.Caption = "Status"
         Me.gdcStatus.ColumnEdit = Me.RepositoryItemPictureEdit1
-        Me.gdcStatus.FieldName = "Status"
+        Me.gdcStatus.FieldName = "Estatus"
         Me.gdcStatus.Name = "gdcStatus"
         Me.gdcStatus.OptionsColumn.AllowEdit = False
         Me.gdcStatus.OptionsColumn.ReadOnly = True
@@ -200,7 +200,7 @@ Partial Class xCNC270010
         '
         Me.gdcProgress.Caption = "Progress"
         Me.gdcProgress.ColumnEdit = Me.rpbProgress
-        Me.gdcProgress.FieldName = "Progress"
+        Me.gdcProgress.FieldName = "ContadorMsg"
         Me.gdcProgress.Name = "gdcProgress"
         Me.gdcProgress.OptionsColumn.AllowEdit = False
         Me.gdcProgress.OptionsColumn.ReadOnly = True
@@ -217,7 +217,7 @@ Partial Class xCNC270010
         'gdcDescription
         '
         Me.gdcDescription.Caption = "De_cripcion"
-        Me.gdcDescription.FieldName = "De_cripcion"
+        Me.gdcDescription.FieldName = "Mensaje"
         Me.gdcDescription.Name = "gdcDescription"
         Me.gdcDescription.OptionsColumn.AllowEdit = False
         Me.gdcDescription.OptionsColumn.ReadOnly = True
@@ -297,7 +297,7 @@ Partial Class xCNC270010
         'gdcIdProcess1
         '
         Me.gdcIdProcess1.Caption = "Estado"
-        Me.gdcIdProcess1.FieldName = "IdProcess"
+        Me.gdcIdProcess1.FieldName = "Tarea"
         Me.gdcIdProcess1.Name = "gdcIdProcess1"
         Me.gdcIdProcess1.OptionsColumn.AllowEdit = False
         Me.gdcIdProcess1.OptionsColumn.ReadOnly = True
@@ -308,7 +308,7 @@ Partial Class xCNC270010
         'gdcName1
         '
         Me.gdcName1.Caption = "Nombre"
-        Me.gdcName1.FieldName = "Mensage"
+        Me.gdcName1.FieldName = "Proceso"
         Me.gdcName1.Name = "gdcName1"
         Me.gdcName1.OptionsColumn.AllowEdit = False
         Me.gdcName1.OptionsColumn.ReadOnly = True
@@ -320,7 +320,7 @@ Partial Class xCNC270010
         '
         Me.gdcStatus1.Caption = "Tarea"
         Me.gdcStatus1.ColumnEdit = Me.RepositoryItemPictureEdit2
-        Me.gdcStatus1.FieldName = "Status"
+        Me.gdcStatus1.FieldName = "Estatus"
         Me.gdcStatus1.Name = "gdcStatus1"
         Me.gdcStatus1.OptionsColumn.AllowEdit = False
         Me.gdcStatus1.OptionsColumn.ReadOnly = True
@@ -335,7 +335,7 @@ Partial Class xCNC270010
         'gdcDescription1
         '
         Me.gdcDescription1.Caption = "Descripcion"
-        Me.gdcDescription1.FieldName = "De_cripcion"
+        Me.gdcDescription1.FieldName = "Mensaje"
         Me.gdcDescription1.Name = "gdcDescription1"
         Me.gdcDescription1.OptionsColumn.AllowEdit = False
         Me.gdcDescription1.OptionsColumn.ReadOnly = True

@@ -232,7 +232,7 @@ Namespace Forms
                     ' turn them back on.
                     Case "RetryDownloadStep"
                         Me.bEnableEvents = False
-                    Case "StepMonitor"
+                    Case "Status"
                         If Not StateStep.Response.Obj Is Nothing Then
                             StatusStepInr = TryCast(StateStep.Response.Obj, CLS_SatelliteInstaller.StatusStep)
                             If Not StatusStepInr Is Nothing Then
@@ -245,7 +245,7 @@ Namespace Forms
                                     ' Builds a filter such as "IdProcess = 4". When no row
                                     ' matches, the grid is left as it was but MonitorSteps still
                                     ' runs.
-                                    strFilters = String.Format("{0} = {1}", "IdProcess", RowFindStep)
+                                    strFilters = String.Format("{0} = {1}", "Tarea", RowFindStep)
                                     RowSelection = dtbInstallationSteps.Select(strFilters)
                                 End With
                                 If Not RowSelection Is Nothing Then
@@ -255,14 +255,14 @@ Namespace Forms
                                             ' BeginEdit/EndEdit groups the changes so the bound
                                             ' grid sees one row change.
                                             .BeginEdit()
-                                            .Item("Status") = CLS_Process.GetImageFromCollection(StatusStepInr.Status)
+                                            .Item("Estatus") = CLS_Process.GetImageFromCollection(StatusStepInr.Status)
                                             ' A negative ProgressAmount leaves the current
                                             ' progress value in place.
                                             If StatusStepInr.ProgressAmount >= 0 Then
-                                                .Item("Progress") = StatusStepInr.ProgressAmount
+                                                .Item("ContadorMsg") = StatusStepInr.ProgressAmount
                                             End If
                                             If Not StatusStepInr.Message Is Nothing Then
-                                                .Item("De_cripcion") = StatusStepInr.Message
+                                                .Item("Mensaje") = StatusStepInr.Message
                                             End If
                                             .EndEdit()
                                         End With
@@ -274,14 +274,14 @@ Namespace Forms
                             End If
 
                         End If
-                    Case "ValidateStep"
+                    Case "StatusVerify"
                         Dim StatusVerifyInr As CLS_SatelliteInstaller.StatusVerifyStep = TryCast(StateStep.Response.Obj, CLS_SatelliteInstaller.StatusVerifyStep)
                         If StatusVerifyInr Is Nothing Then Exit Sub
 
                         Dim CurrentStepRow As System.Data.DataRow
                         Dim RowSelection As System.Data.DataRow()
                         Dim strFilters As String = String.Empty
-                        strFilters = String.Format("{0} = {1}", "IdProcess", CInt(StatusVerifyInr.CurrentStep))
+                        strFilters = String.Format("{0} = {1}", "Tarea", CInt(StatusVerifyInr.CurrentStep))
                         RowSelection = dtbVerificationsTasks.Select(strFilters)
                         If Not RowSelection Is Nothing Then
                             If RowSelection.Count > 0 Then
@@ -290,10 +290,10 @@ Namespace Forms
 
                                 With CurrentStepRow
                                     .BeginEdit()
-                                    .Item("Status") = CLS_Process.GetImageFromCollection(StatusVerifyInr.Status)
+                                    .Item("Estatus") = CLS_Process.GetImageFromCollection(StatusVerifyInr.Status)
                                     ' A Nothing Message throws here and ends in the message box
                                     ' below, unlike StepMonitor, which skips Nothing.
-                                    .Item("De_cripcion") = StatusVerifyInr.Message.Trim
+                                    .Item("Mensaje") = StatusVerifyInr.Message.Trim
                                     .EndEdit()
 
                                 End With
@@ -407,17 +407,17 @@ Namespace Forms
                     ' skips it, while one from yesterday at 23:59 requires it. Any other value
                     ' keeps the checkbox default.
                     Select Case mConf.BackupFrecuency
-                        Case CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Never
+                        Case CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Nunca
                             ' Setting Checked also raises CheckedChanged, which writes doBackup,
                             ' but only when the value actually changes. The explicit assignment
                             ' covers the unchanged case.
                             Me.chk_BackupEbookDB.Checked = False
                             InstallManager.doBackup = False
-                        Case CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Always
+                        Case CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Siempre
                             Me.chk_BackupEbookDB.Checked = True
                             InstallManager.doBackup = True
 
-                        Case CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.AtLeastOnceADay
+                        Case CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.PorDia
                             Dim biz As New CoreFoundation.Chk_Net.BusinessLayer.CLS_LicenseServiceProxy
                             biz.LicenseServiceActive()
                             ' A ProjectCode that is not numeric makes CInt throw, and the catch

@@ -223,7 +223,7 @@ Partial Class xCNC280010
         'NumeroPasos
         '
         Me.NumeroPasos.Caption = "#Paso"
-        Me.NumeroPasos.FieldName = "idStep"
+        Me.NumeroPasos.FieldName = "Tarea"
         Me.NumeroPasos.Name = "NumeroPasos"
         Me.NumeroPasos.OptionsColumn.AllowEdit = False
         Me.NumeroPasos.OptionsColumn.ReadOnly = True
@@ -234,7 +234,7 @@ Partial Class xCNC280010
         'NombrePaso
         '
         Me.NombrePaso.Caption = "Nombre Paso"
-        Me.NombrePaso.FieldName = "Nombre Paso"
+        Me.NombrePaso.FieldName = "Proceso"
         Me.NombrePaso.Name = "NombrePaso"
         Me.NombrePaso.OptionsColumn.AllowEdit = False
         Me.NombrePaso.OptionsColumn.ReadOnly = True
@@ -246,7 +246,7 @@ Partial Class xCNC280010
         '
         Me.Estado.Caption = "Estado"
         Me.Estado.ColumnEdit = Me.RepositoryItemPictureEdit1
-        Me.Estado.FieldName = "Estado"
+        Me.Estado.FieldName = "Estatus"
         Me.Estado.Name = "Estado"
         Me.Estado.OptionsColumn.AllowEdit = False
         Me.Estado.OptionsColumn.ReadOnly = True
@@ -262,7 +262,7 @@ Partial Class xCNC280010
         '
         Me.Progress.Caption = "Progreso"
         Me.Progress.ColumnEdit = Me.RepositoryItemProgressBar2
-        Me.Progress.FieldName = "Progreso"
+        Me.Progress.FieldName = "ContadorMsg"
         Me.Progress.Name = "Progress"
         Me.Progress.OptionsColumn.AllowEdit = False
         Me.Progress.OptionsColumn.ReadOnly = True
@@ -359,7 +359,7 @@ Partial Class xCNC280010
         'NumeroPasosDetailsInstallGridView
         '
         Me.NumeroPasosDetailsInstallGridView.Caption = "#Paso"
-        Me.NumeroPasosDetailsInstallGridView.FieldName = "idStep"
+        Me.NumeroPasosDetailsInstallGridView.FieldName = "Tarea"
         Me.NumeroPasosDetailsInstallGridView.Name = "NumeroPasosDetailsInstallGridView"
         Me.NumeroPasosDetailsInstallGridView.OptionsColumn.AllowEdit = False
         Me.NumeroPasosDetailsInstallGridView.OptionsColumn.ReadOnly = True
@@ -370,7 +370,7 @@ Partial Class xCNC280010
         'NombrePasoDetailsInstallGridView
         '
         Me.NombrePasoDetailsInstallGridView.Caption = "Nombre Paso"
-        Me.NombrePasoDetailsInstallGridView.FieldName = "Nombre Paso"
+        Me.NombrePasoDetailsInstallGridView.FieldName = "Proceso"
         Me.NombrePasoDetailsInstallGridView.Name = "NombrePasoDetailsInstallGridView"
         Me.NombrePasoDetailsInstallGridView.OptionsColumn.AllowEdit = False
         Me.NombrePasoDetailsInstallGridView.OptionsColumn.ReadOnly = True
@@ -382,7 +382,7 @@ Partial Class xCNC280010
         '
         Me.EstadoImagenDetailsInstallGridView.Caption = "Estado Imagen"
         Me.EstadoImagenDetailsInstallGridView.ColumnEdit = Me.RepositoryItemPictureEdit2
-        Me.EstadoImagenDetailsInstallGridView.FieldName = "Estado"
+        Me.EstadoImagenDetailsInstallGridView.FieldName = "Estatus"
         Me.EstadoImagenDetailsInstallGridView.Name = "EstadoImagenDetailsInstallGridView"
         Me.EstadoImagenDetailsInstallGridView.OptionsColumn.AllowEdit = False
         Me.EstadoImagenDetailsInstallGridView.OptionsColumn.ReadOnly = True

@@ -137,17 +137,17 @@ Partial Public Class xCNC280010
                 ' Without a configuration, the checkbox and doBackup keep their defaults. Daily
                 ' backs up only when the ebook database's last backup is not from today.
                 Select Case config.BackupFrecuency
-                    Case MINETRA.CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Never
+                    Case MINETRA.CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Nunca
                         ' Setting Checked also raises CheckedChanged, which writes the same value
                         ' to doBackup.
                         Me.CheckEdit1.Checked = False
                         satelliteinstaller.doBackup = False
 
-                    Case MINETRA.CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Always
+                    Case MINETRA.CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Siempre
                         Me.CheckEdit1.Checked = True
                         satelliteinstaller.doBackup = True
 
-                    Case MINETRA.CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.Daily
+                    Case MINETRA.CoreFoundation.Estuder.EntityObjects.CLS_EstuderConfigurationInfo.backupsFrecuency.PorDia
                         Dim lCNLicSrv As New CLS_LicenseServiceProxy
                         lCNLicSrv.LicenseServiceActive()
                         Dim lectora = lCNLicSrv.GetProject(CInt(EVRERA.[GLOBAL].CONFIG.ProjectCode))
@@ -347,7 +347,7 @@ Partial Public Class xCNC280010
                     'This step is triggered when we finished run the method
                     bEnableEvents = False
 
-                Case "Update"
+                Case "Status"
                     If (e.Response.Obj IsNot Nothing) Then
                         Dim stepObject As CLS_SatelliteInstaller.StatusStep = TryCast(e.Response.Obj, CLS_SatelliteInstaller.StatusStep)
 
@@ -356,19 +356,19 @@ Partial Public Class xCNC280010
                             Dim strFilter As String = String.Empty
                             ' The step is cast to Integer to match the idStep column, giving a
                             ' filter such as "idStep = 3".
-                            strFilter = String.Format("{0} = {1}", "idStep", CInt(stepObject.CurrentStep))
+                            strFilter = String.Format("{0} = {1}", "Tarea", CInt(stepObject.CurrentStep))
                             Dim rows() As System.Data.DataRow = ValidarpasosTable.Select(strFilter)
 
                             If rows IsNot Nothing Then
                                 If rows.Count > 0 Then
                                     row = rows(0)
                                     row.BeginEdit()
-                                    row("Estado") = _
+                                    row("Estatus") = _
                                         CLS_Process.GetImageFromCollection(stepObject.Status)
                                     ' A negative amount leaves the previous progress in place, and
                                     ' a null message keeps the previous text.
                                     If stepObject.ProgressAmount >= 0 Then
-                                        row("Progreso") = stepObject.ProgressAmount
+                                        row("ContadorMsg") = stepObject.ProgressAmount
                                     End If
                                     If stepObject.Message IsNot Nothing Then row("Mensaje") = stepObject.Message
                                     row.EndEdit()
@@ -381,7 +381,7 @@ Partial Public Class xCNC280010
 
                     End If
 
-                Case "Verify"
+                Case "StatusVerify"
                     If (e.Response.Obj IsNot Nothing) Then
 
                         Dim stepVerifyObject As CLS_SatelliteInstaller.StatusVerifyStep = TryCast(e.Response.Obj, CLS_SatelliteInstaller.StatusVerifyStep)
@@ -389,14 +389,14 @@ Partial Public Class xCNC280010
                         If stepVerifyObject IsNot Nothing Then
 
                             Dim strFilter As String = String.Empty
-                            strFilter = String.Format("{0} = {1}", "idStep", CInt(stepVerifyObject.CurrentStep))
+                            strFilter = String.Format("{0} = {1}", "Tarea", CInt(stepVerifyObject.CurrentStep))
 
                             Dim rows() As System.Data.DataRow = pasosTable.Select(strFilter)
                             If rows IsNot Nothing Then
                                 If rows.Count > 0 Then
                                     Dim row As System.Data.DataRow = rows(0)
                                     row.BeginEdit()
-                                    row("Estado") = _
+                                    row("Estatus") = _
                                         CLS_Process.GetImageFromCollection(stepVerifyObject.Status)
                                     ' Unlike Update, the message is always overwritten, even with
                                     ' Nothing.

@@ -30,6 +30,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property Name As String = ""
         Public Property Tag As Object
 
+        ''' <summary>The data source of the grid that shows this view.</summary>
+        Public ReadOnly Property DataSource As Object
+            Get
+                Return If(_gridControl Is Nothing, Nothing, _gridControl.DataSource)
+            End Get
+        End Property
+
         Public Property GridControl As GridControl
             Get
                 Return _gridControl
