@@ -7,6 +7,10 @@ CREATE TABLE dbo.SISTEMA (
     SIST_NOMB NVARCHAR(100) NULL
 )
 GO
+CREATE PROCEDURE dbo.usp_sistema_tamino_DB @plsNombre_DB NVARCHAR(128) AS
+SELECT @plsNombre_DB AS nombre_db, SUM(size * 8) AS size_kb FROM sys.database_files WHERE type_desc = 'ROWS';
+SELECT CAST(SUM(size * 8) AS NVARCHAR(30)) AS size_lng FROM sys.database_files WHERE type_desc = 'ROWS'
+GO
 CREATE TABLE dbo.POPE_SIST (
     SIST_ID INT NOT NULL,
     SIST_CODI VARCHAR(8) NOT NULL,

@@ -36,6 +36,10 @@ CREATE TABLE dbo.CONFIG99 (
     BitacoraStorage INT NULL
 )
 GO
+CREATE PROCEDURE dbo.usp_sistema_tamino_DB @plsNombre_DB NVARCHAR(128) AS
+SELECT @plsNombre_DB AS nombre_db, SUM(size * 8) AS size_kb FROM sys.database_files WHERE type_desc = 'ROWS';
+SELECT CAST(SUM(size * 8) AS NVARCHAR(30)) AS size_lng FROM sys.database_files WHERE type_desc = 'ROWS'
+GO
 CREATE TABLE dbo.ProductInfo (
     Id INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EstuderVersion NVARCHAR(50) NULL
@@ -232,18 +236,5 @@ CREATE TABLE dbo.LOCALLICENSE (
     FIELD14 NVARCHAR(50) NULL,
     FIELD15 NVARCHAR(100) NULL,
     FIELD16 BIT NULL
-)
-GO
-CREATE TABLE dbo.PRODUCTOS_SATELITE (
-    NUM_DOC INT IDENTITY(1,1) PRIMARY KEY,
-    Name NVARCHAR(100) NOT NULL,
-    Version NVARCHAR(50) NULL,
-    Description NVARCHAR(400) NULL,
-    URL NVARCHAR(400) NULL,
-    ExeFile NVARCHAR(200) NULL,
-    Icon NVARCHAR(MAX) NULL,
-    ExpirationDate DATETIME NULL,
-    InstallationDate DATETIME NULL,
-    ProductLicense NVARCHAR(100) NULL
 )
 GO

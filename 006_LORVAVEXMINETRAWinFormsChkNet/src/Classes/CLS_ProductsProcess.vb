@@ -340,8 +340,8 @@ Public Class CLS_ProductsProcess
     Public Shared Function GetProducts(Project As CLS_ProjectInfo) As Generic.List(Of CLS_ProductoSatelliteInfo)
         Dim result As Generic.List(Of CLS_ProductoSatelliteInfo) = Nothing
         Try
-            ' data is an Object, so the later data.count is late-bound. The empty list is replaced
-            ' by whatever the service returns.
+            ' data is an Object, so the later data.Length is late-bound. The empty list is replaced
+            ' by the array the service returns.
             Dim data As Object = New Generic.List(Of ProductsService.CLS_ProductoInfo)
             Using webService As New ProductsService.Service
                 webService.AuthSoapHdValue = New ProductsService.AuthSoapHd
@@ -353,7 +353,7 @@ Public Class CLS_ProductsProcess
             End Using
             ' When there are no items, the result stays Nothing rather than an empty list, so
             ' callers must test for Nothing.
-            If Not data Is Nothing AndAlso data.count > 0 Then
+            If Not data Is Nothing AndAlso data.Length > 0 Then
                 Dim listData As New Generic.List(Of CLS_ProductoSatelliteInfo)
                 For Each item As ProductsService.CLS_ProductoInfo In data
                     Dim newItem As New CLS_ProductoSatelliteInfo
@@ -387,7 +387,7 @@ Public Class CLS_ProductsProcess
                 webService.AuthSoapHdValue.Password = CLS_Encryption.Encrypt(PasswordWebService)
                 data = webService.GetLastProducts(Project.LicenseSerial, Project.Id)
             End Using
-            If Not data Is Nothing AndAlso data.count > 0 Then
+            If Not data Is Nothing AndAlso data.Length > 0 Then
                 Dim listData As New Generic.List(Of CLS_ProductoSatelliteInfo)
                 For Each item As ProductsService.CLS_ProductoInfo In data
                     ' Only Name and Version are filled, which is all SaveVersionByName receives.

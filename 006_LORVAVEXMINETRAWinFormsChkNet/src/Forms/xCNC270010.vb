@@ -131,11 +131,9 @@ Namespace Forms
 
                     CLS_Process.PathFiles.DownloadFullFileName = mPath.DownloadFullFileName
 
-                    ' Takes the log folder as the text up to and including the last backslash, so
-                    ' "C:\a\log\x.txt" gives "C:\a\log\". With no backslash the folder is empty,
-                    ' CreateDirectory throws, and the failure is reported through the callback.
-                    If Not System.IO.Directory.Exists(.LogFullFileName.Substring(0, .LogFullFileName.LastIndexOf("\") + 1)) Then
-                        IO.Directory.CreateDirectory(.LogFullFileName.Substring(0, .LogFullFileName.LastIndexOf("\") + 1))
+                    ' The log's folder is made when missing.
+                    If Not System.IO.Directory.Exists(IO.Path.GetDirectoryName(.LogFullFileName)) Then
+                        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(.LogFullFileName))
                     End If
 
                     LogAdd = .LogFullFileName

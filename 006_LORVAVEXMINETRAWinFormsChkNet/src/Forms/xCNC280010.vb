@@ -515,11 +515,9 @@ Partial Public Class xCNC280010
             CLS_Process.PathFiles.DownloadFullFileName = pathsatellite.DownloadFullFileName
             CLS_Process.PathFiles.BackupFullFolderName = pathsatellite.BackupFullFolderName
             CLS_Process.PathFiles.BackupFullFileName = pathsatellite.BackupFullFileName
-            ' The folder is the log path up to and including its last backslash, so
-            ' "C:\a\b\log.txt" gives "C:\a\b\". A path with no backslash yields "", which
-            ' CreateDirectory rejects, and the Catch reports it as Completed_Files.
-            If Not Directory.Exists(pathsatellite.LogFullFileName.Substring(0, pathsatellite.LogFullFileName.LastIndexOf("\") + 1)) Then
-                Directory.CreateDirectory(pathsatellite.LogFullFileName.Substring(0, pathsatellite.LogFullFileName.LastIndexOf("\") + 1))
+            ' The log's folder is made when missing.
+            If Not Directory.Exists(Path.GetDirectoryName(pathsatellite.LogFullFileName)) Then
+                Directory.CreateDirectory(Path.GetDirectoryName(pathsatellite.LogFullFileName))
             End If
             satelliteinstaller.KeepDownloadedFile = False
             satelliteinstaller.isInstallProcess = False

@@ -11,6 +11,23 @@ CREATE TABLE [Templates] (
 )
 GO
 
+CREATE TABLE dbo.PRODUCTOS_SATELITE (
+    NUM_DOC INT IDENTITY(1,1) PRIMARY KEY,
+    Name NVARCHAR(100) NOT NULL,
+    Version NVARCHAR(50) NULL,
+    Description NVARCHAR(400) NULL,
+    URL NVARCHAR(400) NULL,
+    ExeFile NVARCHAR(200) NULL,
+    Icon NVARCHAR(MAX) NULL,
+    ExpirationDate DATETIME NULL,
+    InstallationDate DATETIME NULL,
+    ProductLicense NVARCHAR(100) NULL
+)
+GO
+CREATE PROCEDURE dbo.usp_sistema_tamino_DB @plsNombre_DB NVARCHAR(128) AS
+SELECT @plsNombre_DB AS nombre_db, SUM(size * 8) AS size_kb FROM sys.database_files WHERE type_desc = 'ROWS';
+SELECT CAST(SUM(size * 8) AS NVARCHAR(30)) AS size_lng FROM sys.database_files WHERE type_desc = 'ROWS'
+GO
 CREATE TABLE [Conf_Bloq] (
     [Id] INT IDENTITY(1,1) PRIMARY KEY,
     [Name] NVARCHAR(500) NULL,

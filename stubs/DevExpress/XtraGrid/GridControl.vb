@@ -100,8 +100,10 @@ Namespace DevExpress.XtraGrid
         End Property
 
         Public Sub RefreshDataSource()
-            Dim cm = TryCast(BindingContext(MyBase.DataSource, DataMember), CurrencyManager)
-            If cm IsNot Nothing Then cm.Refresh()
+            If MyBase.DataSource IsNot Nothing Then
+                Dim cm = TryCast(BindingContext(MyBase.DataSource, DataMember), CurrencyManager)
+                If cm IsNot Nothing Then cm.Refresh()
+            End If
             Attach()
         End Sub
 
@@ -216,6 +218,11 @@ Namespace DevExpress.XtraGrid
 
         Protected Overrides Sub OnCellFormatting(e As DataGridViewCellFormattingEventArgs)
             Dim c = TryCast(Columns(e.ColumnIndex).Tag, GridColumn)
+            ' An empty picture (DBNull) paints as no image; Mono's image cell can't convert DBNull.
+            If TypeOf Columns(e.ColumnIndex) Is DataGridViewImageColumn AndAlso IsDBNull(e.Value) Then
+                e.Value = Nothing
+                e.FormattingApplied = True
+            End If
             If c IsNot Nothing AndAlso View IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso Not Rows(e.RowIndex).IsNewRow Then
                 If c.UnboundType <> UnboundColumnType.Bound AndAlso TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn Then
                     e.Value = c.DisplayFormat.GetDisplayText(View.GetRowCellValue(e.RowIndex, c))

@@ -7,7 +7,7 @@ Namespace eBook.BusinessLayer.InternalBooks
 
     ''' <summary>
     ''' The project's product (satellite) catalogue, one row per product name in dbo.PRODUCTOS_SATELITE
-    ''' of the project's System database; SaveByNameDbMinetra keeps the same row in the corporate
+    ''' of the project's System (eBook) database; SaveByNameDbMinetra keeps the same row in the corporate
     ''' DbMinetra database (CONFIG_CORP).
     ''' </summary>
     Public Class CLS_ProductoSatelliteBAL

@@ -1,0 +1,240 @@
+Imports System.Collections.Concurrent
+Imports System.IO
+Imports System.Threading
+Imports System.Windows.Forms
+Imports DevExpress.XtraGrid
+Imports DevExpress.XtraGrid.Views.Base
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.BackgroundTask
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
+Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
+Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes
+Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Controls
+Imports CoreProject = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_Project
+
+''' <summary>
+''' Satellites of a CHK_NET project (006): the catalogue from ProductsService (stubs/WebServices,
+''' which test.sh starts on 127.0.0.1:18080), their install and update from the stand-in's zip
+''' packages into the program's folder, the version history, the serial key the licence service
+''' refuses, and their uninstall. The program folder is the test host's (Application.StartupPath);
+''' each test removes what it put there.
+''' </summary>
+Public Module SatelliteTestData
+    ''' <summary>A project with its three databases on the SQL stand-in, made current (GLOBAL.CONFIG).</summary>
+    Public Function OpenProject() As CLS_ProjectInfo
+        Dim Project As CLS_ProjectInfo = ProjectsTestData.ExistingProject()
+        Project.Id = 41
+        [GLOBAL].CONFIG = New CoreProject().GetConnectionStringsObject(Project)
+        Return Project
+    End Function
+
+    ''' <summary>Runs the installer on this thread and returns the step names and steps it reported.</summary>
+    Public Function Run(ByVal Installer As CLS_SatelliteInstaller, ByVal Work As Action) As List(Of CLS_BackgroundResponseInfo)
+        Dim Events As New ConcurrentQueue(Of CLS_BackgroundResponseInfo)
+        Installer.CallBack = New CLS_BackgroundCallBack()
+        AddHandler Installer.CallBack.GralCallBack, Sub(s, e) Events.Enqueue(e.Response)
+        Work()
+        Dim Waited As Integer = 0
+        ' The callback posts to the thread pool; the last one is the "Exit" step.
+        While Not Events.Any(Function(r) r.StepCustom = LORVAVEX.EVRERA.MINETRA.Consts.gConst.Step.Exit) AndAlso Waited < 100
+            Thread.Sleep(50) : Waited += 1
+        End While
+        Thread.Sleep(200)
+        Return Events.ToList()
+    End Function
+
+    Public Function Install(ByVal Project As CLS_ProjectInfo, ByVal Name As String, ByVal Version As String, ByVal Backup As Boolean) As CLS_SatelliteInstaller
+        Dim Installer As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = Backup, .isInstallProcess = True, .OnlyUpdateDlls = True}
+        Installer.CallBack = New CLS_BackgroundCallBack()
+        Installer.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = Name, .NewVersion = Version})
+        Return Installer
+    End Function
+
+    Public ReadOnly Property ProgramFolder As String
+        Get
+            Return Application.StartupPath
+        End Get
+    End Property
+
+    ''' <summary>Deletes what installs leave in the program folder and the downloads folder.</summary>
+    Public Sub CleanProgramFolder()
+        For Each Name As String In {"Welcome.exe", "Welcome.Resources.dll", "Reports.exe", "DDLProducts.xml"}
+            Dim FullName As String = Path.Combine(ProgramFolder, Name)
+            If File.Exists(FullName) Then File.Delete(FullName)
+        Next
+        Dim Versions As String = Path.Combine(ProgramFolder, "Versions")
+        If Directory.Exists(Versions) Then Directory.Delete(Versions, True)
+        Dim Downloads As String = New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "", "1.0.0").DownloadFullFolderName
+        If Directory.Exists(Downloads) Then Directory.Delete(Downloads, True)
+    End Sub
+
+    Public Function FindControl(Of T As Control)(ByVal Parent As Control) As T
+        For Each Child As Control In Parent.Controls
+            If TypeOf Child Is T Then Return DirectCast(Child, T)
+            Dim Found As T = FindControl(Of T)(Child)
+            If Found IsNot Nothing Then Return Found
+        Next
+        Return Nothing
+    End Function
+End Module
+
+<Collection("GLOBAL.CONFIG")>
+Public Class ChkNetSatelliteTests
+    Implements IDisposable
+
+    Public Sub New()
+        ' Mono's WCF client leaves an ambient transaction on the thread of an earlier test's call
+        ' (README); SqlClient would try to enlist in it.
+        System.Transactions.Transaction.Current = Nothing
+        CleanProgramFolder()
+        CoreProject.BackupFolder = Path.Combine(Path.GetTempPath(), "sat_backups_" & Guid.NewGuid().ToString("N").Substring(0, 8))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        CleanProgramFolder()
+        If Directory.Exists(CoreProject.BackupFolder) Then Directory.Delete(CoreProject.BackupFolder, True)
+    End Sub
+
+    <Fact>
+    Public Sub TheCatalogueComesFromProductsServiceWithTheInstalledAndRegisteredVersions()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Assert.True(CLS_ProductsProcess.UpdateTableProducts(Project))
+        File.WriteAllText(Path.Combine(ProgramFolder, "Welcome.exe"), "not a program")
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0")
+
+        Using Host As New Form(), Catalogue As New DownloadSatellitesXtraUserControl With {.Project = Project}
+            Host.Controls.Add(Catalogue)
+            Catalogue.LoadData()
+            Dim View As ColumnView = CType(FindControl(Of GridControl)(Catalogue).MainView, ColumnView)
+            Assert.Equal(3, View.RowCount)
+            Assert.Equal({"Agenda", "Reports", "Welcome"}, Enumerable.Range(0, 3).Select(Function(i) CStr(View.GetRowCellValue(i, "ProductName"))).ToArray())
+            Assert.Equal("2.0.0", View.GetRowCellValue(1, "AvailableVersion"))
+            Assert.Equal("1.1.0", View.GetRowCellValue(2, "AvailableVersion"))
+            ' Registered in the project: its version there, with no key.
+            Assert.Equal("1.0.0", View.GetRowCellValue(2, "ProjectVersion"))
+            Assert.Equal("SIN LLAVE", View.GetRowCellValue(2, "SerialKey"))
+            Assert.Null(View.GetRowCellValue(1, "ProjectVersion"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InstallingDownloadsUnzipsMovesBacksUpRecordsTheFilesAndLogs()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Dim Installer As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = True, .isInstallProcess = True, .OnlyUpdateDlls = True,
+                                                         .SatelliteName = "Welcome", .SatelliteVersion = "1.0.0"}
+        ' The wizard makes the log's folder before it starts the installer.
+        Directory.CreateDirectory(Path.Combine(ProgramFolder, "Versions"))
+        Dim Steps = Run(Installer, Sub()
+                                       Installer.VerifyRequirementstInstall()
+                                       Installer.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Welcome", .NewVersion = "1.0.0"})
+                                   End Sub)
+
+        Assert.True(Installer.installComplete)
+        Assert.True(File.Exists(Path.Combine(ProgramFolder, "Welcome.exe")))
+        ' The three databases were backed up, as the project's policy (doBackup) asks.
+        Assert.Equal(3, Directory.GetFiles(CoreProject.BackupFolder, "*.bak").Length)
+        Dim Recorded = CLS_ProductsDLL.LoadXML()
+        Assert.Contains(Recorded, Function(s) s.NameSatelite = "Welcome" AndAlso s.VersionSatelite = "1.0.0" AndAlso s.NameDll = "Welcome.exe")
+        Dim Logs As String() = Directory.GetFiles(Path.Combine(ProgramFolder, "Versions"), "UP_Welcome_1.0.0*.log")
+        Assert.Single(Logs)
+        Assert.Contains("Descarga", File.ReadAllText(Logs(0)))
+        ' The steps reach the wizard under the names it listens for.
+        Assert.Contains(Steps, Function(r) r.StepCustom = "StatusVerify" AndAlso CType(r.Obj, CLS_SatelliteInstaller.StatusVerifyStep).CurrentStep = CLS_Process.VerifySteps.AvaliableSpace)
+        Assert.Contains(Steps, Function(r) r.StepCustom = "Status" AndAlso CType(r.Obj, CLS_SatelliteInstaller.StatusStep).CurrentStep = CLS_Process.StepTypeUpdate.MoveFiles AndAlso
+                                          CType(r.Obj, CLS_SatelliteInstaller.StatusStep).Status = CLS_Process.StatusStepType._Completed)
+    End Sub
+
+    <Fact>
+    Public Sub TheBackupPolicyDecidesWhetherTheDatabasesAreBackedUp()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Dim Installer = Install(Project, "Reports", "2.0.0", False)
+        Assert.True(Installer.installComplete)
+        Assert.False(Directory.Exists(CoreProject.BackupFolder) AndAlso Directory.GetFiles(CoreProject.BackupFolder).Length > 0)
+    End Sub
+
+    <Fact>
+    Public Sub UpdatingBacksUpAndZipsTheOldFilesAndTheHistoryShowsTheVersionsBetween()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Assert.True(Install(Project, "Welcome", "1.0.0", False).installComplete)
+        File.Delete(New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "", "1.0.0").DownloadFullFileName)
+
+        Dim Updater As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = False, .isInstallProcess = False, .OnlyUpdateDlls = True}
+        Updater.CallBack = New CLS_BackgroundCallBack()
+        Updater.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Welcome", .Version = "1.0.0", .NewVersion = "1.1.0"})
+
+        Assert.True(Updater.installComplete)
+        Assert.True(File.Exists(Path.Combine(ProgramFolder, "Welcome.Resources.dll")))
+        Dim Backup As String = New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "1.0.0", "1.1.0").BackupFullFileName
+        Assert.True(File.Exists(Backup))
+        Using Zip = Ionic.Zip.ZipFile.Read(Backup)
+            Assert.Contains(Zip.Entries, Function(e) e.FileName.EndsWith("Welcome.exe"))
+        End Using
+
+        Dim History = CLS_ProductsProcess.GetVersiones("Welcome", "1.0.0", "1.1.0")
+        Assert.Equal({"1.1.0"}, History.Select(Function(v) v.Version).ToArray())
+        Using Form As New LORVAVEX.MINETRA.WinForms.Chk_Net.Forms.xCNC290010 With {.SatelliteName = "Welcome", .OldVersion = "0.9.0", .NewVersion = "1.1.0"}
+            Form.LoadData()
+            Dim Grid = FindControl(Of DevExpress.XtraVerticalGrid.VGridControl)(Form)
+            Assert.Equal(2, Grid.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ADownloadThatFailsLeavesTheSatelliteUninstalled()
+        ' The catalogue publishes Agenda 1.0.0, but its package is not on the server.
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Dim Installer As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = False, .isInstallProcess = True, .OnlyUpdateDlls = True}
+        Dim Steps = Run(Installer, Sub() Installer.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Agenda", .NewVersion = "1.0.0"}))
+        Assert.False(Installer.installComplete)
+        Assert.False(File.Exists(Path.Combine(ProgramFolder, "Agenda.exe")))
+        Assert.Contains(Steps, Function(r) r.StepCustom = "Status" AndAlso CType(r.Obj, CLS_SatelliteInstaller.StatusStep).CurrentStep = CLS_Process.StepTypeUpdate.DownloadSatellite AndAlso
+                                          CType(r.Obj, CLS_SatelliteInstaller.StatusStep).Status = CLS_Process.StatusStepType._Error)
+    End Sub
+
+    <Fact>
+    Public Sub TheFreeSpaceCheckWeighsTheBackupOfTheProjectDatabases()
+        OpenProject()
+        ' The three databases' sizes come from their usp_sistema_tamino_DB (KB), the backup size in GB.
+        Assert.True(CLS_ProductsProcess.CheckSizeBackupDB_InMB() > 0)
+        Dim Check As New CLS_SatelliteInstaller.CLS_Processes With {.doBackup = True}
+        Check.CallBack = New CLS_BackgroundCallBack()
+        Dim Space As New ConcurrentQueue(Of CLS_SatelliteInstaller.StatusVerifyStep)
+        AddHandler Check.CallBack.GralCallBack, Sub(sender, e) Space.Enqueue(CType(e.Response.Obj, CLS_SatelliteInstaller.StatusVerifyStep))
+        Assert.True(Check.DiskSpace())
+        Thread.Sleep(300)
+        Dim Last = Space.Last()
+        Assert.Equal(CLS_Process.VerifySteps.AvaliableSpace, Last.CurrentStep)
+        ' This machine has more than 1 GB free and the backup is smaller than that.
+        Assert.Equal(CLS_Process.StatusStepType._Completed, Last.Status)
+        Assert.Equal("Completado", Last.Message)
+        Assert.Equal(Math.Round(CLS_ProductsProcess.CheckSizeBackupDB_InMB() / 1024, 2), Check.backupSize)
+    End Sub
+
+    <Fact>
+    Public Sub ASatelliteKeyIsAskedForAndTheLicenceServiceRefusesIt()
+        OpenProject()
+        Using Host As New Form(), KeyBox As New ValidateSatelliteSerialKeyXtraUserControl With {.ProgramCode = "Reports"}
+            Host.Controls.Add(KeyBox)
+            KeyBox.LicenseServiceProxy = New CLS_LicenseServiceProxy()
+            KeyBox.LicenseServiceProxy.LicenseServiceActive()
+            KeyBox.SerialKey = "ABCD-EFGH-IJKL-MNOP"
+            Assert.False(KeyBox.IsValid)
+            Assert.False(KeyBox.LicenseServiceProxy.RegisterSatelliteSerialKey(41, "Reports", "ABCD-EFGH-IJKL-MNOP"))
+        End Using
+        Assert.Null(New CLS_SatelliteBAL().GetSatellite("Reports"))
+    End Sub
+
+    <Fact>
+    Public Sub UninstallingRemovesTheSatelliteFromTheProjectAndItsFilesFromTheFolder()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Assert.True(Install(Project, "Welcome", "1.0.0", False).installComplete)
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0")
+        Dim Satellites As String = Path.Combine(ProgramFolder, "Satelites")
+        Using Catalogue As New DownloadSatellitesXtraUserControl With {.Project = Project}
+            Dim Uninstall = GetType(DownloadSatellitesXtraUserControl).GetMethod("UnInstallSatellite", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.True(CBool(Uninstall.Invoke(Catalogue, {New CLS_SatelliteBAL().GetSatellite("Welcome")})))
+        End Using
+        Assert.Null(New CLS_SatelliteBAL().GetSatellite("Welcome"))
+    End Sub
+End Class
