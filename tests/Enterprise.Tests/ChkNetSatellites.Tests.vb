@@ -100,21 +100,24 @@ Public Class ChkNetSatelliteTests
     Public Sub TheCatalogueComesFromProductsServiceWithTheInstalledAndRegisteredVersions()
         Dim Project As CLS_ProjectInfo = OpenProject()
         Assert.True(CLS_ProductsProcess.UpdateTableProducts(Project))
-        File.WriteAllText(Path.Combine(ProgramFolder, "Welcome.exe"), "not a program")
+        Assert.True(Install(Project, "Welcome", "1.0.0", False).installComplete)
         Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0")
 
         Using Host As New Form(), Catalogue As New DownloadSatellitesXtraUserControl With {.Project = Project}
             Host.Controls.Add(Catalogue)
             Catalogue.LoadData()
             Dim View As ColumnView = CType(FindControl(Of GridControl)(Catalogue).MainView, ColumnView)
-            Assert.Equal(3, View.RowCount)
-            Assert.Equal({"Agenda", "Reports", "Welcome"}, Enumerable.Range(0, 3).Select(Function(i) CStr(View.GetRowCellValue(i, "ProductName"))).ToArray())
+            Assert.Equal({"Agenda", "Reports", "Welcome"}, Enumerable.Range(0, View.RowCount).Select(Function(i) CStr(View.GetRowCellValue(i, "ProductName"))).ToArray())
             Assert.Equal("2.0.0", View.GetRowCellValue(1, "AvailableVersion"))
-            Assert.Equal("1.1.0", View.GetRowCellValue(2, "AvailableVersion"))
-            ' Registered in the project: its version there, with no key.
-            Assert.Equal("1.0.0", View.GetRowCellValue(2, "ProjectVersion"))
-            Assert.Equal("SIN LLAVE", View.GetRowCellValue(2, "SerialKey"))
+            Assert.Equal("", View.GetRowCellValue(1, "InstalledVersion"))
             Assert.Null(View.GetRowCellValue(1, "ProjectVersion"))
+            ' Welcome: 1.0.0 in the program folder and in the project, 1.1.0 published.
+            Assert.Equal("1.1.0", View.GetRowCellValue(2, "AvailableVersion"))
+            Assert.Equal("1.0.0.0", View.GetRowCellValue(2, "InstalledVersion"))
+            Assert.Equal("1.0.0", View.GetRowCellValue(2, "ProjectVersion"))
+            Assert.True(CBool(View.GetRowCellValue(2, "IsInstalled")))
+            Assert.True(CBool(View.GetRowCellValue(2, "UpdateAvailable")))
+            Assert.Equal("SIN LLAVE", View.GetRowCellValue(2, "SerialKey"))
         End Using
     End Sub
 

@@ -27,8 +27,15 @@ Namespace DevExpress.Utils.Behaviors
     ''' <summary>Holds behaviours attached to controls; the project only creates it.</summary>
     Public Class BehaviorManager
         Inherits Component
+        Implements ISupportInitialize
 
         Public Sub New()
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
 
         Public Sub New(ByVal container As IContainer)
