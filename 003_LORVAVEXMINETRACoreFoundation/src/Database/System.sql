@@ -36,6 +36,10 @@ CREATE TABLE dbo.CONFIG99 (
     BitacoraStorage INT NULL
 )
 GO
+CREATE PROCEDURE dbo.usp_sistema_tamino_DB @plsNombre_DB NVARCHAR(128) AS
+SELECT @plsNombre_DB AS nombre_db, SUM(size * 8) AS size_kb FROM sys.database_files WHERE type_desc = 'ROWS';
+SELECT CAST(SUM(size * 8) AS NVARCHAR(30)) AS size_lng FROM sys.database_files WHERE type_desc = 'ROWS'
+GO
 CREATE TABLE dbo.ProductInfo (
     Id INT IDENTITY(1,1) NOT NULL PRIMARY KEY,
     EstuderVersion NVARCHAR(50) NULL
