@@ -149,8 +149,8 @@ Public Class MigrateProjectsXtraUserControl
 
             ' These editors replace the designer's image combo on the Estatus and Progreso
             ' columns.
-            Me.GridColumn6.ColumnEdit = Funciones.GetStatusRepositoryItemImageComboBox(False)
-            Me.GridColumn4.ColumnEdit = Funciones.GetStatusRepositoryItemImageComboBox(False)
+            Me.GridColumn6.ColumnEdit = Classes.Funciones.GetStatusRepositoryItemImageComboBox(False)
+            Me.GridColumn4.ColumnEdit = Classes.Funciones.GetStatusRepositoryItemImageComboBox(False)
 
         Catch ex As Exception
             MessageBox.Show(String.Format("Execute sub LayoutControl2_Load {0}", ex.Message))
@@ -408,7 +408,7 @@ Public Class MigrateProjectsXtraUserControl
         Dim idxRow As Integer
         Dim objProcessStatus As New ProcessStatus With {
             .TypeProcess = TypeProcess.Download,
-            .Status = Funciones.StatusProcess.Downloading, .Message = String.Empty}
+            .Status = Classes.Funciones.StatusProcess.Downloading, .Message = String.Empty}
         Dim idxProject As Integer
         Dim SQLConn As String
         Dim j As Integer = 0
@@ -468,7 +468,7 @@ Public Class MigrateProjectsXtraUserControl
                             If DataAccess.SqlHelper.IsHostAvailable(sqlServer, 2) Then
 
                                 With objProcessStatus
-                                    .Status = Funciones.StatusProcess.Downloading
+                                    .Status = Classes.Funciones.StatusProcess.Downloading
                                     .ProjectName = _currentProject
                                     .StepProcess = StepProcess.Projects
                                     ' Progress accumulates over all projects in one ProcessStatus.
@@ -547,7 +547,7 @@ Public Class MigrateProjectsXtraUserControl
                                     ' [GLOBAL].CONFIG. When it is unreachable the project gets no
                                     ' product rows.
                                     If DataAccess.SqlHelper.IsHostAvailable([GLOBAL].CONFIG.Server, 5) Then
-                                        Dim objList As List(Of CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites()
+                                        Dim objList As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites()
                                         AppendProductos(objList, CInt(_currentProjectId), _currentProject)
                                     End If
 
@@ -559,7 +559,7 @@ Public Class MigrateProjectsXtraUserControl
                                 objProcessStatus.StepProcess = StepProcess.Products
                                 Call FireProcess(objProcessStatus)
                             Else
-                                objProcessStatus.Status = Funciones.StatusProcess.Fail
+                                objProcessStatus.Status = Classes.Funciones.StatusProcess.Fail
                                 objProcessStatus.Index = idxProject
                                 ' An unreachable host resets Progress to the count of projects
                                 ' tried so far; the third of five shows 60 percent.
@@ -572,7 +572,7 @@ Public Class MigrateProjectsXtraUserControl
 
                         Catch ex As Exception
                             With objProcessStatus
-                                .Status = Funciones.StatusProcess.Fail
+                                .Status = Classes.Funciones.StatusProcess.Fail
                                 .Index = idxRow
                                 ' Rounds partial progress up to the next whole project, e.g. 2.4
                                 ' becomes 3.
@@ -593,7 +593,7 @@ Public Class MigrateProjectsXtraUserControl
             If obj.CancellationPending Then
                 obj.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "CancelProcess"})
             Else
-                objProcessStatus.Status = Funciones.StatusProcess.Fail
+                objProcessStatus.Status = Classes.Funciones.StatusProcess.Fail
                 objProcessStatus.Index = idxProject
                 objProcessStatus.Progress = Math.Ceiling(objProcessStatus.Progress)
                 objProcessStatus.ProjectId = CInt(_currentProjectId)
@@ -954,7 +954,7 @@ Public Class MigrateProjectsXtraUserControl
                     Try
                         idx += 1
                         _projectObj = projectWS.GetEntityObject(dr)
-                        obj_st.Status = Funciones.StatusProcess.Processing
+                        obj_st.Status = Classes.Funciones.StatusProcess.Processing
                         obj_st.ProjectName = _projectObj.ConfigurationName
                         obj_st.StepProcess = StepProcess.Projects
                         obj_st.Index = idx
@@ -990,7 +990,7 @@ Public Class MigrateProjectsXtraUserControl
                             Dim arrGroups As DataRow()
                             Dim arrGroupsImport As DataRow()
 
-                            obj_st.Status = Funciones.StatusProcess.Success
+                            obj_st.Status = Classes.Funciones.StatusProcess.Success
                             obj_st.StepProcess = StepProcess.Projects
                             ' Five steps of 0.2 per project; after the first of three projects the
                             ' bar reads 1.0 * 100 / 3 = 33.
@@ -1020,7 +1020,7 @@ Public Class MigrateProjectsXtraUserControl
                                 End If
                             End If
 
-                            obj_st.Status = Funciones.StatusProcess.Success
+                            obj_st.Status = Classes.Funciones.StatusProcess.Success
                             obj_st.StepProcess = StepProcess.Groups
                             obj_st.Progress += 0.2
                             Call Me.NotifyProcess(obj_st)
@@ -1043,7 +1043,7 @@ Public Class MigrateProjectsXtraUserControl
                                 End If
                             End If
 
-                            obj_st.Status = Funciones.StatusProcess.Success
+                            obj_st.Status = Classes.Funciones.StatusProcess.Success
                             obj_st.StepProcess = StepProcess.Puess
                             obj_st.Progress += 0.2
                             Call Me.NotifyProcess(obj_st)
@@ -1132,7 +1132,7 @@ Public Class MigrateProjectsXtraUserControl
 
                             End If
 
-                            obj_st.Status = Funciones.StatusProcess.Success
+                            obj_st.Status = Classes.Funciones.StatusProcess.Success
                             obj_st.StepProcess = StepProcess.Users
                             obj_st.Progress += 0.2
                             Call Me.NotifyProcess(obj_st)
@@ -1140,7 +1140,7 @@ Public Class MigrateProjectsXtraUserControl
                             System.Threading.Thread.Sleep(100)
 
                             'Start procces for ebooks
-                            obj_st.Status = Funciones.StatusProcess.Processing
+                            obj_st.Status = Classes.Funciones.StatusProcess.Processing
                             obj_st.StepProcess = StepProcess.Products
                             Call Me.NotifyProcess(obj_st)
 
@@ -1160,7 +1160,7 @@ Public Class MigrateProjectsXtraUserControl
                                             Dim productId As Integer = productBL.SaveByName(productBL.GetEntityObject(row))
                                             ' When the save throws, only IdMinetra is reset;
                                             ' IdEstatus keeps the 0 given by AppendProductos.
-                                            row("IdEstatus") = If(productId > 0, Funciones.StatusProcess.Success, Funciones.StatusProcess.Fail)
+                                            row("IdEstatus") = If(productId > 0, Classes.Funciones.StatusProcess.Success, Classes.Funciones.StatusProcess.Fail)
                                             row("IdMinetra") = If(productId > 0, productId, 0)
                                         Catch ex As Exception
                                             row("IdMinetra") = 0
@@ -1172,7 +1172,7 @@ Public Class MigrateProjectsXtraUserControl
 
                             End If
 
-                            obj_st.Status = Funciones.StatusProcess.Success
+                            obj_st.Status = Classes.Funciones.StatusProcess.Success
                             obj_st.StepProcess = StepProcess.Products
                             obj_st.Progress += 0.2
                             obj_st.Message = "Successful process"
@@ -1518,7 +1518,7 @@ Public Class MigrateProjectsXtraUserControl
     ''' Agrega los productos de cada satélite del proyecto
     ''' </summary>
     ''' <remarks></remarks>
-    Private Sub AppendProductos(ByVal satellites As List(Of CLS_SatelliteInfo), ByVal projectId As Integer, ByVal projectName As String)
+    Private Sub AppendProductos(ByVal satellites As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo), ByVal projectId As Integer, ByVal projectName As String)
 
         Dim row As DataRow
         Dim objProduct As Object
@@ -1528,7 +1528,7 @@ Public Class MigrateProjectsXtraUserControl
                 CreateProductosTable()
             End If
 
-            For Each satellite As CLS_SatelliteInfo In satellites
+            For Each satellite As CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo In satellites
 
                 row = _Productos.NewRow
                 ' Satellites with no product of the same name are skipped; the new row is simply

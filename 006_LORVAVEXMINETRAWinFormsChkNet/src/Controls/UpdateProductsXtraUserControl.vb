@@ -278,7 +278,7 @@ Public Class UpdateProductsXtraUserControl
                             If Not IsDBNull(r(GridColumn9.FieldName)) AndAlso r(GridColumn9.FieldName) = 4 Then PendingUpdate = True
                         Next
 
-                        ProductsMain(GridColumn_StatusProject.FieldName) = If(PendingUpdate, Classes.Funciones.StatusProduct.StatusRequiredUpdate, Classes.Funciones.StatusProduct.StatusUpdated)
+                        ProductsMain(GridColumn_StatusProject.FieldName) = If(PendingUpdate, Classes.Funciones.StatusProduct.UpdateAvailable, Classes.Funciones.StatusProduct.Updated)
 
                     End If
                 Next

@@ -38,10 +38,18 @@ Namespace BusinessLayer
         End Function
 
         ''' <summary>The Passwords database (users, groups, positions, permissions).</summary>
-        Public ReadOnly Property PassConnectionString As String
+        ''' <summary>Set, it points the configuration at that server, login and Passwords database.</summary>
+        Public Property PassConnectionString As String
             Get
                 Return BuildConnectionString(DbPass)
             End Get
+            Set(value As String)
+                Dim Builder As New SqlConnectionStringBuilder(value)
+                Server = Builder.DataSource
+                Username = If(Builder.IntegratedSecurity, String.Empty, Builder.UserID)
+                Password = If(Builder.IntegratedSecurity, String.Empty, Builder.Password)
+                DbPass = Builder.InitialCatalog
+            End Set
         End Property
         Public ReadOnly Property CONN_STRING_PASS As String
             Get
