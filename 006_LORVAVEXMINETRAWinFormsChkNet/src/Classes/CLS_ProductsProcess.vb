@@ -18,8 +18,8 @@ Public Class CLS_ProductsProcess
     ''' Shared initializers run once, before first use of the class. If decryption fails, every
     ''' member call fails with a type initialization error.
     ''' </summary>
-    Private Shared UserNameWebService As String = CLS_Encryption.AES256_Decrypt("ENCRYPTED_WEBSERVICE_USER")
-    Private Shared PasswordWebService As String = CLS_Encryption.AES256_Decrypt("ENCRYPTED_WEBSERVICE_PASSWORD")
+    Private Shared UserNameWebService As String = CLS_Encryption.AES256_Decrypt(My.MySettings.Default.ProductsServiceUser)
+    Private Shared PasswordWebService As String = CLS_Encryption.AES256_Decrypt(My.MySettings.Default.ProductsServicePassword)
 #End Region
 
 
@@ -32,7 +32,7 @@ Public Class CLS_ProductsProcess
     Public Shared Function IsConectedToInternet() As Boolean
         Try
             ' Any lookup failure, not only a missing connection, is reported as False.
-            Dns.GetHostEntry("www.google.com")
+            Dns.GetHostEntry(My.MySettings.Default.InternetCheckHost)
             Return True
         Catch
             Return False
@@ -340,8 +340,8 @@ Public Class CLS_ProductsProcess
     Public Shared Function GetProducts(Project As CLS_ProjectInfo) As Generic.List(Of CLS_ProductoSatelliteInfo)
         Dim result As Generic.List(Of CLS_ProductoSatelliteInfo) = Nothing
         Try
-            ' data is an Object, so the later data.count is late-bound. The empty list is replaced
-            ' by whatever the service returns.
+            ' data is an Object, so the later data.Length is late-bound. The empty list is replaced
+            ' by the array the service returns.
             Dim data As Object = New Generic.List(Of ProductsService.CLS_ProductoInfo)
             Using webService As New ProductsService.Service
                 webService.AuthSoapHdValue = New ProductsService.AuthSoapHd
@@ -353,7 +353,7 @@ Public Class CLS_ProductsProcess
             End Using
             ' When there are no items, the result stays Nothing rather than an empty list, so
             ' callers must test for Nothing.
-            If Not data Is Nothing AndAlso data.count > 0 Then
+            If Not data Is Nothing AndAlso data.Length > 0 Then
                 Dim listData As New Generic.List(Of CLS_ProductoSatelliteInfo)
                 For Each item As ProductsService.CLS_ProductoInfo In data
                     Dim newItem As New CLS_ProductoSatelliteInfo
@@ -387,7 +387,7 @@ Public Class CLS_ProductsProcess
                 webService.AuthSoapHdValue.Password = CLS_Encryption.Encrypt(PasswordWebService)
                 data = webService.GetLastProducts(Project.LicenseSerial, Project.Id)
             End Using
-            If Not data Is Nothing AndAlso data.count > 0 Then
+            If Not data Is Nothing AndAlso data.Length > 0 Then
                 Dim listData As New Generic.List(Of CLS_ProductoSatelliteInfo)
                 For Each item As ProductsService.CLS_ProductoInfo In data
                     ' Only Name and Version are filled, which is all SaveVersionByName receives.
@@ -483,7 +483,7 @@ Public Class CLS_ProductsProcess
                 listArchivosTotalRequeridos.AddRange(listaArchivosNuevos)
             End If
 
-            Dim sats As List(Of CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites
+            Dim sats As List(Of CoreFoundation.CHK_NET.EntityObjects.CLS_SatelliteInfo) = New CLS_SatelliteBAL().GetSatellites
             For Each sat In sats
                 ' The product being removed is left out, so its own old version never counts as
                 ' required. Every other satellite adds the files of the version its exe on disk
