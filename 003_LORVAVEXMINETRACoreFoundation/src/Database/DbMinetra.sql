@@ -124,16 +124,6 @@ CREATE TABLE dbo.CONFIG99 (
     BitacoraStorage INT NULL
 )
 GO
-CREATE TABLE dbo.PRODUCTOS_SATELITE (
-    NUM_DOC INT IDENTITY(1,1) PRIMARY KEY,
-    Name NVARCHAR(100) NOT NULL,
-    Version NVARCHAR(50) NULL,
-    Description NVARCHAR(400) NULL,
-    URL NVARCHAR(400) NULL,
-    ExeFile NVARCHAR(200) NULL,
-    Icon NVARCHAR(MAX) NULL,
-    ExpirationDate DATETIME NULL,
-    InstallationDate DATETIME NULL,
-    ProductLicense NVARCHAR(100) NULL
-)
+-- The project each product row of DbMinetra belongs to (the products view relates them).
+ALTER TABLE dbo.PRODUCTOS_SATELITE ADD Id_Project INT NULL
 GO

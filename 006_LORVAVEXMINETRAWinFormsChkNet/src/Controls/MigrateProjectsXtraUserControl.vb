@@ -538,6 +538,7 @@ Public Class MigrateProjectsXtraUserControl
 
                                     'Set connection for ebook
                                     [GLOBAL].CONFIG.DbSystem = CStr(_Projects.AsEnumerable().ElementAtOrDefault(idxRow)("EbookDatabase"))
+                                    [GLOBAL].CONFIG.DbEstuder = CStr(_Projects.AsEnumerable().ElementAtOrDefault(idxRow)("EstuderDatabase"))
                                     [GLOBAL].CONFIG.Username = CStr(_Projects.AsEnumerable().ElementAtOrDefault(idxRow)("EbookUser"))
                                     [GLOBAL].CONFIG.Server = CStr(_Projects.AsEnumerable().ElementAtOrDefault(idxRow)("EbookServer"))
                                     [GLOBAL].CONFIG.Password = CStr(_Projects.AsEnumerable().ElementAtOrDefault(idxRow)("EbookPassword"))
@@ -1157,7 +1158,7 @@ Public Class MigrateProjectsXtraUserControl
                                     For Each row As DataRow In dr_selected
 
                                         Try
-                                            Dim productId As Integer = productBL.SaveByName(productBL.GetEntityObject(row))
+                                            Dim productId As Integer = productBL.SaveByNameDbMinetra(productBL.GetEntityObject(row))
                                             ' When the save throws, only IdMinetra is reset;
                                             ' IdEstatus keeps the 0 given by AppendProductos.
                                             row("IdEstatus") = If(productId > 0, Classes.Funciones.StatusProcess.Success, Classes.Funciones.StatusProcess.Fail)
@@ -1417,6 +1418,7 @@ Public Class MigrateProjectsXtraUserControl
         _Projects.Columns.Add("IdSts", GetType(Int32))
         _Projects.Columns.Add("MsgError")
         _Projects.Columns.Add("Envio")
+        _Projects.Columns.Add("IdServer")
         Dim objKeyFields(0) As DataColumn
         ' With ID as primary key, a project id repeated by the service makes Rows.Add in
         ' ToDataTable throw. Its catch shows a message and the function returns Nothing.
@@ -1508,7 +1510,8 @@ Public Class MigrateProjectsXtraUserControl
         _Productos.Columns.Add("saved", GetType(String))
         _Productos.Columns.Add("level", GetType(String))
         _Productos.Columns.Add("Description", GetType(String))
-        _Productos.Columns.Add("ExpirationDate_del_Programa", GetType(String))
+        _Productos.Columns.Add("ExpirationDate", GetType(String))
+        _Productos.Columns.Add("Name", GetType(String))
         _Productos.Columns.Add("CreationDate_del_Programa", GetType(String))
         _Productos.Columns.Add("Serial_key_del_Programa", GetType(String))
 
@@ -1545,7 +1548,8 @@ Public Class MigrateProjectsXtraUserControl
                     row("saved") = objProduct.saved
                     row("level") = objProduct.level
                     row("Description") = objProduct.Description
-                    row("ExpirationDate_del_Programa") = satellite.ExpirationDate
+                    row("ExpirationDate") = satellite.ExpirationDate
+                    row("Name") = satellite.ProgramCode
                     row("Serial_key_del_Programa") = satellite.SerialKey
                     row("CreationDate_del_Programa") = satellite.CreationDate
 

@@ -68,7 +68,7 @@ Partial Class UpdateProductsXtraUserControl
         'GridColumn6
         '
         Me.GridColumn6.Caption = "Producto"
-        Me.GridColumn6.FieldName = "GridColumn_ProductName"
+        Me.GridColumn6.FieldName = "Name"
         Me.GridColumn6.Name = "GridColumn6"
         Me.GridColumn6.Visible = True
         Me.GridColumn6.VisibleIndex = 0
@@ -83,7 +83,7 @@ Partial Class UpdateProductsXtraUserControl
         'GridColumn8
         '
         Me.GridColumn8.Caption = "Fecha Modificación"
-        Me.GridColumn8.FieldName = "GridColumn_DateModified"
+        Me.GridColumn8.FieldName = "ExpirationDate"
         Me.GridColumn8.Name = "GridColumn8"
         Me.GridColumn8.Visible = True
         Me.GridColumn8.VisibleIndex = 1
@@ -92,7 +92,7 @@ Partial Class UpdateProductsXtraUserControl
         'GridColumn10
         '
         Me.GridColumn10.Caption = "Versión"
-        Me.GridColumn10.FieldName = "GridColumn_VerProduct"
+        Me.GridColumn10.FieldName = "Version"
         Me.GridColumn10.Name = "GridColumn10"
         Me.GridColumn10.Visible = True
         Me.GridColumn10.VisibleIndex = 2
@@ -148,7 +148,7 @@ Partial Class UpdateProductsXtraUserControl
         'GridColumn2
         '
         Me.GridColumn2.Caption = "Proyecto"
-        Me.GridColumn2.FieldName = "GridColumn_ProjectName"
+        Me.GridColumn2.FieldName = "Nombre"
         Me.GridColumn2.Name = "GridColumn2"
         '
         'GridColumn3

@@ -224,7 +224,7 @@ Public Class UpdateProductsXtraUserControl
     Private Function _GetProductsWithLicense()
         Try
 
-            Dim Results = (New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProductoSatelliteBAL).GetProductosTable()
+            Dim Results = (New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProductoSatelliteBAL With {.ConnectionString = EVRERA.[GLOBAL].CONFIG_CORP.DbMinetraConnectionString}).GetProductosTable()
             Return Results
 
         Catch ex As Exception

@@ -272,7 +272,7 @@ Partial Class xCNC300010
         Me.LayoutControlItem5.Location = New System.Drawing.Point(100, 0)
         Me.LayoutControlItem5.Name = "LayoutControlItem5"
         Me.LayoutControlItem5.Size = New System.Drawing.Size(536, 24)
-        Me.LayoutControlItem5.Text = "Servidor"
+        Me.LayoutControlItem5.Text = "BD Minetra"
         Me.LayoutControlItem5.TextSize = New System.Drawing.Size(68, 13)
         '
         'EmptySpaceItem1
@@ -315,7 +315,7 @@ Partial Class xCNC300010
         Me.LayoutControlItem3.Location = New System.Drawing.Point(100, 72)
         Me.LayoutControlItem3.Name = "LayoutControlItem3"
         Me.LayoutControlItem3.Size = New System.Drawing.Size(536, 24)
-        Me.LayoutControlItem3.Text = "BD Minetra"
+        Me.LayoutControlItem3.Text = "Servidor"
         Me.LayoutControlItem3.TextSize = New System.Drawing.Size(68, 13)
         '
         'EmptySpaceItem2

@@ -66,11 +66,11 @@ Public Class xCNC300010
 
                 Me.M = New CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo()
                 With Me.M
-                    .MinetraServer = Me.TextEdit2.Text.Trim()
+                    .MinetraServer = Me.ComboBoxEdit1.Text.Trim()
                     .MinetraUser = Me.TextEdit3.Text.Trim()
                     ' Surrounding spaces are trimmed from the password as well, in both M and P.
                     .MinetraPassword = Me.TextEdit4.Text.Trim()
-                    .RalriRabase = Me.ComboBoxEdit1.Text.Trim()
+                    .RalriRabase = Me.TextEdit2.Text.Trim()
                     ' Throws on the first empty field before any thread starts. The catch below
                     ' shows the message and keeps the page.
                     Me.ValidateDataCreateProject()
@@ -80,10 +80,10 @@ Public Class xCNC300010
                 ' M feeds database creation and the global settings.
                 Me.P = New CLS_SQLConnectionInfo()
                 With Me.P
-                    .Server = Me.TextEdit2.Text.Trim()
+                    .Server = Me.ComboBoxEdit1.Text.Trim()
                     .UserName = Me.TextEdit3.Text.Trim()
                     .Password = Me.TextEdit4.Text.Trim()
-                    .Database = Me.ComboBoxEdit1.Text.Trim()
+                    .Database = Me.TextEdit2.Text.Trim()
                 End With
 
                 ' Database creation runs on its own thread through R. The worker reports Begin,

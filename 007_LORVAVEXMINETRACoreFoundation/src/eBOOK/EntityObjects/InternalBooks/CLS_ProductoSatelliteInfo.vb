@@ -26,6 +26,11 @@ Public Class CLS_ProductoSatelliteInfo
     Public Property ExpirationDate As DateTime
     Public Property License As String
     Public Property InstallationDate As DateTime
+    ''' <summary>The product's licence as the migration to DbMinetra copies it: its id, signature, save date and level.</summary>
+    Public Property idProduct As String
+    Public Property signature As String
+    Public Property saved As String
+    Public Property level As String
 
 #End Region
 
