@@ -229,6 +229,8 @@ Public Class ChkNetSetupTests
                     CType(SetupUi.Member(Root, "EmailTextEdit"), Control).Text = "root@example.org"
                     Pages.PerformClick("Next")
                     Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex >= 3), String.Join(" | ", Ui.Messages))
+                    ' The migration page asks the licence service for the licence's projects; the stand-in has none.
+                    Assert.True(SetupUi.PumpUntil(Function() Ui.Messages.Any(Function(m) m.Contains("No projects were found for the license key"))), String.Join(" | ", Ui.Messages))
                     Assert.Equal("RT", Scalar(DbName, "SELECT USUA_INIC FROM usuario WHERE USUA_LOGI = 'root'"))
                     Assert.Equal(1, CInt(Scalar(DbName, "SELECT COUNT(*) FROM REL_GROUP_USER r JOIN ROLES g ON g.GROU_ID = r.Group_Id JOIN usuario u ON u.USUA_ID = r.User_Id WHERE u.USUA_LOGI = 'root' AND g.GROU_NOMB = 'Administrador'")))
                     Using Service As New DbWs.Service()

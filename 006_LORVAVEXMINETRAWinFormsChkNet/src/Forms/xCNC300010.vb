@@ -42,10 +42,12 @@ Public Class xCNC300010
                 T = New CLS_BackgroundCallBack()
                 AddHandler T.GralCallBack, New EventHandler(Of CLS_BackgroundResponse)(AddressOf AddSuperUserGralCallBack)
                 ' LicenseInfo and LicenseServiceProxy must be set before the form loads. They are
-                ' copied into the administrator control here, and LicenseInfo is also read by both
-                ' workers.
+                ' copied into the administrator and migration controls here, and LicenseInfo is also
+                ' read by both workers.
                 Me.BasicCreateSuperUserUserControl1.LicenseInfo = Me.LicenseInfo
                 Me.BasicCreateSuperUserUserControl1.LicenseServiceProxy = Me.LicenseServiceProxy
+                Me.MigrateProjectsXtraUserControl5.LicenseInfo = Me.LicenseInfo
+                Me.MigrateProjectsXtraUserControl5.LicenseServiceProxy = Me.LicenseServiceProxy
                 U = New CTRL_LoadingSplash(Me, CTRL_LoadingSplash.eLoadingType.Large, DevExpress.Utils.HorzAlignment.Center)
             Catch ex As Exception
                 MessageBox.Show(String.Format("Error en la carga del formulario: {0}", ex.Message), eSystemMessageCaption.Evsato, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
