@@ -224,7 +224,7 @@ Public Class UpdateProductsXtraUserControl
     Private Function _GetProductsWithLicense()
         Try
 
-            Dim Results = (New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProductoSatelliteBAL).GetProductosTable()
+            Dim Results = (New CoreFoundation.eBook.BusinessLayer.InternalBooks.CLS_ProductoSatelliteBAL With {.ConnectionString = EVRERA.[GLOBAL].CONFIG_CORP.DbMinetraConnectionString}).GetProductosTable()
             Return Results
 
         Catch ex As Exception
@@ -278,7 +278,7 @@ Public Class UpdateProductsXtraUserControl
                             If Not IsDBNull(r(GridColumn9.FieldName)) AndAlso r(GridColumn9.FieldName) = 4 Then PendingUpdate = True
                         Next
 
-                        ProductsMain(GridColumn_StatusProject.FieldName) = If(PendingUpdate, Classes.Funciones.StatusProduct.StatusRequiredUpdate, Classes.Funciones.StatusProduct.StatusUpdated)
+                        ProductsMain(GridColumn_StatusProject.FieldName) = If(PendingUpdate, Classes.Funciones.StatusProduct.UpdateAvailable, Classes.Funciones.StatusProduct.Updated)
 
                     End If
                 Next

@@ -42,10 +42,12 @@ Public Class xCNC300010
                 T = New CLS_BackgroundCallBack()
                 AddHandler T.GralCallBack, New EventHandler(Of CLS_BackgroundResponse)(AddressOf AddSuperUserGralCallBack)
                 ' LicenseInfo and LicenseServiceProxy must be set before the form loads. They are
-                ' copied into the administrator control here, and LicenseInfo is also read by both
-                ' workers.
+                ' copied into the administrator and migration controls here, and LicenseInfo is also
+                ' read by both workers.
                 Me.BasicCreateSuperUserUserControl1.LicenseInfo = Me.LicenseInfo
                 Me.BasicCreateSuperUserUserControl1.LicenseServiceProxy = Me.LicenseServiceProxy
+                Me.MigrateProjectsXtraUserControl5.LicenseInfo = Me.LicenseInfo
+                Me.MigrateProjectsXtraUserControl5.LicenseServiceProxy = Me.LicenseServiceProxy
                 U = New CTRL_LoadingSplash(Me, CTRL_LoadingSplash.eLoadingType.Large, DevExpress.Utils.HorzAlignment.Center)
             Catch ex As Exception
                 MessageBox.Show(String.Format("Error en la carga del formulario: {0}", ex.Message), eSystemMessageCaption.Evsato, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -66,11 +68,11 @@ Public Class xCNC300010
 
                 Me.M = New CoreFoundation.CHK_NET.EntityObjects.CLS_ProjectInfo()
                 With Me.M
-                    .MinetraServer = Me.TextEdit2.Text.Trim()
+                    .MinetraServer = Me.ComboBoxEdit1.Text.Trim()
                     .MinetraUser = Me.TextEdit3.Text.Trim()
                     ' Surrounding spaces are trimmed from the password as well, in both M and P.
                     .MinetraPassword = Me.TextEdit4.Text.Trim()
-                    .RalriRabase = Me.ComboBoxEdit1.Text.Trim()
+                    .RalriRabase = Me.TextEdit2.Text.Trim()
                     ' Throws on the first empty field before any thread starts. The catch below
                     ' shows the message and keeps the page.
                     Me.ValidateDataCreateProject()
@@ -80,10 +82,10 @@ Public Class xCNC300010
                 ' M feeds database creation and the global settings.
                 Me.P = New CLS_SQLConnectionInfo()
                 With Me.P
-                    .Server = Me.TextEdit2.Text.Trim()
+                    .Server = Me.ComboBoxEdit1.Text.Trim()
                     .UserName = Me.TextEdit3.Text.Trim()
                     .Password = Me.TextEdit4.Text.Trim()
-                    .Database = Me.ComboBoxEdit1.Text.Trim()
+                    .Database = Me.TextEdit2.Text.Trim()
                 End With
 
                 ' Database creation runs on its own thread through R. The worker reports Begin,
