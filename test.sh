@@ -6,6 +6,10 @@ cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Enterprise.sln -nologo -v:q || exit 1
 
+# One run at a time on this machine: the web-service stand-in's port is fixed by the settings.
+exec 9>/tmp/enterprise-test.lock
+flock 9
+
 port_busy() { (exec 3<>"/dev/tcp/127.0.0.1/$1") 2>/dev/null; }
 pids=()
 dirs=()

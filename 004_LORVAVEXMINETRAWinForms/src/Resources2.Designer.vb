@@ -82,7 +82,12 @@ Friend Module Resources2
     '''  Busca una cadena traducida.
     '''</summary>
     Friend Function StringResource1() As String
-        Return GetResourceManager().GetString(StringTable.a(1296872498), resourceCulture)
+        Try
+            Return GetResourceManager().GetString(StringTable.a(1296872498), resourceCulture)
+        Catch ex As Global.System.Resources.MissingManifestResourceException
+            ' The resource's name is hidden text, so no resource answers it: its marker stands in.
+            Return StringTable.a(1296872498)
+        End Try
     End Function
     
     '''<summary>

@@ -51,6 +51,24 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
             Return SqlHelper.ExecuteDatatable(sql, ConnectionString)
         End Function
 
+        ''' <summary>
+        ''' The rows the help offers: its query (or its whole table when it has none), narrowed by
+        ''' ParentFilter (a row filter such as "Zona = 'N'") when one is given.
+        ''' </summary>
+        Public Function GetHelpTable(ByVal Help As CLS_TabEstInfo, ByVal ParentFilter As String) As DataTable
+            Dim rows As DataTable = If(String.IsNullOrWhiteSpace(Help.Code),
+                                       SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM [{0}]", Help.TableName.Trim), ConnectionString),
+                                       GetHelpRows(Help))
+            If String.IsNullOrWhiteSpace(ParentFilter) Then Return rows
+            rows.DefaultView.RowFilter = ParentFilter
+            Return rows.DefaultView.ToTable()
+        End Function
+
+        ''' <summary>How many rows the help offers under ParentFilter.</summary>
+        Public Function GetHelpTableLength(ByVal Help As CLS_TabEstInfo, ByVal ParentFilter As String) As Integer
+            Return GetHelpTable(Help, ParentFilter).Rows.Count
+        End Function
+
     End Class
 
     ''' <summary>The links between book fields and helps.</summary>

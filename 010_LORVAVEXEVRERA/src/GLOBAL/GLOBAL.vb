@@ -12,4 +12,6 @@ Public Module [GLOBAL]
     Public Property SateliteProductVersion As String = String.Empty
     ''' <summary>When True the system configuration is read from the corporate DbMinetra.</summary>
     Public Property LoadFromDbMinetra As Boolean
+    ''' <summary>Prefix that names a field in a parameter string: prefix, field name, "*", value (up to ";").</summary>
+    Public Const GS_BCParser_ReferenceByName As String = "@"
 End Module
