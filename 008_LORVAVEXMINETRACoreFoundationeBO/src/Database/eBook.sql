@@ -463,3 +463,31 @@ CREATE PROCEDURE u_ID_RELACIA_BLOQUEO_a @CVE_ENC_BLOQ INT, @NUM_DOC INT, @CVE_EN
 AS
 UPDATE ID_RELACIA_BLOQUEO SET CVE_BLOQ = @CVE_ENC_BLOQ, NUM_DOC = @NUM_DOC WHERE CVE_ENC = @CVE_ENC
 GO
+
+CREATE TABLE [iProceduresDb] (
+    [Id] INT IDENTITY(1,1) PRIMARY KEY,
+    [Code] NVARCHAR(100) NULL,
+    [Name] NVARCHAR(200) NULL,
+    [Description] NVARCHAR(500) NULL,
+    [StoredProcedure] NVARCHAR(200) NULL,
+    [InteractiveMode] BIT NULL,
+    [ConfirmationMenssage] NVARCHAR(500) NULL
+)
+GO
+
+CREATE TABLE [iProgramParameters] (
+    [Id] INT IDENTITY(1,1) PRIMARY KEY,
+    [ProcedureId] INT NULL,
+    [Type] NVARCHAR(50) NULL,
+    [Name] NVARCHAR(100) NULL,
+    [Description] NVARCHAR(200) NULL,
+    [FieldType] NVARCHAR(50) NULL,
+    [Comparator] NVARCHAR(20) NULL,
+    [DefaultValue] NVARCHAR(500) NULL,
+    [EnvironmentVariable] INT NULL,
+    [IdHelp] INT NULL,
+    [Mandatory] BIT NULL,
+    [Read_Only] BIT NULL,
+    [FatherField] NVARCHAR(100) NULL
+)
+GO

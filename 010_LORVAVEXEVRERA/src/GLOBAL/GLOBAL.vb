@@ -14,4 +14,8 @@ Public Module [GLOBAL]
     Public Property LoadFromDbMinetra As Boolean
     ''' <summary>Prefix that names a field in a parameter string: prefix, field name, "*", value (up to ";").</summary>
     Public Const GS_BCParser_ReferenceByName As String = "@"
+    ''' <summary>Key of a menu element's parameter values that names the one document to open.</summary>
+    Public Const c_ACTIONDOCFILTER As String = "ACTIONDOCFILTER"
+    ''' <summary>Caption of the messages of procedure runs.</summary>
+    Public Const c_EXECPROC As String = "Ejecutar procedimiento"
 End Module

@@ -16,6 +16,13 @@ Namespace Estuder.DataLayer
                                            DB.P("@Date", Now), DB.P("@User", User))
         End Sub
 
+        ''' <summary>Opens session SessionId when it exists and is not closed; otherwise the session id is 0.</summary>
+        Public Sub New(ByVal SessionId As Integer)
+            _ConnectionString = DB.EstuderConnectionString()
+            Dim Row As DataRow = DB.FirstRow("SELECT Sess_Id FROM SESS_HDR WHERE Sess_Id = @Session AND Closed = 0", _ConnectionString, DB.P("@Session", SessionId))
+            _SessionId = If(Row Is Nothing, 0, SessionId)
+        End Sub
+
         Public Function getSessionId() As Integer
             Return _SessionId
         End Function
