@@ -334,8 +334,33 @@ Namespace eBOOK
             End Using
         End Sub
 
-        ''' <summary>Not offered: the library has no workbook reader for detail rows.</summary>
+        ''' <summary>
+        ''' Adds detail rows from the first sheet of a workbook the user chooses: its first row
+        ''' names the columns, each further row is a detail (columns the book lacks are skipped).
+        ''' </summary>
         Public Sub ImportarDetallesDesdeExcel()
+            If [ReadOnly] OrElse BookDoc Is Nothing Then Return
+            Using dialog As New OpenFileDialog() With {.Filter = "Excel (*.xlsx;*.xls)|*.xlsx;*.xls"}
+                If dialog.ShowDialog() <> DialogResult.OK Then Return
+                Using stream As New IO.FileStream(dialog.FileName, IO.FileMode.Open, IO.FileAccess.Read)
+                    Dim sheet As NPOI.SS.UserModel.ISheet = NPOI.SS.UserModel.WorkbookFactory.Create(stream).GetSheetAt(0)
+                    Dim header As NPOI.SS.UserModel.IRow = sheet.GetRow(sheet.FirstRowNum)
+                    Dim formatter As New NPOI.SS.UserModel.DataFormatter()
+                    For r As Integer = sheet.FirstRowNum + 1 To sheet.LastRowNum
+                        Dim source As NPOI.SS.UserModel.IRow = sheet.GetRow(r)
+                        If source Is Nothing Then Continue For
+                        Dim detail As DataRow = BookDoc.dtDet.NewRow()
+                        For c As Integer = header.FirstCellNum To header.LastCellNum - 1
+                            Dim name As String = formatter.FormatCellValue(header.GetCell(c)).Trim
+                            If name = String.Empty OrElse Not BookDoc.dtDet.Columns.Contains(name) OrElse {"ID", "NUM_DOC"}.Contains(name.ToUpper) Then Continue For
+                            Dim text As String = formatter.FormatCellValue(source.GetCell(c))
+                            detail(name) = If(text = String.Empty, DBNull.Value, Convert.ChangeType(text, BookDoc.dtDet.Columns(name).DataType))
+                        Next
+                        BookDoc.dtDet.Rows.Add(detail)
+                    Next
+                End Using
+                RaiseEvent OnSetProgramMessage(Me, String.Format("Detalles importados de {0}", dialog.FileName))
+            End Using
         End Sub
 #End Region
 
