@@ -19,7 +19,7 @@ Public Class BookRelationsXtraUserControl
 
         Try
             If MasterBookId > 0 AndAlso ComplementaryBookIds IsNot Nothing AndAlso ComplementaryBookIds.Count > 0 Then
-                Dim help As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_HELP()
+                Dim help As New LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_HELP()
                 ' The relation table is read once and shared by every companion control added in
                 ' the loop.
                 Dim dtb As DataTable = help.GetBookRelations(MasterBookId)
@@ -62,7 +62,7 @@ Public Class BookRelationsXtraUserControl
                     dbServerName = ComplementaryConnectionString.Split(";"c)(0).Replace("server=", String.Empty)
                     IsCurrentServer = String.Equals(MasterServer, dbServerName, StringComparison.InvariantCultureIgnoreCase)
                 End If
-                Dim help As New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_HELP() With {.ConnectionString = MasterConnectionString}
+                Dim help As New LORVAVEX.MINETRA.CoreFoundation.eBook.DataLayer.CLS_HELP() With {.ConnectionString = MasterConnectionString}
                 Dim dtb As DataTable = help.GetBookRelations(MasterBookData.Id)
                 ' The server name stays empty unless the companion book is external and on a
                 ' different server than the master, compared case-insensitively.

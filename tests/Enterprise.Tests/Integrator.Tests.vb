@@ -1,0 +1,47 @@
+Imports System.Windows.Forms
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
+Imports LORVAVEX.MINETRA.WinForms.eBook.Controls
+
+''' <summary>
+''' The integrator's windows and controls of the WinForms library (004) on an eBook database of
+''' the SQL Server stand-in: the book-relations control and the integrator configuration wizard.
+''' </summary>
+<Collection("GLOBAL.CONFIG")>
+Public Class IntegratorTests
+    Implements IClassFixture(Of EBookFixture)
+
+    Private ReadOnly Db As EBookFixture
+
+    Public Sub New(ByVal Fixture As EBookFixture)
+        Db = Fixture
+        Db.Use()
+    End Sub
+
+    Private Function BookId(ByVal Name As String, ParamArray Fields As String()) As Integer
+        Dim existing = New CLS_Book().GetBook(Name)
+        If existing IsNot Nothing Then Return existing.Id
+        Return Db.CreateBook(Name, Fields.Select(Function(f) EBookFixture.Field(f)).ToArray()).Id
+    End Function
+
+    <Fact>
+    Public Sub BookRelationsPairAMasterFieldWithAComplementaryFieldAndRefuseAnUnpairedOne()
+        Dim master = BookId("RelPedidos", "Folio", "Cliente")
+        Dim complementary = BookId("RelClientes", "Clave", "Nombre")
+        Using host As New Form()
+            Dim relations As New LORVAVEX.MINETRA.WinForms.eBook.Controls.BookRelationsXtraUserControl() With {.Dock = DockStyle.Fill}
+            host.Controls.Add(relations)
+            host.Show()
+            Assert.True(relations.LoadRelations(master, complementary, "Cliente", String.Empty))
+            Application.DoEvents()
+            Dim relation = relations.RelationConainerXtraScrollableControl.Controls.OfType(Of BookRelationXtraUserControl)().Single()
+            Assert.Equal({"Folio", "Cliente"}, CType(relation.MasterBookFieldsLookUpEdit.Properties.DataSource, DataTable).AsEnumerable().Select(Function(r) CStr(r(0))).ToArray())
+            Assert.Equal("Cliente", relation.MasterBookFieldsLookUpEdit.EditValue)
+            Assert.False(relations.RelationConfigurationIsValid())
+
+            relation.ComplementaryBookFieldsLookUpEdit.EditValue = "Clave"
+            Assert.True(relations.RelationConfigurationIsValid())
+        End Using
+    End Sub
+
+End Class
