@@ -342,7 +342,11 @@ CREATE TABLE [iIntegradorConfig] (
     [Nombre] NVARCHAR(500) NULL,
     [Descripcion] NVARCHAR(500) NULL,
     [ScheduleId] INT NULL,
-    [UsarAgenda] BIT NULL
+    [UsarAgenda] BIT NULL,
+    [ViewKey] NVARCHAR(500) NULL,
+    [ShowEmailButton] BIT NULL,
+    [SummaryTypeNum] BIT NULL,
+    [RefreshDataTime] INT NULL
 )
 GO
 

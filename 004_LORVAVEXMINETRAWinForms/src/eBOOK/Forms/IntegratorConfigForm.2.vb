@@ -71,8 +71,6 @@ Partial Public Class IntegratorConfigForm
 
     Friend WithEvents laySpinValue As LayoutControlItem
 
-    Public Property IntegratorConfigInfo As CLS_IntegratorConfig_Info
-
     Public Property idConfiguracion As Integer
 
     ''' <summary>
@@ -107,7 +105,7 @@ Partial Public Class IntegratorConfigForm
                     Else
                         ' A configuration that was already set opens with the layout controls
                         ' disabled.
-                        Me.layEbControls.Enabled = False
+                        Me.pnlIntegratorConfig_Step1.Enabled = False
                     End If
 
                     Me.SetProgramMessage(StringTable.a(1296988807))

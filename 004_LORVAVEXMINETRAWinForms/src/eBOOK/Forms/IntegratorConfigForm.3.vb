@@ -24,19 +24,19 @@ Partial Public Class IntegratorConfigForm
             If IntegratorConfigInfo IsNot Nothing Then
 
                 'Data Bindings
-                Me.eTextBox000.DataBindings.Add("Text", Me.IntegratorConfigInfo, "Identificador")
-                Me.eTextBox001.DataBindings.Add("Text", Me.IntegratorConfigInfo, "Descripcion")
-                Me.eTextBox002.DataBindings.Add("Text", Me.IntegratorConfigInfo, "Detalle2")
-                Me.eButtonEdit002.DataBindings.Add("Text", Me.IntegratorConfigInfo, "ERPBIKey")
-                Me.eLookUpEdit003.DataBindings.Add("Text", Me.IntegratorConfigInfo, "SchedKey")
-                Me.eTextBox005.DataBindings.Add("Text", Me.IntegratorConfigInfo, "SourceFolder")
-                Me.eLookUpEdit004.DataBindings.Add("Text", Me.IntegratorConfigInfo, "DetailFolder")
-                Me.eTextBox007.DataBindings.Add("Text", Me.IntegratorConfigInfo, "SummaryFolder")
-                Me.eTextBox008.DataBindings.Add("Text", Me.IntegratorConfigInfo, "ProcessFolder")
+                Me.treStructureCodeRows_Step1.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "Key")
+                Me.txtTreeDesc_Step1.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "Description")
+                Me.txtTreeName_Step1.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "Name")
+                Me.luCodeDocuments.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "ViewKey")
+                Me.txtCtrlGroupLevel_Step3.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "BookName")
+                Me.btnAssignTree_Step1.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "UseSchedule")
+                Me.cboTree_Step2.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "ScheduleKey")
+                Me.btnAddTree_Step1.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "ShowEmailButton")
+                Me.ctrlRowLimit.DataBindings.Add("EditValue", Me.IntegratorConfigInfo, "RefreshDataTime")
 
                 'Fill combo with books
                 Dim tbBooks As DataTable = New CLS_Book().GetSimpleHelpTable()
-                With eLookUpEdit003.Properties
+                With txtCtrlGroupLevel_Step3.Properties
                     ' Display and value use the same column 1, so EditValue is that column's text,
                     ' and that value is what GetBookInfo receives when the book changes.
                     .DisplayMember = tbBooks.Columns(1).ColumnName
@@ -46,7 +46,7 @@ Partial Public Class IntegratorConfigForm
 
                 'Fill combo with schedule configs
                 Dim tbSchedConfigs As DataTable = New CLS_ScheduleConfigBAL().GetSimpleHelpTable()
-                With eLookUpEdit004.Properties
+                With cboTree_Step2.Properties
                     ' The value comes from column 1 and the display from column 2, so the bound
                     ' text is the column 1 value, not the shown text.
                     .ValueMember = tbSchedConfigs.Columns(1).ColumnName
@@ -57,7 +57,7 @@ Partial Public Class IntegratorConfigForm
                 ' A new record (Id 0 or below) always starts checked; a saved record is checked
                 ' only when SummaryTypeNum is False, so the box shows the inverse of the stored
                 ' flag.
-                chkType.Checked = If(IntegratorConfigInfo.Id > 0,
+                btnEditTree_Step1.Checked = If(IntegratorConfigInfo.Id > 0,
                     If(IntegratorConfigInfo.SummaryTypeNum, False, True), True)
 
             End If
@@ -72,32 +72,32 @@ Partial Public Class IntegratorConfigForm
         Try
 
             ' A value of only spaces counts as empty.
-            If eTextBox000.EditValue Is Nothing OrElse
-                String.IsNullOrWhiteSpace(eTextBox000.EditValue.ToString()) Then
+            If treStructureCodeRows_Step1.EditValue Is Nothing OrElse
+                String.IsNullOrWhiteSpace(treStructureCodeRows_Step1.EditValue.ToString()) Then
 
                 MessageBox.Show(My.Resources.UIMessages.RequiredFields,
                     My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                eTextBox000.Focus()
+                treStructureCodeRows_Step1.Focus()
                 Return False
 
             End If
 
-            If eTextBox001.EditValue Is Nothing OrElse
-                String.IsNullOrWhiteSpace(eTextBox001.EditValue.ToString()) Then
+            If txtTreeDesc_Step1.EditValue Is Nothing OrElse
+                String.IsNullOrWhiteSpace(txtTreeDesc_Step1.EditValue.ToString()) Then
 
                 MessageBox.Show(My.Resources.UIMessages.RequiredFields,
                     My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                eTextBox001.Focus()
+                txtTreeDesc_Step1.Focus()
                 Return False
 
             End If
 
-            If eLookUpEdit003.EditValue Is Nothing OrElse
-                String.IsNullOrWhiteSpace(eLookUpEdit003.EditValue.ToString()) Then
+            If txtCtrlGroupLevel_Step3.EditValue Is Nothing OrElse
+                String.IsNullOrWhiteSpace(txtCtrlGroupLevel_Step3.EditValue.ToString()) Then
 
                 MessageBox.Show(My.Resources.UIMessages.RequiredFields,
                     My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                eLookUpEdit003.Focus()
+                txtCtrlGroupLevel_Step3.Focus()
                 Return False
 
             End If
@@ -106,11 +106,11 @@ Partial Public Class IntegratorConfigForm
             ' identifier. If IntegratorConfigInfo is Nothing, the exception is caught below and
             ' the page does not advance.
             If IntegratorConfigInfo.Id <= 0 AndAlso
-                New CLS_IntegratorConfig_BAL().IntegratorExists(eTextBox000.EditValue.ToString()) Then
+                New CLS_IntegratorConfig_BAL().IntegratorExists(treStructureCodeRows_Step1.EditValue.ToString()) Then
 
                 MessageBox.Show(String.Format(My.Resources.UIMessages.IntegratorExists,
-                    eTextBox000.EditValue.ToString().Trim()), My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                eTextBox000.Focus()
+                    treStructureCodeRows_Step1.EditValue.ToString().Trim()), My.Resources.UIMessages.Warning, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                treStructureCodeRows_Step1.Focus()
                 Return False
 
             End If
@@ -187,8 +187,8 @@ Partial Public Class IntegratorConfigForm
         Try
 
             If e.Button.Kind = DevExpress.XtraEditors.Controls.ButtonPredefines.Right Then
-                eButtonEdit002.ClosePopup()
-                eButtonEdit002.EditValue = String.Empty
+                luCodeDocuments.ClosePopup()
+                luCodeDocuments.EditValue = String.Empty
                 ' Hidden after clearing; UpdateClearButtonVisibility shows it again once a value
                 ' is entered.
                 e.Button.Visible = False
@@ -207,8 +207,8 @@ Partial Public Class IntegratorConfigForm
 
             ' Buttons(1) is the clear button; it shows only while there is a non-blank value, for
             ' example hidden for "  " and shown for "A1".
-            eButtonEdit002.Properties.Buttons(1).Visible = eButtonEdit002.EditValue IsNot Nothing AndAlso
-                                                            Not String.IsNullOrWhiteSpace(eButtonEdit002.EditValue.ToString())
+            luCodeDocuments.Properties.Buttons(1).Visible = luCodeDocuments.EditValue IsNot Nothing AndAlso
+                                                            Not String.IsNullOrWhiteSpace(luCodeDocuments.EditValue.ToString())
 
         Catch ex As Exception
             MessageBox.Show(String.Format(My.Resources.UIMessages.ErrorChangingEditValueButtons, ex.Message),
@@ -244,13 +244,13 @@ Partial Public Class IntegratorConfigForm
 
             ' An empty book disables the view editor, so a view can only be picked once a book is
             ' set.
-            If eLookUpEdit003.EditValue IsNot Nothing AndAlso
-                Not String.IsNullOrWhiteSpace(eLookUpEdit003.EditValue.ToString()) Then
+            If e.NewValue IsNot Nothing AndAlso
+                Not String.IsNullOrWhiteSpace(e.NewValue.ToString()) Then
 
                 'Fill combo with views
                 Dim dtChecksTemp As DataTable = CLS_View.GetSimpleHelpTable(
-                    CType(New CLS_Book().GetBookInfo(eLookUpEdit003.EditValue), CLS_BookInfo).Id)
-                With eButtonEdit002.Properties
+                    CType(New CLS_Book().GetBookInfo(e.NewValue), CLS_BookInfo).Id)
+                With luCodeDocuments.Properties
                     .DataSource = dtChecksTemp
                     .DisplayMember = dtChecksTemp.Columns(1).ColumnName
                     .ValueMember = dtChecksTemp.Columns(1).ColumnName
@@ -259,14 +259,14 @@ Partial Public Class IntegratorConfigForm
                     ' after that, a book change clears ViewKey and hides the clear button so a
                     ' view from the previous book is not kept.
                     If e.OldValue IsNot Nothing Then
-                        eButtonEdit002.Properties.Buttons(1).Visible = False
+                        luCodeDocuments.Properties.Buttons(1).Visible = False
                         IntegratorConfigInfo.ViewKey = Nothing
                     End If
 
                 End With
-                eButtonEdit002.Enabled = True
+                luCodeDocuments.Enabled = True
             Else
-                eButtonEdit002.Enabled = False
+                luCodeDocuments.Enabled = False
             End If
 
         Catch ex As Exception
@@ -307,23 +307,23 @@ Partial Public Class IntegratorConfigForm
 #End Region
 
     Private Sub LoadPagesData(sender As Object, e As EventArgs)
-        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
-        CTRL_IntegratorPages1.CargarDatos()
+        CtrlIntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CtrlIntegratorPages1.CargarDatos()
     End Sub
 
     Private Sub AddPage(sender As Object, e As EventArgs)
-        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
-        CTRL_IntegratorPages1.Agregar()
+        CtrlIntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CtrlIntegratorPages1.Agregar()
     End Sub
 
     Private Sub DeletePage(sender As Object, e As EventArgs)
-        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
-        CTRL_IntegratorPages1.Borrar()
+        CtrlIntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CtrlIntegratorPages1.Borrar()
     End Sub
 
     Private Sub EditPage(sender As Object, e As EventArgs)
-        CTRL_IntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
-        CTRL_IntegratorPages1.Editar()
+        CtrlIntegratorPages1.IntegratorConfigInfo = IntegratorConfigInfo
+        CtrlIntegratorPages1.Editar()
     End Sub
 
 #Region "Processes"
@@ -340,10 +340,10 @@ Partial Public Class IntegratorConfigForm
                 ' yet passes an Id of 0 or below.
                 .IdConfiguracion = IntegratorConfigInfo.Id
             End With
-            CTRL_Processes1.ProcessInfo = NewProcessInfo
-            CTRL_Processes1.ShowGeneralInfoGroup = True
-            CTRL_Processes1.bStart = True
-            CTRL_Processes1.LoadData()
+            ctrlProcessInfo10.ProcessInfo = NewProcessInfo
+            ctrlProcessInfo10.ShowGeneralInfoGroup = True
+            ctrlProcessInfo10.bStart = True
+            ctrlProcessInfo10.LoadData()
 
 #End Region
         Catch ex As Exception
@@ -353,15 +353,15 @@ Partial Public Class IntegratorConfigForm
     End Sub
 
     Private Sub AddProcess(sender As Object, e As EventArgs)
-        CTRL_Processes1.Add(False)
+        ctrlProcessInfo10.Add(False)
     End Sub
 
     Private Sub DeleteProcess(sender As Object, e As EventArgs)
-        CTRL_Processes1.Delete()
+        ctrlProcessInfo10.Delete()
     End Sub
 
     Private Sub EditProcess(sender As Object, e As EventArgs)
-        CTRL_Processes1.Edit(False)
+        ctrlProcessInfo10.Edit(False)
     End Sub
 
 #End Region

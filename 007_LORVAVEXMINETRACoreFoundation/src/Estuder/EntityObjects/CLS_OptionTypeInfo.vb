@@ -21,6 +21,7 @@ Public Class CLS_OptionTypeInfo
         IntegradorV2
         ControlCalendario
         DLL
+        Integrator = Integrador
     End Enum
 
 #End Region

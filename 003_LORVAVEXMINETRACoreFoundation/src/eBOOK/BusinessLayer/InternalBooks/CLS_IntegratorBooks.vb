@@ -48,6 +48,11 @@ Namespace eBOOK.BusinessLayer.InternalBooks
             Return dal.GetByCode(Code)
         End Function
 
+        ''' <summary>Every schedule (NUM_DOC, Code, Name...), for the schedule lookups.</summary>
+        Public Function GetSimpleHelpTable() As DataTable
+            Return dal.GetSimpleHelpTable()
+        End Function
+
         Public Function Save(ByVal Info As CLS_ScheduleConfigInfo) As Integer
             If Info.Id = 0 Then Return dal.Insert(Info)
             dal.Update(Info)

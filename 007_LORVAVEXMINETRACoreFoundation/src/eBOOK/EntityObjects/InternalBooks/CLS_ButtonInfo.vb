@@ -121,6 +121,9 @@ Namespace eBOOK.EntityObjects.InternalBooks
             CicloDeFirmas = 6
             Minetra = 13
             Integrador2 = 14
+            ' The integrator's configuration and capture windows name the integrator program by these.
+            IntegratorConfiguration = Integrador
+            CapturaIntegrador = Integrador
         End Enum
         ''' <summary>
         ''' These values are implicit, starting at 0 in declaration order. Inserting a member shifts
@@ -139,6 +142,8 @@ Namespace eBOOK.EntityObjects.InternalBooks
             SubconjuntoGridDetalle
             Dashboard
             ControlCalendario
+            ' The integrator capture's main section.
+            Captura = IntegradorPrincipal
         End Enum
         ''' <summary>
         ''' None is 0, so an unset ProcessType means no process.
