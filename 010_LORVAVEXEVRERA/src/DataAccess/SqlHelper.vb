@@ -22,8 +22,17 @@ Namespace DataAccess
             Return Command
         End Function
 
+        ''' <summary>A command inside the open transaction of SqlHelper.CHKConnections.</summary>
+        Private Shared Function JoinedCommand(ByVal SQL As String, ByVal Joined As SqlTransaction, ByVal Parameters() As SqlParameter) As SqlCommand
+            Dim Command As SqlCommand = NewCommand(SQL, Joined.Connection, Parameters)
+            Command.Transaction = Joined
+            Return Command
+        End Function
+
         ''' <summary>Runs a statement and returns the number of rows it touched.</summary>
         Public Shared Function ExecuteNonQuery(ByVal SQL As String, ByVal ConnectionString As String, ByVal ParamArray Parameters() As SqlParameter) As Integer
+            Dim Joined As SqlTransaction = JoinedTransaction(ConnectionString)
+            If Joined IsNot Nothing Then Return JoinedCommand(SQL, Joined, Parameters).ExecuteNonQuery()
             Using Connection As New SqlConnection(ConnectionString)
                 Connection.Open()
                 Using Command As SqlCommand = NewCommand(SQL, Connection, Parameters)
@@ -34,6 +43,14 @@ Namespace DataAccess
 
         ''' <summary>Runs a query and returns its first result set as a table.</summary>
         Public Shared Function ExecuteDatatable(ByVal SQL As String, ByVal ConnectionString As String, ByVal ParamArray Parameters() As SqlParameter) As DataTable
+            Dim Joined As SqlTransaction = JoinedTransaction(ConnectionString)
+            If Joined IsNot Nothing Then
+                Dim Result As New DataTable()
+                Using Adapter As New SqlDataAdapter(JoinedCommand(SQL, Joined, Parameters))
+                    Adapter.Fill(Result)
+                End Using
+                Return Result
+            End If
             Using Connection As New SqlConnection(ConnectionString)
                 Connection.Open()
                 Using Command As SqlCommand = NewCommand(SQL, Connection, Parameters)
@@ -48,6 +65,8 @@ Namespace DataAccess
 
         ''' <summary>Runs a query and returns the first column of its first row, or Nothing.</summary>
         Public Shared Function ExecuteScalar(ByVal SQL As String, ByVal ConnectionString As String, ByVal ParamArray Parameters() As SqlParameter) As Object
+            Dim Joined As SqlTransaction = JoinedTransaction(ConnectionString)
+            If Joined IsNot Nothing Then Return JoinedCommand(SQL, Joined, Parameters).ExecuteScalar()
             Using Connection As New SqlConnection(ConnectionString)
                 Connection.Open()
                 Using Command As SqlCommand = NewCommand(SQL, Connection, Parameters)
