@@ -130,6 +130,9 @@ Namespace eBOOK.EntityObjects.InternalBooks
 
             <Description("Uno a Uno")> ONE_TO_ONE = 0
             <Description("Uno a Muchos")> ONE_TO_MANY = 1
+            ' The integrator capture names them by the page that shows them: one document, or a grid of rows.
+            Captura = ONE_TO_ONE
+            Tabular = ONE_TO_MANY
 
         End Enum
 
@@ -137,6 +140,9 @@ Namespace eBOOK.EntityObjects.InternalBooks
 
             <Description("Captura")> CAPTURE = 0
             <Description("Consulta")> QUERY = 1
+            ' The integrator capture names them by what the page holds: related books, or a report.
+            Relation = CAPTURE
+            Report = QUERY
 
         End Enum
 
