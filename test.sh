@@ -1,5 +1,5 @@
 #!/usr/bin/env bash
-# Builds the solution and runs every test under Mono, starting the stand-ins the tests need on
+# Builds the solution and runs the tests under Mono (extra arguments go to dotnet test, e.g. --filter), starting the stand-ins the tests need on
 # this machine and stopping them again (README: "Build and test").
 set -uo pipefail
 cd "$(dirname "$0")"
@@ -50,7 +50,7 @@ done
 
 log=$(mktemp)
 dirs+=("$log")
-xvfb-run -a dotnet test Enterprise.sln --no-build -nologo 2>&1 | tee "$log"
+xvfb-run -a dotnet test Enterprise.sln --no-build -nologo "$@" 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 summary=$(grep -E "(Passed|Failed)! +- +Failed: +[0-9]+, Passed: +[0-9]+" "$log" | tail -1)
 if [ -n "$summary" ]; then
