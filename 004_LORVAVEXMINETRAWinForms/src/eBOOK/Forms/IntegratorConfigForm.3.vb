@@ -38,7 +38,7 @@ Partial Public Class IntegratorConfigForm
                 Dim tbBooks As DataTable = New CLS_Book().GetSimpleHelpTable()
                 With txtCtrlGroupLevel_Step3.Properties
                     ' Display and value use the same column 1, so EditValue is that column's text,
-                    ' and that value is what GetBookInfo receives when the book changes.
+                    ' and that value is what GetBook receives when the book changes.
                     .DisplayMember = tbBooks.Columns(1).ColumnName
                     .ValueMember = tbBooks.Columns(1).ColumnName
                     .DataSource = tbBooks
@@ -249,7 +249,7 @@ Partial Public Class IntegratorConfigForm
 
                 'Fill combo with views
                 Dim dtChecksTemp As DataTable = CLS_View.GetSimpleHelpTable(
-                    CType(New CLS_Book().GetBookInfo(e.NewValue), CLS_BookInfo).Id)
+                    CType(New CLS_Book().GetBook(CStr(e.NewValue)), CLS_BookInfo).Id)
                 With luCodeDocuments.Properties
                     .DataSource = dtChecksTemp
                     .DisplayMember = dtChecksTemp.Columns(1).ColumnName
