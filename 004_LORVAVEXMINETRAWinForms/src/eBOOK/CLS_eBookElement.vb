@@ -196,7 +196,7 @@ Public Class CLS_eBookElement
 
         Dim frm As New IntegratorConfigForm
 
-        frm.CtrL_SeguimientoEmpresas1.idConfigIntegrador = IdIntegrador
+        frm.idConfiguracion = IdIntegrador
         Dim result As DialogResult = frm.ShowDialog()
 
         Return True

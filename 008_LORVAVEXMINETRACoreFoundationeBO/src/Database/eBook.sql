@@ -512,3 +512,27 @@ CREATE TABLE [iProgramParameters] (
     [FatherField] NVARCHAR(100) NULL
 )
 GO
+
+-- The OLAP cubes: a report as data source, and the layout of each of its fields.
+CREATE TABLE [OLAPCube] (
+    [num_doc] INT IDENTITY(1,1) PRIMARY KEY,
+    [name] NVARCHAR(500) NULL,
+    [description] NVARCHAR(500) NULL,
+    [reportsourceid] INT NULL,
+    [LayoutFileName] NVARCHAR(500) NULL,
+    [AllowPrintPreview] BIT NULL,
+    [AllowExportExcel] BIT NULL
+)
+GO
+
+CREATE TABLE [OLAPCubeFieldsCfg] (
+    [num_doc] INT IDENTITY(1,1) PRIMARY KEY,
+    [OLAPCubeId] INT NULL,
+    [fieldname] NVARCHAR(200) NULL,
+    [caption] NVARCHAR(200) NULL,
+    [width] INT NULL,
+    [formatString] NVARCHAR(100) NULL,
+    [formatType] INT NULL,
+    [area] INT NULL
+)
+GO

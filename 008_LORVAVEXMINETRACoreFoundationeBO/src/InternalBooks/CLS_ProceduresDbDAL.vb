@@ -18,7 +18,7 @@ Namespace InternalBooks
             MyBase.New("iProgramParameters")
         End Sub
         Public Function GetByProcedure(ByVal ProcedureId As Integer) As List(Of CLS_ProgramParametersInfo)
-            Return Map.SelectWhere(ConnectionString, "[ProcedureId] = @p ORDER BY [Id]", New SqlParameter("@p", ProcedureId))
+            Return Map.SelectWhere(ConnectionString, "[ProcedureId] = @p", New SqlParameter("@p", ProcedureId))
         End Function
     End Class
 
