@@ -140,8 +140,9 @@ Public Class ChkNetSatelliteTests
         Dim Recorded = CLS_ProductsDLL.LoadXML()
         Assert.Contains(Recorded, Function(s) s.NameSatelite = "Welcome" AndAlso s.VersionSatelite = "1.0.0" AndAlso s.NameDll = "Welcome.exe")
         Dim Logs As String() = Directory.GetFiles(Path.Combine(ProgramFolder, "Versions"), "UP_Welcome_1.0.0*.log")
-        Assert.Single(Logs)
-        Assert.Contains("Descarga", File.ReadAllText(Logs(0)))
+        ' The log's name carries the second it is written in, so a run that crosses a second writes more than one.
+        Assert.NotEmpty(Logs)
+        Assert.Contains("Descarga", String.Concat(Logs.Select(AddressOf File.ReadAllText)))
         ' The steps reach the wizard under the names it listens for.
         Assert.Contains(Steps, Function(r) r.StepCustom = "StatusVerify" AndAlso CType(r.Obj, CLS_SatelliteInstaller.StatusVerifyStep).CurrentStep = CLS_Process.VerifySteps.AvaliableSpace)
         Assert.Contains(Steps, Function(r) r.StepCustom = "Status" AndAlso CType(r.Obj, CLS_SatelliteInstaller.StatusStep).CurrentStep = CLS_Process.StepTypeUpdate.MoveFiles AndAlso
