@@ -18,4 +18,7 @@ Public Module [GLOBAL]
     Public Const c_ACTIONDOCFILTER As String = "ACTIONDOCFILTER"
     ''' <summary>Caption of the messages of procedure runs.</summary>
     Public Const c_EXECPROC As String = "Ejecutar procedimiento"
+
+    ''' <summary>The file of the corporate DbMinetra connection (CLS_ConfigCorp), beside the program unless set.</summary>
+    Public Property MinetraConfigPath As String = System.IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, BusinessLayer.CLS_ConfigCorp.DefaultFileName)
 End Module

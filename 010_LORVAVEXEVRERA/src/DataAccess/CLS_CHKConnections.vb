@@ -2,24 +2,6 @@ Imports System.Data.SqlClient
 
 Namespace DataAccess
 
-    Partial Public Class SqlHelper
-
-        ''' <summary>
-        ''' While set and started, every call of SqlHelper runs inside its transaction (one
-        ''' connection and transaction per connection string) until it is closed with commit or
-        ''' rollback; Nothing: each call opens its own connection.
-        ''' </summary>
-        Public Shared Property CHKConnections As CLS_CHKConnections
-
-        ''' <summary>The open transaction that calls on this connection string join, or Nothing.</summary>
-        Public Shared Function JoinedTransaction(ByVal ConnectionString As String) As SqlTransaction
-            Dim scope As CLS_CHKConnections = CHKConnections
-            If scope Is Nothing Then Return Nothing
-            Return scope.TransactionFor(ConnectionString)
-        End Function
-
-    End Class
-
     ''' <summary>
     ''' The connections and transactions of one unit of work (SqlHelper.CHKConnections): opened as
     ''' the calls need them, then all committed or all rolled back together.
