@@ -31,7 +31,9 @@ Public Class DashboardTests
         Db.Use()
         AddHandler MessageWatch.Tick, Sub()
                                           For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm").ToList()
-                                              Messages.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & box.Text)
+                                              ' Mono's message box draws its text itself and keeps it in msgbox_text.
+                                              Dim text = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(box)
+                                              Messages.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & box.Text & " " & CStr(text))
                                               box.Close()
                                           Next
                                       End Sub
@@ -91,15 +93,29 @@ Public Class DashboardTests
                   End Sub)
     End Sub
 
-    ''' <summary>Types the path into Mono's file dialog and accepts it.</summary>
+    ''' <summary>
+    ''' Answers Mono's file dialog as a user would: goes to the file's folder (the nearest one that
+    ''' exists), types the path and accepts it. Mono's dialog opens on the folder the last file dialog
+    ''' of this user was left in (~/.mono/mwf_config, shared by every run on the machine), or on
+    ''' ~/Desktop when that folder is gone, and refuses the answer with a message box while the folder
+    ''' it shows does not exist. A refused answer cancels the dialog, so the test fails on the message
+    ''' kept by MessageWatch instead of leaving the dialog open.
+    ''' </summary>
     Private Shared Sub AnswerFileDialog(ByVal FilePath As String)
         WhenShown(Function(f) f.GetType().Name = "DialogForm",
                   Sub(f)
                       Dim ownerField = GetType(CommonDialog).Assembly.GetType("System.Windows.Forms.CommonDialog+DialogForm").GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)
                       Dim dialog = CType(ownerField.GetValue(f), FileDialog)
                       Dim flags = BindingFlags.Instance Or BindingFlags.NonPublic
+                      Dim folder = Path.GetDirectoryName(FilePath)
+                      While Not Directory.Exists(folder)
+                          folder = Path.GetDirectoryName(folder)
+                      End While
+                      Dim view = GetType(FileDialog).GetField("mwfFileView", flags).GetValue(dialog)
+                      view.GetType().GetMethod("ChangeDirectory", {GetType(Object), GetType(String)}).Invoke(view, {Nothing, folder})
                       CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = FilePath
                       CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                      If f.DialogResult = DialogResult.None Then CType(GetType(FileDialog).GetField("cancelButton", flags).GetValue(dialog), Button).PerformClick()
                   End Sub)
     End Sub
 
@@ -150,7 +166,7 @@ Public Class DashboardTests
 
     ''' <summary>Save writes the dashboard AES-256 encrypted and keeps its XML; Open reads it back,
     ''' and also reads a plain XML dashboard.</summary>
-    <Fact(Skip:="Mono's file dialog, answered from a timer, hangs the run when other test classes run windows at the same time")>
+    <Fact>
     Public Sub SavesEncryptedAndOpensEncryptedOrPlainFiles()
         Dim file = Path.Combine(Folder, "sub", "ventas.xml")
         Dim seen As New List(Of String)
@@ -190,7 +206,7 @@ Public Class DashboardTests
     ''' <summary>Opened from another form with a saved dashboard and its questions: the user answers
     ''' them again, the answers go into the dashboard's parameters, the connection takes the
     ''' configured server and the rows are those of the new answer; Save As hands the XML back.</summary>
-    <Fact(Skip:="Mono's file dialog, answered from a timer, hangs the run when other test classes run windows at the same time")>
+    <Fact>
     Public Sub OpensFromDashboardWithTheAnsweredParameters()
         Dim xml As String
         Dim questions As List(Of CLS_ReportQuestionInfo)
