@@ -26,6 +26,12 @@ Namespace eBOOK.Controls
 
         ''' <summary>The editors of one row: the book's header fields over a one-row document.</summary>
         Public ReadOnly Property CaptureHeader As New CTRL_BookCapture() With {.Name = "CaptureHeader", .OnlyOneDocument = True}
+        ''' <summary>CaptureHeader, under the name the integrator window saves its layout by.</summary>
+        Public ReadOnly Property CtrlBookCapture As CTRL_BookCapture
+            Get
+                Return CaptureHeader
+            End Get
+        End Property
         Public ReadOnly Property GridControl1 As New GridControl() With {.Name = "GridControl1", .Height = 200}
         ''' <summary>The group of the row capture; enabled while a row is being captured.</summary>
         Public ReadOnly Property CaptureGroup As LayoutControlGroup
