@@ -18,11 +18,29 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
             Return CLS_Conf_Bloq.HeaderTableOf(book)
         End Function
 
-        ''' <summary>The number of the first document of the book that meets Filter, 0 when none does.</summary>
+        ''' <summary>
+        ''' The number of the first document of the book that meets Filter, 0 when none does. Filter
+        ''' is the integrator's key text: "Field = value" pairs joined by "," (a value may be quoted
+        ''' as 'value'); a field named without a value (a key not known yet) meets no document, and
+        ''' an empty text takes the first document of the book.
+        ''' </summary>
         Public Function GetDocumentId(ByVal BookName As String, ByVal Filter As String) As Integer
             Dim sql As String = String.Format("SELECT MIN(NUM_DOC) FROM [{0}]", HeaderTable(BookName))
-            If Not String.IsNullOrWhiteSpace(Filter) Then sql &= " WHERE " & Filter
-            Dim v As Object = SqlHelper.ExecuteScalar(sql, ConnectionString)
+            Dim conditions As New List(Of String)
+            Dim parameters As New List(Of SqlParameter)
+            For Each pair As String In If(Filter, String.Empty).Split(","c).Where(Function(p) Not String.IsNullOrWhiteSpace(p))
+                Dim at As Integer = pair.IndexOf("="c)
+                If at < 0 Then
+                    conditions.Add("1 = 0")
+                Else
+                    Dim value As String = pair.Substring(at + 1).Trim
+                    If value.Length >= 2 AndAlso value.StartsWith("'") AndAlso value.EndsWith("'") Then value = value.Substring(1, value.Length - 2).Replace("''", "'")
+                    conditions.Add(String.Format("[{0}] = @k{1}", pair.Substring(0, at).Trim.Replace("]", "]]"), parameters.Count))
+                    parameters.Add(New SqlParameter("@k" & parameters.Count, value))
+                End If
+            Next
+            If conditions.Count > 0 Then sql &= " WHERE " & String.Join(" AND ", conditions)
+            Dim v As Object = SqlHelper.ExecuteScalar(sql, ConnectionString, parameters.ToArray())
             Return If(v Is Nothing OrElse IsDBNull(v), 0, Convert.ToInt32(v))
         End Function
 

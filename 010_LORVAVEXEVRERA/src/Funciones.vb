@@ -5,6 +5,25 @@ Public NotInheritable Class Funciones
     Private Sub New()
     End Sub
 
+    ' Messages of the integrator capture ({0}: the error's text or the field's or page's name).
+    Public Const ErrorMessage As String = "Ha ocurrido un error: {0}"
+    Public Const ErrorLoadCtrl As String = "Error al cargar el control: {0}"
+    Public Const ErrorLoadPage As String = "Error al cargar la página: {0}"
+    Public Const ErrorLoadPages As String = "Error al cargar las páginas: {0}"
+    Public Const ErrorNotFoundTabular As String = "No se encontró la captura tabular: {0}"
+    Public Const ErrorGettingRelationFields As String = "Error al obtener los campos relacionados: {0}"
+    Public Const ErrorSaveRelationPages As String = "Error al guardar las páginas relacionadas: {0}"
+    Public Const ErrorCopyAttachments As String = "Error al copiar los archivos adjuntos: {0}"
+    Public Const FieldNotEmpty As String = "{0}"
+    Public Const FieldsNotEmpty As String = "Los campos siguientes no pueden quedar vacíos: {0}"
+    Public Const AddAtLeastOneRegistry As String = "Agregue al menos un registro en la página {0}."
+
+    ''' <summary>The text with only its letters, digits and underscores (a name for a control).</summary>
+    Public Shared Function RemoveSpecialCharacters(ByVal Value As String) As String
+        If Value Is Nothing Then Return String.Empty
+        Return New String(Value.Where(Function(c) Char.IsLetterOrDigit(c) OrElse c = "_"c).ToArray())
+    End Function
+
     ''' <summary>
     ''' Turns a password as stored in a configuration file (Base64 of its UTF-8 text) back into the
     ''' password.

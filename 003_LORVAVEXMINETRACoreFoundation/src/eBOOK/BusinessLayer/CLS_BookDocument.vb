@@ -68,9 +68,14 @@ Namespace eBOOK.BusinessLayer
             Dim row As DataRow = dtEnc.Rows(0)
             Dim columns = dtEnc.Columns.Cast(Of DataColumn)().Where(Function(c) Not String.Equals(c.ColumnName, "NUM_DOC", StringComparison.OrdinalIgnoreCase)).ToList()
             If dtEnc.Columns.Contains("BookId") AndAlso IsDBNull(row("BookId")) Then row("BookId") = Book.Id
-            Using cn As New SqlConnection(ConnectionString)
-                cn.Open()
-                Using tr As SqlTransaction = cn.BeginTransaction()
+            ' Inside SqlHelper's transaction (SqlHelper.CHKConnections) the document joins it and is
+            ' committed or rolled back with the rest; otherwise it has a transaction of its own.
+            Dim joined As SqlTransaction = SqlHelper.JoinedTransaction(ConnectionString)
+            Using own As SqlConnection = If(joined Is Nothing, New SqlConnection(ConnectionString), Nothing)
+                Dim cn As SqlConnection = If(joined Is Nothing, own, joined.Connection)
+                If joined Is Nothing Then cn.Open()
+                Using ownTr As SqlTransaction = If(joined Is Nothing, cn.BeginTransaction(), Nothing)
+                    Dim tr As SqlTransaction = If(joined, ownTr)
                     Dim numDoc As Integer = DocumentNumber
                     Dim cmd As New SqlCommand() With {.Connection = cn, .Transaction = tr}
                     For i As Integer = 0 To columns.Count - 1
@@ -102,7 +107,7 @@ Namespace eBOOK.BusinessLayer
                         Next
                         ins.ExecuteNonQuery()
                     Next
-                    tr.Commit()
+                    If ownTr IsNot Nothing Then ownTr.Commit()
                     Load(numDoc)
                     Return numDoc
                 End Using

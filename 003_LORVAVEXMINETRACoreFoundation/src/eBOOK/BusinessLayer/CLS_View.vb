@@ -15,5 +15,11 @@ Namespace eBOOK.BusinessLayer
                                               CONFIG.SystemConnectionString, New SqlParameter("@b", BookId))
         End Function
 
+        ''' <summary>The Id of the view whose key is ViewKey (the template of that description), 0 when there is none.</summary>
+        Public Function GetId(ByVal ViewKey As String) As Integer
+            Dim v As Object = SqlHelper.ExecuteScalar("SELECT MIN(Id) FROM Templates WHERE Description = @k", CONFIG.SystemConnectionString, New SqlParameter("@k", ViewKey))
+            Return If(v Is Nothing OrElse IsDBNull(v), 0, Convert.ToInt32(v))
+        End Function
+
     End Class
 End Namespace

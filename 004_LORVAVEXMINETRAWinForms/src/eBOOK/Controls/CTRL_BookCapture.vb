@@ -78,6 +78,31 @@ Namespace eBOOK
         Public Property SavedDocumentNumber As Integer
         Public ReadOnly Property NavigatorPanel As New FlowLayoutPanel() With {.Name = "NavigatorPanel", .Dock = DockStyle.Top, .Height = 32, .Visible = False}
         Public ReadOnly Property DetailsGrid As New DataGridView() With {.Name = "DetailsGrid", .Dock = DockStyle.Fill}
+        ''' <summary>The capture's layout: the header fields, then the details group.</summary>
+        Public ReadOnly Property LayoutControl1 As New DevExpress.XtraLayout.LayoutControl() With {.Name = "LayoutControl1", .Dock = DockStyle.Fill}
+        ''' <summary>The same layout, as the windows that host the capture name it.</summary>
+        Public ReadOnly Property LayoutControl As DevExpress.XtraLayout.LayoutControl
+            Get
+                Return LayoutControl1
+            End Get
+        End Property
+        ''' <summary>The header's field editors, as a list (HeaderControls.Controls).</summary>
+        Public ReadOnly Property HeaderControls As HeaderEditors
+            Get
+                Return New HeaderEditors(If(objDocumentUI Is Nothing, New List(Of Control)(), objDocumentUI.HeaderPanel.Controls.Cast(Of Control)().ToList()))
+            End Get
+        End Property
+
+        Public Class HeaderEditors
+            Public ReadOnly Property Controls As List(Of Control)
+
+            Public Sub New(ByVal Controls As List(Of Control))
+                Me.Controls = Controls
+            End Sub
+        End Class
+
+        ''' <summary>The group of LayoutControl1 that holds the detail grid.</summary>
+        Public ReadOnly Property DetailsControlGroup As New DevExpress.XtraLayout.LayoutControlGroup() With {.Name = "DetailsControlGroup", .Text = "Detalles"}
 #End Region
 
         Private ReadOnly HeaderHost As New Panel() With {.Name = "HeaderHost", .Dock = DockStyle.Top, .Height = 120}
@@ -85,8 +110,12 @@ Namespace eBOOK
         Private CurrentEditor As CTRL_BASE
 
         Public Sub New()
-            Controls.Add(DetailsGrid)
-            Controls.Add(HeaderHost)
+            HeaderHost.Dock = DockStyle.None
+            DetailsGrid.Dock = DockStyle.None
+            LayoutControl1.Root.AddItem(New DevExpress.XtraLayout.LayoutControlItem() With {.Name = "HeaderItem", .Control = HeaderHost, .TextVisible = False})
+            DetailsControlGroup.AddItem(New DevExpress.XtraLayout.LayoutControlItem() With {.Name = "DetailsItem", .Control = DetailsGrid, .TextVisible = False})
+            LayoutControl1.Root.AddItem(DetailsControlGroup)
+            Controls.Add(LayoutControl1)
             Controls.Add(NavigatorPanel)
             For Each nav In {Tuple.Create("FirstButton", "|<"), Tuple.Create("PreviousButton", "<"), Tuple.Create("NextButton", ">"), Tuple.Create("LastButton", ">|")}
                 Dim b As New Button() With {.Name = nav.Item1, .Text = nav.Item2, .Width = 40}
@@ -125,6 +154,8 @@ Namespace eBOOK
                 objDocumentUI.HeaderPanel.Controls.Add(editor)
             Next
             HeaderHost.Height = Math.Max(60, HeaderFields.Count * 32 + 12)
+            LayoutControl1.PerformLayout()
+            LayoutControl1.SetDefaultLayout()
 
             For Each b As ButtonStatusEventArgs.eButton In [Enum].GetValues(GetType(ButtonStatusEventArgs.eButton))
                 RaiseEvent OnButtonVisibilityChange(Me, New ButtonStatusEventArgs(b, IsAvailable(b), True))
@@ -177,12 +208,21 @@ Namespace eBOOK
             For Each c As DataColumn In BookDoc.dtDet.Columns
                 c.ReadOnly = False
             Next
+            AddHandler BookDoc.dtEnc.ColumnChanged, AddressOf Header_ColumnChanged
             DetailsGrid.DataSource = BookDoc.dtDet
             DetailsGrid.ReadOnly = [ReadOnly]
             For Each key In {"ID", "NUM_DOC"}
                 If DetailsGrid.Columns.Contains(key) Then DetailsGrid.Columns(key).Visible = False
             Next
             DocumentLabel.Text = If(BookDoc.DocumentNumber > 0, String.Format("Documento {0}", BookDoc.DocumentNumber), "Documento nuevo")
+        End Sub
+
+        ''' <summary>A header value set in the document (by a window that hosts the capture) shows in its field's editor.</summary>
+        Private Sub Header_ColumnChanged(ByVal sender As Object, ByVal e As DataColumnChangeEventArgs)
+            Dim editor As CTRL_BASE = Editors().FirstOrDefault(Function(c) c.Field IsNot Nothing AndAlso String.Equals(c.Field.FieldName, e.Column.ColumnName, StringComparison.OrdinalIgnoreCase))
+            If editor Is Nothing Then Return
+            Dim text As String = objDocumentUI.GetText(editor.Field)
+            If editor.txtField.Text <> text Then editor.txtField.Text = text
         End Sub
 
         Private Function Editors() As List(Of CTRL_BASE)

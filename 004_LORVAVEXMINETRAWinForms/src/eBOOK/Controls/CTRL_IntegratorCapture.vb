@@ -198,6 +198,24 @@ Partial Public Class CTRL_IntegratorCapture
     '''</summary>
     Friend Property Permissions As CLS_PERMISOS
 
+    ''' <summary>
+    ''' The master document's capture, whose layout the window keeps and whose notes it opens.
+    ''' </summary>
+    Public ReadOnly Property CtrlEditorNotas As CTRL_BookCapture
+        Get
+            Return Me.BookCapture
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The layout of the process panels docked around the capture.
+    ''' </summary>
+    Public ReadOnly Property uLayoutControl As DockManager
+        Get
+            Return Me.DockManager1
+        End Get
+    End Property
+
 #End Region
 
 #Region "Functions"
@@ -405,7 +423,7 @@ Partial Public Class CTRL_IntegratorCapture
                 Exit Sub
             End If
             If TypeOf sender Is Control Then
-                Dim FieldCtrl As CTRL_FIELDBASE = TryCast(sender.Parent, CTRL_FIELDBASE)
+                Dim FieldCtrl As CTRL_BASE = TryCast(sender.Parent, CTRL_BASE)
                 If FieldCtrl IsNot Nothing AndAlso FieldCtrl.Field IsNot Nothing Then
                     Dim NewValue As Object = sender.EditValue
                     For Each Page As IntegratorPage In Me.PagesList
@@ -565,6 +583,8 @@ Partial Public Class CTRL_IntegratorCapture
                     End If
                 Catch ex As Exception
                     SqlHelper.CHKConnections.CloseWithRollBack()
+                    ' Rolled back: the master document is not saved after all, so the window stays open.
+                    Me.BookCapture.SavedDocument = False
                     Throw ex
                 End Try
             End If

@@ -46,7 +46,7 @@ Namespace eBOOK.Controls
         Private EditingRow As DataRow
 
         Public Sub New()
-            CaptureHeader.DetailsGrid.Visible = False
+            CaptureHeader.DetailsControlGroup.Visible = False
             CaptureGroup = LayoutControl1.Root.AddGroup("Captura")
             CaptureGroup.Name = "CaptureGroup"
             CaptureGroup.AddItem(String.Empty, CaptureHeader).TextVisible = False
