@@ -108,9 +108,9 @@ Namespace CRM
         Private Sub ShowParametrosCRM(Arg As Integer)
             Try
                 Dim Frm = New IntegratorConfigForm()
-                ' The id is set on the embedded control before the form is shown, so it is already
+                ' The id is set on the form before it is shown, so it is already
                 ' in place when the form loads.
-                Frm.CtrL_SeguimientoEmpresas1.idConfigIntegrador = Arg
+                Frm.idConfiguracion = Arg
                 If ParentForm Is Nothing Then
                     Frm.ShowDialog()
                 Else

@@ -3,7 +3,8 @@ Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 Namespace CRM.Forms
     ''' <summary>
     ''' A CRM window that captures the documents of one eBook book. The book is looked up by name
-    ''' when the form loads, so the capture loads it on the first activation.
+    ''' when the form is made, so the capture loads it on the first activation (which comes before
+    ''' Load for a maximized MDI child).
     ''' </summary>
     Public Class CRMBookForm
         Inherits BookCaptureForm
@@ -16,9 +17,6 @@ Namespace CRM.Forms
             Me.BookName = BookName
             Me.Name = Me.GetType().Name
             Me.Text = BookName
-        End Sub
-
-        Private Sub CRMBookForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
             BookId = New CLS_Book().GetId(BookName)
         End Sub
     End Class

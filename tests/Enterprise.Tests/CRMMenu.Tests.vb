@@ -1,0 +1,228 @@
+Imports System.Windows.Forms
+Imports LORVAVEX.EVRERA
+Imports LORVAVEX.EVRERA.DataAccess
+Imports LORVAVEX.MINETRA.CoreFoundation.CRM.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
+Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer.DefaultBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.DefaultBooks
+Imports LORVAVEX.MINETRA.WinForms
+Imports LORVAVEX.MINETRA.WinForms.CRM
+Imports LORVAVEX.MINETRA.WinForms.CRM.Forms
+Imports LORVAVEX.MINETRA.WinForms.eBook.Forms
+
+''' <summary>
+''' The CRM menu of 004 (CRM.MenuOptions) as the program uses it: each option key opens its window
+''' in the MDI window given, a new version of the CRM builds its books, and the client editor that
+''' the licence code picks saves a client that the summary then shows.
+''' </summary>
+<Collection("GLOBAL.CONFIG")>
+Public Class CRMMenuTests
+    Implements IClassFixture(Of EBookFixture)
+
+    Private ReadOnly Db As EBookFixture
+
+    Public Sub New(ByVal Fixture As EBookFixture)
+        Db = Fixture
+        Db.Use()
+    End Sub
+
+    ''' <summary>The id of the book of that name, registered (with one field, Nota) when missing.</summary>
+    Private Function Book(ByVal Name As String) As Integer
+        Dim id As Integer = New CLS_Book().GetId(Name)
+        Return If(id > 0, id, Db.CreateBook(Name, EBookFixture.Field("Nota")).Id)
+    End Function
+
+    ''' <summary>Runs the option of Key in the MDI window Parent; the window it opened there, Nothing when none.</summary>
+    Private Shared Function Perform(ByVal Parent As Form, ByVal Key As String, ParamArray Parameters As String()) As Form
+        Dim menu As New MenuOptions With {.OptionKeys = Key, .ParentForm = Parent}
+        menu.ParameterList.AddRange(Parameters)
+        menu.PerformOption()
+        Application.DoEvents()
+        Return Parent.MdiChildren.SingleOrDefault()
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T
+        Return CType(Parent.Controls.Find(Name, True).Single(), T)
+    End Function
+
+    ''' <summary>What went wrong in an Act of WhenShown (its window is then closed).</summary>
+    Private ReadOnly Failures As New List(Of String)
+
+    ''' <summary>Runs Act on the first window that Test picks once the modal loop shows it.</summary>
+    Private Sub WhenShown(ByVal Test As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
+        Dim timer As New Timer() With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Test(f))
+                                   If form Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Try
+                                       Act(form)
+                                   Catch ex As Exception
+                                       Failures.Add(ex.ToString())
+                                       form.Close()
+                                   End Try
+                               End Sub
+        timer.Start()
+    End Sub
+
+    <Fact>
+    Public Sub EachOptionKey_OpensItsWindow_AndAnUnknownKeySaysSo()
+        Dim crmConfig As Integer = Book(LORVAVEX.MINETRA.CoreFoundation.CRM.EntityObjects.CLS_GeneralConfigInfo.BookName)
+        Dim frontConfig As Integer = Book(LORVAVEX.MINETRA.CoreFoundation.Front.EntityObjects.CLS_GeneralConfigInfo.BookName)
+        SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO LI_HDRE{0} (Nota) VALUES ('borrador')", crmConfig), Db.Connection)
+        SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO LI_HDRE{0} (Nota) VALUES ('CRM')", crmConfig), Db.Connection)
+        SqlHelper.ExecuteNonQuery(String.Format("DELETE FROM LI_HDRE{0} WHERE Nota = 'borrador'", crmConfig), Db.Connection)
+        SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO LI_HDRE{0} (Nota) VALUES ('Front')", frontConfig), Db.Connection)
+        Dim windows As New Dictionary(Of String, Type) From {
+            {" confopcionescrm ", GetType(CompanyForm)}, {"PARAMETROSCRM", GetType(IntegratorConfigForm)}, {"CONFIGURACIONGENERAL", GetType(BookViewForm)},
+            {"MANUALESCRM", GetType(ContactForm)}, {"TDRCRM", GetType(ProposalForm)}, {"PROPUESTAS", GetType(ActivityForm)},
+            {"COTIZACIONES", GetType(TaskForm)}, {"API", GetType(CampaignForm)}, {"ASESSORIAS", GetType(OpportunityForm)},
+            {"CLIENTES", GetType(CustomerForm)}, {"OFERTAS", GetType(QuoteForm)}, {"REPORTES", GetType(ReportForm)},
+            {"LISTADOREPORTES", GetType(ReportListForm)}, {"DETALLEREPORTES", GetType(ReportDetailForm)}}
+        Dim books As New Dictionary(Of String, String) From {
+            {"DETALLEGENERAL", "DetalleGeneral"}, {"CONFIGEBCR", "ConfiguracionEBCRHelper"}, {"ESTRUCTURAPLIEGOS", "EstructuraPliegos"},
+            {"ENTREGABLES", "CP160000"}, {"CONVENIOSMICRO", "ConveniosMicroregionales_v1"}, {"CONFIGCRMUSUARIO", "ConfiguracionCrmUsuariosHelper"},
+            {"TAREASUSUARIO", "TareasCrmUsuariosHelper"}}
+        For Each name As String In {"eCompany", "eProposal", "eActivity", "eTask", "eCampaign", "eOpportunity", "eQuote"}.Concat(books.Values)
+            Book(name)
+        Next
+
+        Using ui As New SetupUi(DialogResult.Yes), parent As New Form With {.IsMdiContainer = True}
+            parent.Show()
+            ' A new version of the CRM (answered Yes): the progress window shows while the CRM's books are built.
+            Assert.Null(Perform(parent, "NUEVAVERSIONCRM"))
+            Using progress As xFrmProgress = Application.OpenForms.OfType(Of xFrmProgress)().Single()
+                Assert.False(progress.Visible)
+                Assert.Equal(100, CInt(progress.ProgressTable.Rows(0)("Porcentaje")))
+            End Using
+            Assert.Contains("CRM", CLS_AppExtAssemblyBookConfig.GetInstalledAssemblies([GLOBAL].CONFIG))
+            Assert.True(New CLS_Book().GetId(Client.BookName) > 0)
+            Assert.True(New CLS_Book().GetId(CLS_CRM.ContactsBookName) > 0)
+
+            Dim said As New List(Of String)
+            For Each key As String In windows.Keys
+                Dim before As Integer = ui.Messages.Count
+                Using window As Form = Perform(parent, key, "7")
+                    said.AddRange(ui.Messages.Skip(before).Select(Function(m) key & ": " & m))
+                    Assert.IsType(windows(key), window)
+                    If key = "PARAMETROSCRM" Then Assert.Equal(7, CType(window, IntegratorConfigForm).idConfiguracion)
+                End Using
+                Application.DoEvents()
+            Next
+            For Each key As String In books.Keys
+                Dim before As Integer = ui.Messages.Count
+                Using window As BookForm = Assert.IsType(Of BookForm)(Perform(parent, key))
+                    said.AddRange(ui.Messages.Skip(before).Select(Function(m) key & ": " & m))
+                    Assert.Equal(Book(books(key)), window.BookId)
+                    ' The users' books open on the one document of the general configuration (CRM, Front).
+                    If key = "CONFIGCRMUSUARIO" OrElse key = "TAREASUSUARIO" Then
+                        Assert.True(window.OnlyOneDocument)
+                        Assert.Equal(If(key = "CONFIGCRMUSUARIO", 2, 1), window.DocumentNumber)
+                    End If
+                End Using
+                Application.DoEvents()
+            Next
+            Assert.Null(Perform(parent, "SEGUIMIENTO"))
+            Assert.Null(Perform(parent, "NOEXISTE"))
+
+            Assert.True(said.Count = 0, String.Join(" | ", said))
+            Assert.Equal(3, ui.Messages.Count)
+            Assert.Contains("crear una nueva versión", ui.Messages(0))
+            Assert.Contains("ha sido creada satisfactoriamente", ui.Messages(1))
+            Assert.Contains("Opción de menú no disponible.", ui.Messages(2))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClientEditor_SavesAClient_AndTheSummaryShowsIt()
+        Call New CLS_CRM().ExecuteAssemblyBookStructure()
+        Dim countries As New DataTable()
+        countries.Columns.Add("Id", GetType(Integer))
+        countries.Columns.Add("Name", GetType(String))
+        countries.Rows.Add(1, "México")
+        countries.Rows.Add(2, "Chile")
+        Dim search As New CompanySearchXtraUserControl With {.dtCountry = countries}
+
+        Using ui As New SetupUi(DialogResult.OK)
+            [GLOBAL].CONFIG.LicenseCode = "328"
+            WhenShown(Function(f) TypeOf f Is ClientEditForm,
+                      Sub(f)
+                          Find(Of TextBox)(f, "ClaveTextBox").Text = "C-001"
+                          Find(Of TextBox)(f, "RazonSocialTextBox").Text = "Aceros del Norte SA"
+                          Find(Of TextBox)(f, "NombreComercialTextBox").Text = "Aceros del Norte"
+                          Find(Of TextBox)(f, "RFCTextBox").Text = "ANO010101AAA"
+                          Find(Of ComboBox)(f, "CountryComboBox").SelectedIndex = 1
+                          Find(Of Button)(f, "SaveButton").PerformClick()
+                          If f.DialogResult = DialogResult.None Then f.Close()
+                      End Sub)
+            Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(0, search))
+            Dim saved As CLS_ClientInfo = New Client().FindBy(New CLS_ClientInfo With {.Clave = "C-001"}).Single()
+            Assert.Equal("Aceros del Norte SA", saved.RazonSocial)
+            Assert.Equal("ANO010101AAA", saved.RFC)
+            Assert.Equal(2, saved.IdPais)
+
+            ' The editor opens on a saved client with its values and saves it in place.
+            Dim country As String = Nothing
+            WhenShown(Function(f) TypeOf f Is ClientEditForm,
+                      Sub(f)
+                          country = Find(Of ComboBox)(f, "CountryComboBox").Text
+                          Find(Of TextBox)(f, "TelefonoTextBox").Text = "8112345678"
+                          Find(Of Button)(f, "SaveButton").PerformClick()
+                          If f.DialogResult = DialogResult.None Then f.Close()
+                      End Sub)
+            Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(saved.Id, search))
+            Assert.Equal("Chile", country)
+            Assert.Equal("8112345678", New Client().GetClient(CLng(saved.Id)).Telefono)
+            Assert.Single(New Client().GetClients())
+
+            [GLOBAL].CONFIG.LicenseCode = "57960"
+            Dim shown As New Dictionary(Of String, String)
+            WhenShown(Function(f) TypeOf f Is ClientSummaryForm,
+                      Sub(f)
+                          For Each row As DataGridViewRow In Find(Of DataGridView)(f, "SummaryGrid").Rows
+                              shown(CStr(row.Cells("Campo").Value)) = CStr(row.Cells("Valor").Value)
+                          Next
+                          f.Close()
+                      End Sub)
+            MenuOptions.PerformClientEditForm(saved.Id, search)
+            Assert.Equal("C-001", shown("Clave"))
+            Assert.Equal("Aceros del Norte SA", shown("Razón social"))
+            Assert.Equal("ANO010101AAA", shown("RFC"))
+            Assert.Equal("8112345678", shown("Teléfono"))
+            Assert.True(ui.Messages.Count = 0 AndAlso Failures.Count = 0, String.Join(" | ", ui.Messages.Concat(Failures)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LicenceCode_PicksTheClientWindow()
+        Dim picked As New Dictionary(Of String, Type)
+        For Each code As String In {"57960", " 328 ", "21121", "", "4410"}
+            [GLOBAL].CONFIG.LicenseCode = code
+            Dim window As Type = Nothing
+            ' Message boxes are answered; then the client window is noted and closed.
+            Using timer As New Timer() With {.Interval = 50}
+                AddHandler timer.Tick, Sub()
+                                           Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Visible).ToList()
+                                           Dim boxes As List(Of Form) = open.Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
+                                           boxes.ForEach(Sub(b) b.Close())
+                                           If boxes.Count > 0 Then Return
+                                           For Each f As Form In open.Where(Function(o) TypeOf o Is ClientEditForm OrElse TypeOf o Is ClientSummaryForm)
+                                               If window Is Nothing Then window = f.GetType()
+                                               f.Close()
+                                           Next
+                                       End Sub
+                timer.Start()
+                Dim result As DialogResult = MenuOptions.PerformClientEditForm(0)
+                If window IsNot Nothing Then Assert.Equal(DialogResult.Cancel, result)
+            End Using
+            picked(code) = window
+        Next
+        Assert.Equal(GetType(ClientSummaryForm), picked("57960"))
+        Assert.Equal(GetType(ClientEditForm), picked(" 328 "))
+        Assert.Equal(GetType(ClientEditForm), picked("21121"))
+        Assert.Equal(GetType(ClientEditDialog), picked(""))
+        Assert.Equal(GetType(ClientEditDialog), picked("4410"))
+    End Sub
+End Class
