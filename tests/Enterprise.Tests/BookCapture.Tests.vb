@@ -293,4 +293,39 @@ Public Class BookCaptureTests
         Assert.Equal("sp_Saldos", stored.StoredProcedure)
         Assert.Equal(CLS_ButtonInfo.eType.StoredProcedure, stored.ProcessType)
     End Sub
+
+    <Fact>
+    Public Sub OptionalProcess_RunsOnTheShownDocument_AndOnlyTheButtonsTheBookNamesShow()
+        Dim book As CLS_BookInfo = Db.CreateBook("Entregas", EBookFixture.Field("Cliente"), EBookFixture.Field("Estado"))
+        Db.Scalar(String.Format("CREATE PROCEDURE CerrarEntrega @NUM_DOC INT, @Cliente NVARCHAR(100) AS UPDATE LI_HDRE{0} SET Estado = 'Cerrada' WHERE NUM_DOC = @NUM_DOC AND Cliente = @Cliente", book.Id))
+        book.OptionalProcess = "CerrarEntrega"
+        book.OptionalParameters = "NUM_DOC; Cliente"
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().Save(book)
+        Dim shown As Func(Of Form, String, Boolean) = Function(f, b) Member(Of DevExpress.XtraBars.BarButtonItem)(f, b).Visibility = DevExpress.XtraBars.BarItemVisibility.Always
+
+        Using form As BookCaptureForm = OpenCapture(book)
+            Dim capture As CTRL_BookCapture = CaptureOf(form)
+            Assert.Equal({True, False, False, False, False}, {"OptionalProcessButton", "ReportsButton", "TaskListButton", "NotesButton", "SignDocumentButton"}.Select(Function(b) shown(form, b)).ToArray())
+            Dim saved As New List(Of String)
+            For Each cliente In {"ACME", "Norte"}
+                Click(form, "NewDocumentButton")
+                Editor(capture, "Cliente").txtField.Text = cliente
+                Editor(capture, "Estado").txtField.Text = "Abierta"
+                AnswerMessageBox(saved)
+                Click(form, "SaveDocumentButton")
+            Next
+            ' The process runs on the shown document (2, Norte) and the capture shows what it left.
+            Click(form, "OptionalProcessButton")
+            Assert.Equal({"Abierta", "Cerrada"}, HeaderRows(book).AsEnumerable().Select(Function(r) r.Field(Of String)("Estado")).ToArray())
+            Assert.Equal("Cerrada", Editor(capture, "Estado").txtField.Text)
+        End Using
+
+        book.OptionalProcess = String.Empty
+        book.Report1 = "Entregas del mes"
+        book.TaskList2 = 3
+        Call New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().Save(book)
+        Using form As BookCaptureForm = OpenCapture(book, 1)
+            Assert.Equal({False, True, True}, {"OptionalProcessButton", "ReportsButton", "TaskListButton"}.Select(Function(b) shown(form, b)).ToArray())
+        End Using
+    End Sub
 End Class

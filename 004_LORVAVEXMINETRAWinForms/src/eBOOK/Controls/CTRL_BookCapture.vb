@@ -179,6 +179,12 @@ Namespace eBOOK
                     Return True
                 Case ButtonStatusEventArgs.eButton.IMPORTAR_DETALLES_EXCEL
                     Return Not [ReadOnly]
+                Case ButtonStatusEventArgs.eButton.REPORTES
+                    Return BookReports().Count > 0
+                Case ButtonStatusEventArgs.eButton.PROCESO_OPCIONAL
+                    Return Not String.IsNullOrWhiteSpace(BookDoc.Book.OptionalProcess)
+                Case ButtonStatusEventArgs.eButton.LISTA_TAREAS
+                    Return BookTaskLists().Count > 0
                 Case Else
                     Return False
             End Select
@@ -416,16 +422,54 @@ Namespace eBOOK
             MessageBox.Show(If(fields.Count = 0, "El libro no tiene fórmulas", String.Join(Environment.NewLine, fields.Select(Function(f) String.Format("{0} = {1}", f.FieldName, f.Formula)))), "Fórmulas", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Sub
 
-        ''' <summary>Not offered (its button stays hidden): the books keep no notes, reports, processes, task lists or signatures per document here.</summary>
+        ''' <summary>Not offered (their buttons stay hidden): the books keep no notes or signatures per document.</summary>
         Public Sub Notas()
         End Sub
-        Public Sub Reportes()
-        End Sub
-        Public Sub ProcesoOpcional()
-        End Sub
-        Public Sub ListaDeTareas()
-        End Sub
         Public Sub FirmarDocumento()
+        End Sub
+
+        ''' <summary>Runs the report the book names (Report1, Report2, by report name); with both, the user picks one from a menu.</summary>
+        Public Sub Reportes()
+            Choose(BookReports(), Sub(name) Call New CLS_Report().PerformReport(New CLS_ReportBAL().GetId(name), SessionId))
+        End Sub
+
+        ''' <summary>
+        ''' Runs the book's optional process, a stored procedure on the book's database, on the shown
+        ''' document: the header fields that OptionalParameters names (separated by ";" or ",") go as
+        ''' parameters under their own names. The document is then shown again, as the process left it.
+        ''' </summary>
+        Public Sub ProcesoOpcional()
+            If BookDoc Is Nothing OrElse String.IsNullOrWhiteSpace(BookDoc.Book.OptionalProcess) Then Return
+            Dim parameters As New Hashtable
+            For Each name As String In If(BookDoc.Book.OptionalParameters, String.Empty).Split({";"c, ","c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(n) n.Trim)
+                parameters(name) = BookDoc.dtEnc.Rows(0)(name)
+            Next
+            LORVAVEX.EVRERA.DataAccess.SqlHelper.ExecuteStoredProcedure(BookDoc.Book.OptionalProcess.Trim, parameters, BookDoc.ConnectionString, 0)
+            If BookDoc.DocumentNumber > 0 Then ShowDocument(BookDoc.DocumentNumber)
+            RaiseEvent OnSetProgramMessage(Me, String.Format("Se ejecutó el proceso {0}", BookDoc.Book.OptionalProcess))
+        End Sub
+
+        ''' <summary>Opens the task list the book names (TaskList1, TaskList2); with both, the user picks one from a menu.</summary>
+        Public Sub ListaDeTareas()
+            Choose(BookTaskLists(), Sub(id) Call New CLS_eBookElement().ExecuteTaskList(CInt(id), New Hashtable))
+        End Sub
+
+        Private Function BookReports() As List(Of String)
+            Return {BookDoc.Book.Report1, BookDoc.Book.Report2}.Where(Function(r) Not String.IsNullOrWhiteSpace(r)).Select(Function(r) r.Trim).ToList()
+        End Function
+
+        Private Function BookTaskLists() As List(Of String)
+            Return {BookDoc.Book.TaskList1, BookDoc.Book.TaskList2}.Where(Function(t) t > 0).Select(Function(t) CStr(t)).ToList()
+        End Function
+
+        ''' <summary>Runs Run on the only item, or on the one the user picks from a menu at the pointer.</summary>
+        Private Shared Sub Choose(ByVal Items As List(Of String), ByVal Run As Action(Of String))
+            If Items.Count < 2 Then Items.ForEach(Run) : Return
+            Dim menu As New ContextMenuStrip() With {.Name = "ChooseMenu"}
+            For Each item As String In Items
+                menu.Items.Add(item, Nothing, Sub() Run(item))
+            Next
+            menu.Show(Cursor.Position)
         End Sub
 #End Region
 
