@@ -148,7 +148,7 @@ Public Class IntegratorCaptureTests
     End Sub
 
     <Fact>
-    Public Sub AFailureSavingTheRelatedPageRollsBothDocumentsBack()
+    Public Sub AFailureSavingTheRelatedPageRollsBothDocumentsBackAndASecondSaveWritesThem()
         CreateIntegrator("ICFALLA")
         Using boxes As New MessageBoxAnswerer(), form As IntegratorForm = OpenIntegrator("ICFALLA")
             Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
@@ -165,6 +165,14 @@ Public Class IntegratorCaptureTests
             Assert.NotEqual(DialogResult.OK, form.DialogResult)
             Assert.True(form.Visible)
             Assert.Contains(boxes.Messages, Function(m) m.Contains("Ha ocurrido un error"))
+
+            ' With the table back, saving again writes both documents as new ones.
+            Dim related As CLS_BookInfo = New CLS_Book().GetBook("ICFALLAEntregas")
+            Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA With {.ConnectionString = Db.Connection}.CreateTabEnc("LI_HDRE" & related.Id, related.TemplateId)
+            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
+            Application.DoEvents()
+            Assert.Equal("P-2", CStr(Rows("ICFALLAPedidos").Rows.Cast(Of DataRow)().Single()("Folio")))
+            Assert.Equal("Calle 2", CStr(Rows("ICFALLAEntregas").Rows.Cast(Of DataRow)().Single()("Direccion")))
         End Using
     End Sub
 

@@ -11,6 +11,10 @@ Namespace DataAccess
         Private ReadOnly transactions As New Dictionary(Of String, SqlTransaction)(StringComparer.OrdinalIgnoreCase)
         Private started As Boolean
 
+        ''' <summary>Raised after the unit of work is committed, or rolled back, so that what was kept in memory follows it.</summary>
+        Public Event Committed As EventHandler
+        Public Event RolledBack As EventHandler
+
         Public Sub StartConnectionsAndTransactions()
             started = True
         End Sub
@@ -54,6 +58,7 @@ Namespace DataAccess
                     transactions.Clear()
                 End Try
             End SyncLock
+            If Commit Then RaiseEvent Committed(Me, EventArgs.Empty) Else RaiseEvent RolledBack(Me, EventArgs.Empty)
         End Sub
 
     End Class

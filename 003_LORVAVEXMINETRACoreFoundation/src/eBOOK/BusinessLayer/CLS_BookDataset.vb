@@ -88,7 +88,8 @@ Namespace eBOOK.BusinessLayer
                         SqlHelper.ExecuteNonQuery(String.Format("DELETE FROM [{0}] WHERE NUM_DOC = @NumDoc", TableName), ConnectionString, New SqlParameter("@NumDoc", number))
                 End Select
             Next
-            HeaderTable.AcceptChanges()
+            ' Inside SqlHelper's transaction the changes stay pending until it is committed, so a rollback leaves them to write again.
+            If SqlHelper.JoinedTransaction(ConnectionString) Is Nothing Then HeaderTable.AcceptChanges() Else AddHandler SqlHelper.CHKConnections.Committed, Sub() HeaderTable.AcceptChanges()
         End Sub
 
         Private Shared Function Values(ByVal Row As DataRow, ByVal Columns As List(Of DataColumn)) As SqlParameter()

@@ -86,6 +86,8 @@ Namespace eBOOK.BusinessLayer
                                                         String.Join(", ", columns.Select(Function(c) "[" & c.ColumnName & "]")),
                                                         String.Join(", ", columns.Select(Function(c, i) "@p" & i)))
                         numDoc = Convert.ToInt32(cmd.ExecuteScalar())
+                        ' A new document whose transaction is rolled back later is new again.
+                        If joined IsNot Nothing Then AddHandler SqlHelper.CHKConnections.RolledBack, Sub() dtEnc.Rows(0)("NUM_DOC") = DBNull.Value
                     Else
                         cmd.CommandText = String.Format("UPDATE [{0}] SET {1} WHERE NUM_DOC = @NumDoc", HeaderTableName,
                                                         String.Join(", ", columns.Select(Function(c, i) String.Format("[{0}] = @p{1}", c.ColumnName, i))))
