@@ -48,15 +48,6 @@ Public Class BookCaptureTests
         timer.Start()
     End Sub
 
-    ''' <summary>Closes the next message box the code shows, keeping its text.</summary>
-    Private Shared Sub AnswerMessageBox(ByVal Texts As List(Of String))
-        WhenShown(Function(f) f.GetType().Name = "MessageBoxForm",
-                  Sub(f)
-                      Texts.Add(String.Join(" ", Descendants(f).Select(Function(c) c.Text).Concat({f.Text, CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)?.GetValue(f))})))
-                      f.Close()
-                  End Sub)
-    End Sub
-
     Private Shared Function Descendants(ByVal Parent As Control) As IEnumerable(Of Control)
         Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
     End Function
@@ -117,22 +108,20 @@ Public Class BookCaptureTests
     Public Sub CaptureForm_SavesFindsChangesAndDeletesADocumentWithADate()
         Dim book As CLS_BookInfo = Db.CreateBook("Visitas", EBookFixture.Field("Cliente"), EBookFixture.Field("Fecha", "DATE"),
                                                  EBookFixture.Field("Producto", "txt", "D"c))
-        Using form As BookCaptureForm = OpenCapture(book)
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(book)
             Dim capture As CTRL_BookCapture = CaptureOf(form)
             Assert.Equal({"Cliente", "Fecha"}, capture.HeaderFields.Select(Function(f) f.FieldName).ToArray())
             Assert.IsType(Of CTRL_FECHA)(Editor(capture, "Fecha"))
 
-            Dim saved As New List(Of String)
             For Each entry In {Tuple.Create("ACME", "3/5/2024"), Tuple.Create("Norte", "20/11/2024")}
                 Click(form, "NewDocumentButton")
                 Editor(capture, "Cliente").txtField.Text = entry.Item1
                 Editor(capture, "Fecha").txtField.Text = entry.Item2
-                AnswerMessageBox(saved)
                 Click(form, "SaveDocumentButton")
                 Assert.True(capture.SavedDocument)
             Next
-            Assert.Equal(2, saved.Count)
-            Assert.Contains("'2'", saved(1))
+            Assert.Equal(2, boxes.Texts.Count)
+            Assert.Contains("'2'", boxes.Texts(1))
             Dim rows As DataTable = HeaderRows(book)
             Assert.Equal({"ACME", "Norte"}, rows.AsEnumerable().Select(Function(r) r.Field(Of String)("Cliente")).ToArray())
             Assert.Equal(New Date(2024, 5, 3), rows.Rows(0).Field(Of Date)("Fecha"))
@@ -159,7 +148,6 @@ Public Class BookCaptureTests
             ' Changing it saves over the same document.
             Editor(capture, "Cliente").txtField.Text = "ACME Sur"
             Editor(capture, "Fecha").txtField.Text = "4/5/2024"
-            AnswerMessageBox(saved)
             Click(form, "SaveDocumentButton")
             rows = HeaderRows(book)
             Assert.Equal(2, rows.Rows.Count)
@@ -222,7 +210,7 @@ Public Class BookCaptureTests
         Dim zona As CLS_Template_Fields = EBookFixture.Field("Zona")
         zona.HelpId = help.Id
         Dim book As CLS_BookInfo = Db.CreateBook("Rutas", zona, EBookFixture.Field("Chofer"))
-        Using form As BookCaptureForm = OpenCapture(book)
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(book)
             Dim capture As CTRL_BookCapture = CaptureOf(form)
             Dim field As CTRL_BASE = Editor(capture, "Zona")
             field.txtField.Focus()
@@ -238,8 +226,6 @@ Public Class BookCaptureTests
             Assert.Equal("S1", field.txtField.Text)
             Assert.Equal("S1", field.txtField.Tag)
 
-            Dim saved As New List(Of String)
-            AnswerMessageBox(saved)
             Click(form, "SaveDocumentButton")
             Assert.Equal("S1", HeaderRows(book).Rows(0).Field(Of String)("Zona"))
         End Using
@@ -272,8 +258,7 @@ Public Class BookCaptureTests
     <Fact>
     Public Sub ProcessInfoForm_EditsAProcessButtonAndSavesIt()
         Dim info As New CLS_ButtonInfo With {.ProgramName = "Integrador", .ProgramSectionName = "IntegradorPrincipal", .Prompt = "Recalcular"}
-        Dim messages As New List(Of String)
-        Using form As New ProcessInfoRibbonForm() With {.ProcessInfo = info}
+        Using boxes As New MessageBoxes(), form As New ProcessInfoRibbonForm() With {.ProcessInfo = info}
             form.Show()
             Activate(form)
             Assert.Equal("#1296872498", form.Text)
@@ -282,12 +267,11 @@ Public Class BookCaptureTests
             config.Controls.Find("Description", True).Single().Text = "Recalcula los saldos"
             config.Controls.Find("StoredProcedure", True).Single().Text = "sp_Saldos"
             CType(config.Controls.Find("ProcessType", True).Single(), ComboBox).SelectedItem = "StoredProcedure"
-            AnswerMessageBox(messages)
             Click(form, "bBtnGeneralExit")
             Assert.Equal(DialogResult.OK, form.DialogResult)
+            Assert.Single(boxes.Texts)
+            Assert.Contains(TextMessage.SAVE_RECORD_SUCCESSFUL, boxes.Texts(0))
         End Using
-        Assert.Single(messages)
-        Assert.Contains(TextMessage.SAVE_RECORD_SUCCESSFUL, messages(0))
         Dim stored As CLS_ButtonInfo = New CLS_Button().GetEntityObject(info.Id)
         Assert.Equal("Recalcula los saldos", stored.Description)
         Assert.Equal("sp_Saldos", stored.StoredProcedure)
@@ -303,15 +287,13 @@ Public Class BookCaptureTests
         Call New LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.CLS_Book().Save(book)
         Dim shown As Func(Of Form, String, Boolean) = Function(f, b) Member(Of DevExpress.XtraBars.BarButtonItem)(f, b).Visibility = DevExpress.XtraBars.BarItemVisibility.Always
 
-        Using form As BookCaptureForm = OpenCapture(book)
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(book)
             Dim capture As CTRL_BookCapture = CaptureOf(form)
             Assert.Equal({True, False, False, False, False}, {"OptionalProcessButton", "ReportsButton", "TaskListButton", "NotesButton", "SignDocumentButton"}.Select(Function(b) shown(form, b)).ToArray())
-            Dim saved As New List(Of String)
             For Each cliente In {"ACME", "Norte"}
                 Click(form, "NewDocumentButton")
                 Editor(capture, "Cliente").txtField.Text = cliente
                 Editor(capture, "Estado").txtField.Text = "Abierta"
-                AnswerMessageBox(saved)
                 Click(form, "SaveDocumentButton")
             Next
             ' The process runs on the shown document (2, Norte) and the capture shows what it left.

@@ -36,23 +36,10 @@ Public Class CRMFormsTests
         Application.DoEvents()
     End Sub
 
-    ''' <summary>Closes the next message box the code shows.</summary>
-    Private Shared Sub AnswerMessageBox()
-        Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm")
-                                   If box Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   box.Close()
-                               End Sub
-        timer.Start()
-    End Sub
-
     <Fact>
     Public Sub CustomerForm_CapturesTheClientsBook()
         Dim book As CLS_BookInfo = Db.CreateBook(Client.BookName, EBookFixture.Field("Nombre"), EBookFixture.Field("Ciudad"))
-        Using form As New CustomerForm()
+        Using boxes As New MessageBoxes(), form As New CustomerForm()
             form.Show()
             Activate(form)
             Dim capture As CTRL_BookCapture = Descendants(form).OfType(Of CTRL_BookCapture)().Single()
@@ -61,7 +48,6 @@ Public Class CRMFormsTests
 
             Click(form, "NewDocumentButton")
             capture.objDocumentUI.HeaderPanel.Controls.OfType(Of CTRL_BASE)().Single(Function(c) c.Field.FieldName = "Nombre").txtField.Text = "ACME"
-            AnswerMessageBox()
             Click(form, "SaveDocumentButton")
             Assert.True(capture.SavedDocument)
             Dim rows As DataTable = SqlHelper.ExecuteDatatable(String.Format("SELECT Nombre FROM LI_HDRE{0}", book.Id), Db.Connection)

@@ -89,7 +89,7 @@ Public Class CRMMenuTests
             Book(name)
         Next
 
-        Using ui As New SetupUi(DialogResult.Yes), parent As New Form With {.IsMdiContainer = True}
+        Using ui As New MessageBoxes(DialogResult.Yes), parent As New Form With {.IsMdiContainer = True}
             parent.Show()
             ' A new version of the CRM (answered Yes): the progress window shows while the CRM's books are built.
             Assert.Null(Perform(parent, "NUEVAVERSIONCRM"))
@@ -103,18 +103,18 @@ Public Class CRMMenuTests
 
             Dim said As New List(Of String)
             For Each key As String In windows.Keys
-                Dim before As Integer = ui.Messages.Count
+                Dim before As Integer = ui.Texts.Count
                 Using window As Form = Perform(parent, key, "7")
-                    said.AddRange(ui.Messages.Skip(before).Select(Function(m) key & ": " & m))
+                    said.AddRange(ui.Texts.Skip(before).Select(Function(m) key & ": " & m))
                     Assert.IsType(windows(key), window)
                     If key = "PARAMETROSCRM" Then Assert.Equal(7, CType(window, IntegratorConfigForm).idConfiguracion)
                 End Using
                 Application.DoEvents()
             Next
             For Each key As String In books.Keys
-                Dim before As Integer = ui.Messages.Count
+                Dim before As Integer = ui.Texts.Count
                 Using window As BookForm = Assert.IsType(Of BookForm)(Perform(parent, key))
-                    said.AddRange(ui.Messages.Skip(before).Select(Function(m) key & ": " & m))
+                    said.AddRange(ui.Texts.Skip(before).Select(Function(m) key & ": " & m))
                     Assert.Equal(Book(books(key)), window.BookId)
                     ' The users' books open on the one document of the general configuration (CRM, Front).
                     If key = "CONFIGCRMUSUARIO" OrElse key = "TAREASUSUARIO" Then
@@ -128,10 +128,10 @@ Public Class CRMMenuTests
             Assert.Null(Perform(parent, "NOEXISTE"))
 
             Assert.True(said.Count = 0, String.Join(" | ", said))
-            Assert.Equal(3, ui.Messages.Count)
-            Assert.Contains("crear una nueva versión", ui.Messages(0))
-            Assert.Contains("ha sido creada satisfactoriamente", ui.Messages(1))
-            Assert.Contains("Opción de menú no disponible.", ui.Messages(2))
+            Assert.Equal(3, ui.Texts.Count)
+            Assert.Contains("crear una nueva versión", ui.Texts(0))
+            Assert.Contains("ha sido creada satisfactoriamente", ui.Texts(1))
+            Assert.Contains("Opción de menú no disponible.", ui.Texts(2))
         End Using
     End Sub
 
@@ -145,7 +145,7 @@ Public Class CRMMenuTests
         countries.Rows.Add(2, "Chile")
         Dim search As New CompanySearchXtraUserControl With {.dtCountry = countries}
 
-        Using ui As New SetupUi(DialogResult.OK)
+        Using ui As New MessageBoxes()
             [GLOBAL].CONFIG.LicenseCode = "328"
             WhenShown(Function(f) TypeOf f Is ClientEditForm,
                       Sub(f)
@@ -191,7 +191,7 @@ Public Class CRMMenuTests
             Assert.Equal("Aceros del Norte SA", shown("Razón social"))
             Assert.Equal("ANO010101AAA", shown("RFC"))
             Assert.Equal("8112345678", shown("Teléfono"))
-            Assert.True(ui.Messages.Count = 0 AndAlso Failures.Count = 0, String.Join(" | ", ui.Messages.Concat(Failures)))
+            Assert.True(ui.Texts.Count = 0 AndAlso Failures.Count = 0, String.Join(" | ", ui.Texts.Concat(Failures)))
         End Using
     End Sub
 

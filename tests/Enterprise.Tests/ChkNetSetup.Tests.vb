@@ -14,57 +14,10 @@ Imports DbWs = LORVAVEX.MINETRA.CoreFoundation.DbMinetraWS
 
 ''' <summary>
 ''' Drives the CHK_NET windows of the first-run setup (xCNC300010 and its migration and products
-''' controls) on their own thread's message loop, as the program runs them. Their message boxes are
-''' answered as a user would, by a timer of the same loop, and what they said is kept.
+''' controls) on their own thread's message loop, as the program runs them (a MessageBoxes made on
+''' that thread answers their message boxes).
 ''' </summary>
 Public Class SetupUi
-    Implements IDisposable
-
-    Public ReadOnly Messages As New List(Of String)
-    Private ReadOnly Answer As DialogResult
-    Private ReadOnly Answered As New HashSet(Of Form)
-    Private WithEvents Clock As New Timer With {.Interval = 50}
-
-    Public Sub New(Optional ByVal Answer As DialogResult = DialogResult.Yes)
-        Me.Answer = Answer
-        Clock.Start()
-    End Sub
-
-    ''' <summary>Closes an open message box with the answer given (OK where it has only OK).</summary>
-    Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
-        For Each Open As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            ' Only the message boxes of this thread's windows, still open.
-            If Not Open.GetType().Name.Contains("MessageBox") OrElse Open.IsDisposed OrElse Answered.Contains(Open) Then Continue For
-            Answered.Add(Open)
-            Dim Texts As New List(Of String)
-            Dim Buttons As New List(Of Button)
-            Collect(Open, Texts, Buttons)
-            ' Mono's message box draws its text itself and keeps it in a field.
-            For Each F As FieldInfo In Open.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
-                If F.FieldType Is GetType(String) AndAlso F.GetValue(Open) IsNot Nothing Then Texts.Add(CStr(F.GetValue(Open)))
-            Next
-            Messages.Add(String.Join(" ", Texts) & " [" & String.Join(",", Buttons.Select(Function(b) b.Text)) & "]")
-            Dim Asks As Boolean = Buttons.Any(Function(b) b.Text.Replace("&", "") = "Yes")
-            Dim Result As DialogResult = If(Asks, Answer, DialogResult.OK)
-            ' A box that a worker thread shows is closed on that thread.
-            If Open.InvokeRequired Then
-                Open.BeginInvoke(New Action(Sub() Open.DialogResult = Result))
-            Else
-                Open.DialogResult = Result
-            End If
-        Next
-    End Sub
-
-    Private Shared Sub Collect(ByVal Parent As Control, ByVal Texts As List(Of String), ByVal Buttons As List(Of Button))
-        If TypeOf Parent Is Button Then
-            Buttons.Add(CType(Parent, Button))
-        ElseIf Not String.IsNullOrEmpty(Parent.Text) Then
-            Texts.Add(Parent.Text)
-        End If
-        For Each Child As Control In Parent.Controls
-            Collect(Child, Texts, Buttons)
-        Next
-    End Sub
 
     ''' <summary>Runs the message loop until the condition holds; False when the time ran out.</summary>
     Public Shared Function PumpUntil(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 60) As Boolean
@@ -140,11 +93,6 @@ Public Class SetupUi
         Worker.Join()
         If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
     End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Clock.Stop()
-        Clock.Dispose()
-    End Sub
 End Class
 
 ''' <summary>Data for the setup tests: a new corporate DbMinetra, and projects made as the create-project job makes them.</summary>
@@ -198,7 +146,7 @@ Public Class ChkNetSetupTests
         [GLOBAL].CONFIG_CORP = New CLS_ConfigCorp(Path.Combine(Path.GetTempPath(), DbName & ".xml"))
         SetupUi.RunOnUiThread(
             Sub()
-                Using Ui As New SetupUi(), Wizard As New xCNC300010 With {.LicenseInfo = License, .LicenseServiceProxy = New CLS_LicenseServiceProxy()}
+                Using Ui As New MessageBoxes(DialogResult.Yes), Wizard As New xCNC300010 With {.LicenseInfo = License, .LicenseServiceProxy = New CLS_LicenseServiceProxy()}
                     Wizard.Show()
                     Dim Pages As DevExpress.XtraWizard.WizardControl = CType(SetupUi.Member(Wizard, "WizardControl1"), DevExpress.XtraWizard.WizardControl)
                     Pages.PerformClick("Next")
@@ -209,7 +157,7 @@ Public Class ChkNetSetupTests
                     CType(SetupUi.Member(Wizard, "TextEdit3"), Control).Text = "sa"
                     CType(SetupUi.Member(Wizard, "TextEdit4"), Control).Text = "test"
                     Pages.PerformClick("Next")
-                    Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex = 2), String.Join(" | ", Ui.Messages))
+                    Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex = 2), String.Join(" | ", Ui.Texts))
 
                     Assert.True(ProjectsTestData.HasTable(DbName, "PROJECTS"))
                     Assert.Equal(DbName, [GLOBAL].CONFIG_CORP.DbRalriRaBase)
@@ -228,9 +176,9 @@ Public Class ChkNetSetupTests
                     CType(SetupUi.Member(Root, "PasswordTextEdit"), Control).Text = "secreto"
                     CType(SetupUi.Member(Root, "EmailTextEdit"), Control).Text = "root@example.org"
                     Pages.PerformClick("Next")
-                    Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex >= 3), String.Join(" | ", Ui.Messages))
+                    Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex >= 3), String.Join(" | ", Ui.Texts))
                     ' The migration page asks the licence service for the licence's projects; the stand-in has none.
-                    Assert.True(SetupUi.PumpUntil(Function() Ui.Messages.Any(Function(m) m.Contains("No projects were found for the license key"))), String.Join(" | ", Ui.Messages))
+                    Assert.True(SetupUi.PumpUntil(Function() Ui.Texts.Any(Function(m) m.Contains("No projects were found for the license key"))), String.Join(" | ", Ui.Texts))
                     Assert.Equal("RT", Scalar(DbName, "SELECT USUA_INIC FROM usuario WHERE USUA_LOGI = 'root'"))
                     Assert.Equal(1, CInt(Scalar(DbName, "SELECT COUNT(*) FROM REL_GROUP_USER r JOIN ROLES g ON g.GROU_ID = r.Group_Id JOIN usuario u ON u.USUA_ID = r.User_Id WHERE u.USUA_LOGI = 'root' AND g.GROU_NOMB = 'Administrador'")))
                     Using Service As New DbWs.Service()
@@ -244,7 +192,7 @@ Public Class ChkNetSetupTests
     ''' service would give (the stand-in refuses every project, so the test hands the list over as
     ''' the service's answer arrives), every project ticked, and its Download button clicked.
     ''' </summary>
-    Private Shared Function Migrate(ByVal Ui As SetupUi, ByVal Host As Form, ByVal Serial As String, ByVal Projects As List(Of CLS_ProjectInfo), ByVal Finished As Func(Of MigrateProjectsXtraUserControl, Boolean)) As MigrateProjectsXtraUserControl
+    Private Shared Function Migrate(ByVal Ui As MessageBoxes, ByVal Host As Form, ByVal Serial As String, ByVal Projects As List(Of CLS_ProjectInfo), ByVal Finished As Func(Of MigrateProjectsXtraUserControl, Boolean)) As MigrateProjectsXtraUserControl
         Dim Migration As New MigrateProjectsXtraUserControl With {.Dock = DockStyle.Fill, .LicenseInfo = New CLS_LicenseInfo With {.Id = 5, .SerialKey = Serial}, .LicenseServiceProxy = New CLS_LicenseServiceProxy()}
         Host.Controls.Add(Migration)
         Host.Show()
@@ -252,10 +200,10 @@ Public Class ChkNetSetupTests
         SetupUi.SetMember(Migration, "_ProjectsDes", New List(Of CLS_ProjectInfo))
         CType(SetupUi.Member(Migration, "objLoadProjects"), LORVAVEX.EVRERA.BackgroundTask.CLS_BackgroundCallBack).FireEvent(
             New LORVAVEX.EVRERA.BackgroundTask.CLS_BackgroundResponseInfo With {.StepCustom = "(Projects) Obteniendo proyectos de BD de versiones anteriores"})
-        Assert.True(SetupUi.PumpUntil(Function() CType(SetupUi.Member(Migration, "_Projects"), DataTable).Rows.Count = Projects.Count), String.Join(" | ", Ui.Messages))
+        Assert.True(SetupUi.PumpUntil(Function() CType(SetupUi.Member(Migration, "_Projects"), DataTable).Rows.Count = Projects.Count), String.Join(" | ", Ui.Texts))
         CType(SetupUi.Member(Migration, "SelectAllToolStripMenuItem"), ToolStripMenuItem).PerformClick()
         CType(SetupUi.Member(Migration, "btnCreateDatabases"), DevExpress.XtraEditors.SimpleButton).PerformClick()
-        Assert.True(SetupUi.PumpUntil(Function() Finished(Migration), 120), String.Join(" | ", Ui.Messages))
+        Assert.True(SetupUi.PumpUntil(Function() Finished(Migration), 120), String.Join(" | ", Ui.Texts))
         Return Migration
     End Function
 
@@ -271,9 +219,9 @@ Public Class ChkNetSetupTests
         ProjectsFileInTemp()
         SetupUi.RunOnUiThread(
             Sub()
-                Using Ui As New SetupUi(), Host As New Form With {.Size = New System.Drawing.Size(900, 500)}
+                Using Ui As New MessageBoxes(DialogResult.Yes), Host As New Form With {.Size = New System.Drawing.Size(900, 500)}
                     Migrate(Ui, Host, Serial, New List(Of CLS_ProjectInfo) From {First, Second}, Function(c) c.Complete)
-                    Assert.Contains(Ui.Messages, Function(m) m.Contains("The migration process has finished"))
+                    Assert.Contains(Ui.Texts, Function(m) m.Contains("The migration process has finished"))
                 End Using
             End Sub)
 
@@ -305,7 +253,7 @@ Public Class ChkNetSetupTests
         Dim Completed As Boolean = True
         SetupUi.RunOnUiThread(
             Sub()
-                Using Ui As New SetupUi(), Host As New Form With {.Size = New System.Drawing.Size(900, 500)}
+                Using Ui As New MessageBoxes(DialogResult.Yes), Host As New Form With {.Size = New System.Drawing.Size(900, 500)}
                     Dim Migration As MigrateProjectsXtraUserControl = Migrate(Ui, Host, Serial, New List(Of CLS_ProjectInfo) From {Lost},
                                                                              Function(c) Not IsDBNull(CType(SetupUi.Member(c, "_Projects"), DataTable).Rows(0)("IdSts")))
                     Row = CType(SetupUi.Member(Migration, "_Projects"), DataTable).Rows(0)
@@ -345,12 +293,12 @@ Public Class ChkNetSetupTests
         Dim Result As DataSet = Nothing
         SetupUi.RunOnUiThread(
             Sub()
-                Using Ui As New SetupUi(), View As New Test()
+                Using Ui As New MessageBoxes(DialogResult.Yes), View As New Test()
                     View.Show()
                     Dim Control As UpdateProductsXtraUserControl = CType(SetupUi.Member(View, "UpdateProductsXtraUserControl1"), UpdateProductsXtraUserControl)
                     Dim Grid As DevExpress.XtraGrid.GridControl = CType(SetupUi.Member(Control, "GridControl_Main"), DevExpress.XtraGrid.GridControl)
-                    Assert.True(SetupUi.PumpUntil(Function() Grid.DataSource IsNot Nothing OrElse Ui.Messages.Count > 0), String.Join(" | ", Ui.Messages))
-                    Assert.Empty(Ui.Messages)
+                    Assert.True(SetupUi.PumpUntil(Function() Grid.DataSource IsNot Nothing OrElse Ui.Texts.Count > 0), String.Join(" | ", Ui.Texts))
+                    Assert.Empty(Ui.Texts)
                     Result = CType(SetupUi.Member(Control, "_dataSet"), DataSet)
                 End Using
             End Sub)

@@ -20,35 +20,6 @@ Imports CoreProject = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_
 <Collection("GLOBAL.CONFIG")>
 Public Class ChkNetStartTests
 
-    ''' <summary>Answers each message box the code shows, in order, and keeps its text.</summary>
-    Private NotInheritable Class MessageBoxes
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly Answers As Queue(Of DialogResult)
-        Private ReadOnly Answered As New HashSet(Of Form)
-        Private ReadOnly Ticker As New Timer() With {.Interval = 50}
-
-        Public Sub New(ByVal ParamArray Answers() As DialogResult)
-            Me.Answers = New Queue(Of DialogResult)(Answers)
-            AddHandler Ticker.Tick, AddressOf Tick
-            Ticker.Start()
-        End Sub
-
-        Private Sub Tick(sender As Object, e As EventArgs)
-            For Each Box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
-                If Not Answered.Add(Box) Then Continue For
-                Dim TextField As FieldInfo = Box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                Texts.Add(If(TextField Is Nothing, Box.Text, CStr(TextField.GetValue(Box))))
-                Box.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), DialogResult.OK)
-            Next
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Ticker.Stop()
-            Ticker.Dispose()
-        End Sub
-    End Class
-
     ''' <summary>Runs Act on the first visible form of type T once a modal loop shows it.</summary>
     Private Shared Sub WhenShown(Of T As Form)(ByVal Act As Action(Of T))
         Dim Ticker As New Timer() With {.Interval = 50}

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports LORVAVEX.EVRERA
 Imports LORVAVEX.EVRERA.BusinessLayer
@@ -19,29 +18,6 @@ Imports CoreProject = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_
 ''' </summary>
 <Collection("GLOBAL.CONFIG")>
 Public Class ChkNetWizardsTests
-
-    ''' <summary>While active, reads the text of every message box that opens and closes it.</summary>
-    Private NotInheritable Class MessageBoxes
-        Implements IDisposable
-        Public ReadOnly Texts As New List(Of String)
-        Private ReadOnly Timer As New Timer() With {.Interval = 50}
-
-        Public Sub New()
-            AddHandler Timer.Tick, Sub()
-                                       For Each Box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
-                                           Texts.Add(String.Join(" ", Box.GetType().GetFields(BindingFlags.Instance Or BindingFlags.NonPublic).
-                                                                 Where(Function(fi) fi.FieldType Is GetType(String)).Select(Function(fi) CStr(fi.GetValue(Box)))))
-                                           Box.Close()
-                                       Next
-                                   End Sub
-            Timer.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Timer.Stop()
-            Timer.Dispose()
-        End Sub
-    End Class
 
     Private Shared Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T
         Return CType(Parent.Controls.Find(Name, True).First(), T)

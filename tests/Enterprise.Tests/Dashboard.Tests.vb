@@ -21,23 +21,13 @@ Public Class DashboardTests
     Private ReadOnly Db As EBookFixture
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "dash_" & Guid.NewGuid().ToString("N"))
 
-    ''' <summary>Closes any message box the form shows (so a failure can't hang the run) and
+    ''' <summary>Answers any message box the form shows (so a failure can't hang the run) and
     ''' keeps its text; each test expects none.</summary>
-    Private ReadOnly Messages As New List(Of String)
-    Private ReadOnly MessageWatch As New Timer() With {.Interval = 100}
+    Private ReadOnly MessageWatch As New MessageBoxes()
 
     Public Sub New(ByVal Fixture As EBookFixture)
         Db = Fixture
         Db.Use()
-        AddHandler MessageWatch.Tick, Sub()
-                                          For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm").ToList()
-                                              ' Mono's message box draws its text itself and keeps it in msgbox_text.
-                                              Dim text = box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(box)
-                                              Messages.Add(String.Join(" ", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)) & " " & box.Text & " " & CStr(text))
-                                              box.Close()
-                                          Next
-                                      End Sub
-        MessageWatch.Start()
         If CInt(Db.Scalar("SELECT COUNT(*) FROM Reportes WHERE NOMBRE = 'Ventas'")) = 0 Then
             Db.Scalar("CREATE TABLE Ventas (Anio INT, Importe DECIMAL(18,2))")
             Db.Scalar("INSERT INTO Ventas (Anio, Importe) VALUES (2024, 10), (2024, 15), (2025, 7)")
@@ -51,7 +41,7 @@ Public Class DashboardTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         MessageWatch.Dispose()
-        Assert.Empty(Messages)
+        Assert.Empty(MessageWatch.Texts)
     End Sub
 
     ''' <summary>Runs Act on the first visible open form that Match picks, once a modal loop shows it.</summary>

@@ -10,36 +10,6 @@ Imports LORVAVEX.MINETRA.WinForms.eBOOK.Forms
 ''' The integrator's windows and controls of the WinForms library (004) on an eBook database of
 ''' the SQL Server stand-in: the book-relations control and the integrator configuration wizard.
 ''' </summary>
-''' <summary>
-''' Answers the message boxes that the program shows while a test runs (they would wait for a
-''' user): each one is noted (caption and text) and closed with OK, as a user would.
-''' </summary>
-Public NotInheritable Class MessageBoxAnswerer
-    Implements IDisposable
-
-    Public ReadOnly Messages As New List(Of String)
-    Private ReadOnly timer As New Timer() With {.Interval = 30}
-
-    Public Sub New()
-        AddHandler timer.Tick, AddressOf Answer
-        timer.Start()
-    End Sub
-
-    Private Sub Answer(sender As Object, e As EventArgs)
-        For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
-            Dim textField = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
-            Messages.Add(box.Text & ": " & If(textField Is Nothing, String.Empty, CStr(textField.GetValue(box))))
-            box.DialogResult = DialogResult.OK
-            box.Close()
-        Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        timer.Stop()
-        timer.Dispose()
-    End Sub
-End Class
-
 <Collection("GLOBAL.CONFIG")>
 Public Class IntegratorTests
     Implements IClassFixture(Of EBookFixture)

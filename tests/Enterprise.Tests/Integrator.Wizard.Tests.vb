@@ -39,7 +39,7 @@ Public Class IntegratorConfigWizardTests
         BookId("IntPedidos", "Folio", "Cliente")
         Dim taken As New CLS_IntegratorConfig_Info With {.Key = "TOMADO", .Description = "Ya existe", .BookName = "IntPedidos"}
         If Not New CLS_IntegratorConfig_BAL().IntegratorExists("TOMADO") Then Call New CLS_IntegratorConfig_BAL().Save(taken)
-        Using boxes As New MessageBoxAnswerer(), form As New IntegratorConfigForm()
+        Using boxes As New MessageBoxes(), form As New IntegratorConfigForm()
             form.Show()
             Application.DoEvents()
             PressNext(form)
@@ -60,9 +60,9 @@ Public Class IntegratorConfigWizardTests
 
             Assert.Same(stepOne, wizard.SelectedPage)
             Assert.Equal(0, form.IntegratorConfigInfo.Id)
-            Assert.Equal(4, boxes.Messages.Count)
-            Assert.All(boxes.Messages.Take(3), Sub(m) Assert.Contains("Faltan campos requeridos.", m))
-            Assert.Contains("El integrador TOMADO ya existe.", boxes.Messages(3))
+            Assert.Equal(4, boxes.Texts.Count)
+            Assert.All(boxes.Texts.Take(3), Sub(m) Assert.Contains("Faltan campos requeridos.", m))
+            Assert.Contains("El integrador TOMADO ya existe.", boxes.Texts(3))
             Assert.False(New CLS_IntegratorConfig_BAL().IntegratorExists("SINDESC"))
 
             code.EditValue = "NUEVO"
@@ -79,7 +79,7 @@ Public Class IntegratorConfigWizardTests
         If New CLS_ScheduleConfigBAL().GetScheduleConfig("AGVENTAS") Is Nothing Then
             Call New CLS_ScheduleConfigBAL().Save(New CLS_ScheduleConfigInfo With {.Code = "AGVENTAS", .Name = "Agenda de ventas"})
         End If
-        Using boxes As New MessageBoxAnswerer(), form As New IntegratorConfigForm()
+        Using boxes As New MessageBoxes(), form As New IntegratorConfigForm()
             form.Show()
             Application.DoEvents()
             PressNext(form)
@@ -121,7 +121,7 @@ Public Class IntegratorConfigWizardTests
             End With
             Ctl(Of DevExpress.XtraEditors.SimpleButton)(form, "btnEditRelationship").PerformClick()
             PressNext(form)
-            Assert.Empty(boxes.Messages)
+            Assert.Empty(boxes.Texts)
 
             Dim saved = New CLS_IntegratorConfig_BAL().GetIntegratorConfig("VENTAS")
             Assert.Equal(id, saved.Id)

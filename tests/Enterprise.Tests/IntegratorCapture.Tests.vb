@@ -99,35 +99,12 @@ Public Class IntegratorCaptureTests
     Private Function Rows(ByVal BookName As String) As DataTable
         Return SqlHelper.ExecuteDatatable(String.Format("SELECT * FROM LI_HDRE{0} ORDER BY NUM_DOC", New CLS_Book().GetId(BookName)), Db.Connection)
     End Function
-
-    ''' <summary>Answers the next questions the window asks with Yes, keeping their texts.</summary>
-    Private NotInheritable Class YesAnswerer
-        Implements IDisposable
-        Public ReadOnly Questions As New List(Of String)
-        Private ReadOnly timer As New Timer() With {.Interval = 30}
-
-        Public Sub New()
-            AddHandler timer.Tick, Sub()
-                                       For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
-                                           Questions.Add(CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(box)))
-                                           box.DialogResult = DialogResult.Yes
-                                           box.Close()
-                                       Next
-                                   End Sub
-            timer.Start()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            timer.Stop()
-            timer.Dispose()
-        End Sub
-    End Class
 #End Region
 
     <Fact>
     Public Sub MasterDocumentAndRelatedPageAreSavedInOneTransaction()
         Dim integrator = CreateIntegrator("ICVENTAS")
-        Using boxes As New MessageBoxAnswerer(), form As IntegratorForm = OpenIntegrator("ICVENTAS")
+        Using boxes As New MessageBoxes(), form As IntegratorForm = OpenIntegrator("ICVENTAS")
             Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
             Assert.Equal(integrator.Id, form.IntegratorId)
             Dim page As CTRL_BookCapture = CType(capture.PagesList(0).Editor, CTRL_BookCapture)
@@ -139,7 +116,7 @@ Public Class IntegratorCaptureTests
             Application.DoEvents()
 
             Assert.Equal(DialogResult.OK, form.DialogResult)
-            Assert.Contains(boxes.Messages, Function(m) m.Contains("Datos guardados correctamente."))
+            Assert.Contains(boxes.Texts, Function(m) m.Contains("Datos guardados correctamente."))
             Dim master = Rows("ICVENTASPedidos").Rows.Cast(Of DataRow)().Single()
             Assert.Equal({"P-1", "ACME"}, {CStr(master("Folio")), CStr(master("Cliente"))})
             Dim related = Rows("ICVENTASEntregas").Rows.Cast(Of DataRow)().Single()
@@ -150,7 +127,7 @@ Public Class IntegratorCaptureTests
     <Fact>
     Public Sub AFailureSavingTheRelatedPageRollsBothDocumentsBackAndASecondSaveWritesThem()
         CreateIntegrator("ICFALLA")
-        Using boxes As New MessageBoxAnswerer(), form As IntegratorForm = OpenIntegrator("ICFALLA")
+        Using boxes As New MessageBoxes(), form As IntegratorForm = OpenIntegrator("ICFALLA")
             Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
             Dim page As CTRL_BookCapture = CType(capture.PagesList(0).Editor, CTRL_BookCapture)
             Type(Editor(capture.CtrlEditorNotas, "Folio"), "P-2")
@@ -164,7 +141,7 @@ Public Class IntegratorCaptureTests
             Assert.Equal(0, Rows("ICFALLAPedidos").Rows.Count)
             Assert.NotEqual(DialogResult.OK, form.DialogResult)
             Assert.True(form.Visible)
-            Assert.Contains(boxes.Messages, Function(m) m.Contains("Ha ocurrido un error"))
+            Assert.Contains(boxes.Texts, Function(m) m.Contains("Ha ocurrido un error"))
 
             ' With the table back, saving again writes both documents as new ones.
             Dim related As CLS_BookInfo = New CLS_Book().GetBook("ICFALLAEntregas")
@@ -179,7 +156,7 @@ Public Class IntegratorCaptureTests
     <Fact>
     Public Sub UserLayoutIsSavedAndReset()
         CreateIntegrator("ICLAYOUT")
-        Using answers As New YesAnswerer(), form As IntegratorForm = OpenIntegrator("ICLAYOUT")
+        Using answers As New MessageBoxes(DialogResult.Yes), form As IntegratorForm = OpenIntegrator("ICLAYOUT")
             Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
             Dim pageName As String = capture.PagesList(0).Name
             Dim layoutName As String = capture.CtrlEditorNotas.LayoutControl.Name
@@ -190,7 +167,7 @@ Public Class IntegratorCaptureTests
             Assert.Contains("HeaderItem", CLS_ControlsLayouts.GetLayoutXml(form.Name, pageName, "ICLAYOUT"))
 
             Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_ApprovementDetail").PerformClick()
-            Assert.Equal(2, answers.Questions.Count)
+            Assert.Equal(2, answers.Texts.Count)
             Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
             Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, pageName, "ICLAYOUT"))
         End Using
