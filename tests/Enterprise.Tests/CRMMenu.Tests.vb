@@ -202,12 +202,10 @@ Public Class CRMMenuTests
             [GLOBAL].CONFIG.LicenseCode = code
             Dim window As Type = Nothing
             ' Message boxes are answered; then the client window is noted and closed.
-            Using timer As New Timer() With {.Interval = 50}
+            Using boxes As New MessageBoxes(), timer As New Timer() With {.Interval = 50}
                 AddHandler timer.Tick, Sub()
                                            Dim open As List(Of Form) = Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Visible).ToList()
-                                           Dim boxes As List(Of Form) = open.Where(Function(o) o.GetType().Name = "MessageBoxForm").ToList()
-                                           boxes.ForEach(Sub(b) b.Close())
-                                           If boxes.Count > 0 Then Return
+                                           If open.Any(Function(o) o.GetType().Name = "MessageBoxForm") Then Return
                                            For Each f As Form In open.Where(Function(o) TypeOf o Is ClientEditForm OrElse TypeOf o Is ClientSummaryForm)
                                                If window Is Nothing Then window = f.GetType()
                                                f.Close()
