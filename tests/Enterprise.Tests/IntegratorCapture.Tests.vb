@@ -60,12 +60,7 @@ Public Class IntegratorCaptureTests
     End Function
 
     Private Shared Sub WaitFor(ByVal Condition As Func(Of Boolean))
-        Dim limit As Date = Date.Now.AddSeconds(20)
-        Do Until Condition() OrElse Date.Now > limit
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Assert.True(Condition())
+        Assert.True(SetupUi.PumpUntil(Condition, 20))
     End Sub
 
     Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
@@ -103,74 +98,80 @@ Public Class IntegratorCaptureTests
 
     <Fact>
     Public Sub MasterDocumentAndRelatedPageAreSavedInOneTransaction()
-        Dim integrator = CreateIntegrator("ICVENTAS")
-        Using boxes As New MessageBoxes(), form As IntegratorForm = OpenIntegrator("ICVENTAS")
-            Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
-            Assert.Equal(integrator.Id, form.IntegratorId)
-            Dim page As CTRL_BookCapture = CType(capture.PagesList(0).Editor, CTRL_BookCapture)
-            Type(Editor(capture.CtrlEditorNotas, "Folio"), "P-1")
-            Type(Editor(capture.CtrlEditorNotas, "Cliente"), "ACME")
-            Type(Editor(page, "Direccion"), "Calle 1")
+        SetupUi.RunOnUiThread(Sub()
+            Dim integrator = CreateIntegrator("ICVENTAS")
+            Using boxes As New MessageBoxes(), form As IntegratorForm = OpenIntegrator("ICVENTAS")
+                Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
+                Assert.Equal(integrator.Id, form.IntegratorId)
+                Dim page As CTRL_BookCapture = CType(capture.PagesList(0).Editor, CTRL_BookCapture)
+                Type(Editor(capture.CtrlEditorNotas, "Folio"), "P-1")
+                Type(Editor(capture.CtrlEditorNotas, "Cliente"), "ACME")
+                Type(Editor(page, "Direccion"), "Calle 1")
 
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
-            Application.DoEvents()
+                Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
+                Application.DoEvents()
 
-            Assert.Equal(DialogResult.OK, form.DialogResult)
-            Assert.Contains(boxes.Texts, Function(m) m.Contains("Datos guardados correctamente."))
-            Dim master = Rows("ICVENTASPedidos").Rows.Cast(Of DataRow)().Single()
-            Assert.Equal({"P-1", "ACME"}, {CStr(master("Folio")), CStr(master("Cliente"))})
-            Dim related = Rows("ICVENTASEntregas").Rows.Cast(Of DataRow)().Single()
-            Assert.Equal({"P-1", "Calle 1"}, {CStr(related("Folio")), CStr(related("Direccion"))})
-        End Using
+                Assert.Equal(DialogResult.OK, form.DialogResult)
+                Assert.Contains(boxes.Texts, Function(m) m.Contains("Datos guardados correctamente."))
+                Dim master = Rows("ICVENTASPedidos").Rows.Cast(Of DataRow)().Single()
+                Assert.Equal({"P-1", "ACME"}, {CStr(master("Folio")), CStr(master("Cliente"))})
+                Dim related = Rows("ICVENTASEntregas").Rows.Cast(Of DataRow)().Single()
+                Assert.Equal({"P-1", "Calle 1"}, {CStr(related("Folio")), CStr(related("Direccion"))})
+            End Using
+                              End Sub)
     End Sub
 
     <Fact>
     Public Sub AFailureSavingTheRelatedPageRollsBothDocumentsBackAndASecondSaveWritesThem()
-        CreateIntegrator("ICFALLA")
-        Using boxes As New MessageBoxes(), form As IntegratorForm = OpenIntegrator("ICFALLA")
-            Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
-            Dim page As CTRL_BookCapture = CType(capture.PagesList(0).Editor, CTRL_BookCapture)
-            Type(Editor(capture.CtrlEditorNotas, "Folio"), "P-2")
-            Type(Editor(page, "Direccion"), "Calle 2")
-            ' The related book loses its table, so its document cannot be written.
-            SqlHelper.ExecuteNonQuery(String.Format("DROP TABLE LI_HDRE{0}", New CLS_Book().GetId("ICFALLAEntregas")), Db.Connection)
+        SetupUi.RunOnUiThread(Sub()
+            CreateIntegrator("ICFALLA")
+            Using boxes As New MessageBoxes(), form As IntegratorForm = OpenIntegrator("ICFALLA")
+                Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
+                Dim page As CTRL_BookCapture = CType(capture.PagesList(0).Editor, CTRL_BookCapture)
+                Type(Editor(capture.CtrlEditorNotas, "Folio"), "P-2")
+                Type(Editor(page, "Direccion"), "Calle 2")
+                ' The related book loses its table, so its document cannot be written.
+                SqlHelper.ExecuteNonQuery(String.Format("DROP TABLE LI_HDRE{0}", New CLS_Book().GetId("ICFALLAEntregas")), Db.Connection)
 
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
-            Application.DoEvents()
+                Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
+                Application.DoEvents()
 
-            Assert.Equal(0, Rows("ICFALLAPedidos").Rows.Count)
-            Assert.NotEqual(DialogResult.OK, form.DialogResult)
-            Assert.True(form.Visible)
-            Assert.Contains(boxes.Texts, Function(m) m.Contains("Ha ocurrido un error"))
+                Assert.Equal(0, Rows("ICFALLAPedidos").Rows.Count)
+                Assert.NotEqual(DialogResult.OK, form.DialogResult)
+                Assert.True(form.Visible)
+                Assert.Contains(boxes.Texts, Function(m) m.Contains("Ha ocurrido un error"))
 
-            ' With the table back, saving again writes both documents as new ones.
-            Dim related As CLS_BookInfo = New CLS_Book().GetBook("ICFALLAEntregas")
-            Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA With {.ConnectionString = Db.Connection}.CreateTabEnc("LI_HDRE" & related.Id, related.TemplateId)
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
-            Application.DoEvents()
-            Assert.Equal("P-2", CStr(Rows("ICFALLAPedidos").Rows.Cast(Of DataRow)().Single()("Folio")))
-            Assert.Equal("Calle 2", CStr(Rows("ICFALLAEntregas").Rows.Cast(Of DataRow)().Single()("Direccion")))
-        End Using
+                ' With the table back, saving again writes both documents as new ones.
+                Dim related As CLS_BookInfo = New CLS_Book().GetBook("ICFALLAEntregas")
+                Call New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_MAESTRA With {.ConnectionString = Db.Connection}.CreateTabEnc("LI_HDRE" & related.Id, related.TemplateId)
+                Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_Revision_Merge").PerformClick()
+                Application.DoEvents()
+                Assert.Equal("P-2", CStr(Rows("ICFALLAPedidos").Rows.Cast(Of DataRow)().Single()("Folio")))
+                Assert.Equal("Calle 2", CStr(Rows("ICFALLAEntregas").Rows.Cast(Of DataRow)().Single()("Direccion")))
+            End Using
+                              End Sub)
     End Sub
 
     <Fact>
     Public Sub UserLayoutIsSavedAndReset()
-        CreateIntegrator("ICLAYOUT")
-        Using answers As New MessageBoxes(DialogResult.Yes), form As IntegratorForm = OpenIntegrator("ICLAYOUT")
-            Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
-            Dim pageName As String = capture.PagesList(0).Name
-            Dim layoutName As String = capture.CtrlEditorNotas.LayoutControl.Name
-            Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
+        SetupUi.RunOnUiThread(Sub()
+            CreateIntegrator("ICLAYOUT")
+            Using answers As New MessageBoxes(DialogResult.Yes), form As IntegratorForm = OpenIntegrator("ICLAYOUT")
+                Dim capture = Member(Of CTRL_IntegratorCapture)(form, "CtrlIntegratorCapture")
+                Dim pageName As String = capture.PagesList(0).Name
+                Dim layoutName As String = capture.CtrlEditorNotas.LayoutControl.Name
+                Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
 
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_ViewNotes").PerformClick()
-            Assert.Contains("TabbedEmptyGroup", CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
-            Assert.Contains("HeaderItem", CLS_ControlsLayouts.GetLayoutXml(form.Name, pageName, "ICLAYOUT"))
+                Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_ViewNotes").PerformClick()
+                Assert.Contains("TabbedEmptyGroup", CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
+                Assert.Contains("HeaderItem", CLS_ControlsLayouts.GetLayoutXml(form.Name, pageName, "ICLAYOUT"))
 
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_ApprovementDetail").PerformClick()
-            Assert.Equal(2, answers.Texts.Count)
-            Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
-            Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, pageName, "ICLAYOUT"))
-        End Using
+                Member(Of DevExpress.XtraBars.BarButtonItem)(form, "bar_ApprovementDetail").PerformClick()
+                Assert.Equal(2, answers.Texts.Count)
+                Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, layoutName, "ICLAYOUT"))
+                Assert.Equal(String.Empty, CLS_ControlsLayouts.GetLayoutXml(form.Name, pageName, "ICLAYOUT"))
+            End Using
+                              End Sub)
     End Sub
 
 End Class

@@ -107,47 +107,44 @@ Public Class TabularCaptureTests
     End Sub
     <Fact>
     Public Sub ProcessButtons_ShowTheIntegratorsProcesses_AndAClickRunsTheProcedureOnTheDocument()
-        Dim book As CLS_BookInfo = Db.CreateBook("Pedidos", EBookFixture.Field("Cliente"), EBookFixture.Field("Estado"))
-        Dim number As Integer = SaveDocument(book, "Cliente", "ACME", "Estado", "Abierto")
-        Db.Scalar(String.Format("CREATE PROCEDURE CerrarPedido @NUM_DOC INT AS UPDATE LI_HDRE{0} SET Estado = 'Cerrado' WHERE NUM_DOC = @NUM_DOC", book.Id))
-        ' Processes as the integrator wizard stores them (CTRL_Processes): one of integrator 7, one of integrator 8.
-        Dim buttons As New CLS_Button()
-        For Each process In {Tuple.Create(7, "Cerrar pedido"), Tuple.Create(8, "Otro")}
-            buttons.Save(New CLS_ButtonInfo With {.ProgramName = CLS_ButtonInfo.eProgramName.IntegratorConfiguration.ToString(), .ProgramSectionName = CLS_ButtonInfo.eSectionProgramName.Captura.ToString(),
-                                                  .IdConfiguracion = process.Item1, .Prompt = process.Item2, .Enabled = True, .Order = 1,
-                                                  .ProcessType = CLS_ButtonInfo.eType.StoredProcedure, .StoredProcedure = "CerrarPedido"})
-        Next
+        SetupUi.RunOnUiThread(Sub()
+            Dim book As CLS_BookInfo = Db.CreateBook("Pedidos", EBookFixture.Field("Cliente"), EBookFixture.Field("Estado"))
+            Dim number As Integer = SaveDocument(book, "Cliente", "ACME", "Estado", "Abierto")
+            Db.Scalar(String.Format("CREATE PROCEDURE CerrarPedido @NUM_DOC INT AS UPDATE LI_HDRE{0} SET Estado = 'Cerrado' WHERE NUM_DOC = @NUM_DOC", book.Id))
+            ' Processes as the integrator wizard stores them (CTRL_Processes): one of integrator 7, one of integrator 8.
+            Dim buttons As New CLS_Button()
+            For Each process In {Tuple.Create(7, "Cerrar pedido"), Tuple.Create(8, "Otro")}
+                buttons.Save(New CLS_ButtonInfo With {.ProgramName = CLS_ButtonInfo.eProgramName.IntegratorConfiguration.ToString(), .ProgramSectionName = CLS_ButtonInfo.eSectionProgramName.Captura.ToString(),
+                                                      .IdConfiguracion = process.Item1, .Prompt = process.Item2, .Enabled = True, .Order = 1,
+                                                      .ProcessType = CLS_ButtonInfo.eType.StoredProcedure, .StoredProcedure = "CerrarPedido"})
+            Next
 
-        Using host As New Form()
-            Dim capture As New UserControl() With {.Dock = DockStyle.Fill}
-            host.Controls.Add(capture)
-            host.Show()
-            Application.DoEvents()
-            ' As CTRL_IntegratorCapture loads them: on a background task, answered on the window's thread.
-            Dim processButtons As New CLS_ProcessButtons()
-            Dim loaded As New CLS_BookDocument(book.Id)
-            loaded.Load(number)
-            AddHandler processButtons.OnProcessButtonClick, Sub(process) CLS_ProcessButtons.PerformProcessButton(process, loaded.dtEnc.Rows(0))
-            Dim caller As New CLS_BackgroundCallBack()
-            Dim data As CLS_ProcessButtons.ProcessButtonsData = Nothing
-            AddHandler caller.GralCallBack, Sub(sender, result) If result.Response.StepCustom = "LOADPROCESSBUTTOS" Then data = CType(result.Response.Obj, CLS_ProcessButtons.ProcessButtonsData)
-            Dim load As Task = Task.Run(Sub() processButtons.LoadProcessButtonsData(caller, CLS_ButtonInfo.eProgramName.CapturaIntegrador, CLS_ButtonInfo.eSectionProgramName.Captura,
-                                                                                     7, String.Empty, host.Name, "IntegratorCapture", "INT7"))
-            Dim waited As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew()
-            While data Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+            Using host As New Form()
+                Dim capture As New UserControl() With {.Dock = DockStyle.Fill}
+                host.Controls.Add(capture)
+                host.Show()
                 Application.DoEvents()
-                Thread.Sleep(20)
-            End While
-            Assert.NotNull(data)
-            Assert.Equal({"Cerrar pedido"}, data.Processes.Select(Function(p) p.Prompt).ToArray())
+                ' As CTRL_IntegratorCapture loads them: on a background task, answered on the window's thread.
+                Dim processButtons As New CLS_ProcessButtons()
+                Dim loaded As New CLS_BookDocument(book.Id)
+                loaded.Load(number)
+                AddHandler processButtons.OnProcessButtonClick, Sub(process) CLS_ProcessButtons.PerformProcessButton(process, loaded.dtEnc.Rows(0))
+                Dim caller As New CLS_BackgroundCallBack()
+                Dim data As CLS_ProcessButtons.ProcessButtonsData = Nothing
+                AddHandler caller.GralCallBack, Sub(sender, result) If result.Response.StepCustom = "LOADPROCESSBUTTOS" Then data = CType(result.Response.Obj, CLS_ProcessButtons.ProcessButtonsData)
+                Dim load As Task = Task.Run(Sub() processButtons.LoadProcessButtonsData(caller, CLS_ButtonInfo.eProgramName.CapturaIntegrador, CLS_ButtonInfo.eSectionProgramName.Captura,
+                                                                                         7, String.Empty, host.Name, "IntegratorCapture", "INT7"))
+                Assert.True(SetupUi.PumpUntil(Function() data IsNot Nothing, 20))
+                Assert.Equal({"Cerrar pedido"}, data.Processes.Select(Function(p) p.Prompt).ToArray())
 
-            Dim manager As New DevExpress.XtraBars.Docking.DockManager() With {.Form = capture}
-            processButtons.AddProcessPanels(manager, processButtons.CreateProcessControls(data.Processes, data.ProcessGroups, data.ItemPermissions, data.Imagenes), data.LayoutXml)
-            Application.DoEvents()
-            Dim button As DevExpress.XtraEditors.SimpleButton = capture.Controls.Find("Process_" & data.Processes(0).Id, True).OfType(Of DevExpress.XtraEditors.SimpleButton)().Single()
-            Assert.Equal("Cerrar pedido", button.Text)
-            button.PerformClick()
-        End Using
-        Assert.Equal("Cerrado", CStr(Db.Scalar(String.Format("SELECT Estado FROM LI_HDRE{0} WHERE NUM_DOC = @n", book.Id), New SqlClient.SqlParameter("@n", number))))
+                Dim manager As New DevExpress.XtraBars.Docking.DockManager() With {.Form = capture}
+                processButtons.AddProcessPanels(manager, processButtons.CreateProcessControls(data.Processes, data.ProcessGroups, data.ItemPermissions, data.Imagenes), data.LayoutXml)
+                Application.DoEvents()
+                Dim button As DevExpress.XtraEditors.SimpleButton = capture.Controls.Find("Process_" & data.Processes(0).Id, True).OfType(Of DevExpress.XtraEditors.SimpleButton)().Single()
+                Assert.Equal("Cerrar pedido", button.Text)
+                button.PerformClick()
+            End Using
+            Assert.Equal("Cerrado", CStr(Db.Scalar(String.Format("SELECT Estado FROM LI_HDRE{0} WHERE NUM_DOC = @n", book.Id), New SqlClient.SqlParameter("@n", number))))
+                              End Sub)
     End Sub
 End Class
