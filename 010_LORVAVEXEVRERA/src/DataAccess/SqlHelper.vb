@@ -188,11 +188,20 @@ Namespace DataAccess
         End Function
 
         ''' <summary>
-        ''' While set and started, every call of SqlHelper runs inside its transaction (one
-        ''' connection and transaction per connection string) until it is closed with commit or
-        ''' rollback; Nothing: each call opens its own connection.
+        ''' While set and started, every call of SqlHelper on the thread that set it runs inside its
+        ''' transaction (one connection and transaction per connection string) until it is closed
+        ''' with commit or rollback; Nothing: each call opens its own connection. Other threads (the
+        ''' program's background work) keep their own connections.
         ''' </summary>
         Public Shared Property CHKConnections As CLS_CHKConnections
+            Get
+                Return ThreadCHKConnections
+            End Get
+            Set(value As CLS_CHKConnections)
+                ThreadCHKConnections = value
+            End Set
+        End Property
+        <ThreadStatic> Private Shared ThreadCHKConnections As CLS_CHKConnections
 
         ''' <summary>The open transaction that calls on this connection string join, or Nothing.</summary>
         Public Shared Function JoinedTransaction(ByVal ConnectionString As String) As SqlTransaction
