@@ -31,27 +31,6 @@ Public Class BookCaptureTests
     End Sub
 
 #Region "Helpers"
-    ''' <summary>Runs Act on the first visible open form of type T once a modal loop shows it.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal Act As Action(Of T))
-        WhenShown(Function(f) TypeOf f Is T, Sub(f) Act(CType(f, T)))
-    End Sub
-
-    Private Shared Sub WhenShown(ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
-        Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Match(f))
-                                   If form Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Act(form)
-                               End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function Descendants(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
-    End Function
-
     ''' <summary>A form's designer field (Friend WithEvents), as its own handlers see it.</summary>
     Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType().GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(Owner), T)

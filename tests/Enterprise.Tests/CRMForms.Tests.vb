@@ -21,10 +21,6 @@ Public Class CRMFormsTests
         Db.Use()
     End Sub
 
-    Private Shared Function Descendants(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
-    End Function
-
     ''' <summary>Raises Activated as the window system does when the form comes to the front.</summary>
     Private Shared Sub Activate(ByVal Form As Form)
         Form.GetType().GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Form, {EventArgs.Empty})

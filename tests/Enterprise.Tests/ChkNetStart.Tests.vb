@@ -20,19 +20,6 @@ Imports CoreProject = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_
 <Collection("GLOBAL.CONFIG")>
 Public Class ChkNetStartTests
 
-    ''' <summary>Runs Act on the first visible form of type T once a modal loop shows it.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal Act As Action(Of T))
-        Dim Ticker As New Timer() With {.Interval = 50}
-        AddHandler Ticker.Tick, Sub()
-                                    Dim Shown As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                    If Shown Is Nothing Then Return
-                                    Ticker.Stop()
-                                    Ticker.Dispose()
-                                    Act(Shown)
-                                End Sub
-        Ticker.Start()
-    End Sub
-
     ''' <summary>A member that the form's designer declares Friend (controls, bar items).</summary>
     Private Shared Function Member(Of T)(ByVal Owner As Object, ByVal Name As String) As T
         Return CType(Owner.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Owner), T)

@@ -30,15 +30,6 @@ Public Class ChkNetWizardsTests
         Application.DoEvents()
     End Sub
 
-    Private Shared Iterator Function Descendants(ByVal Parent As Control) As IEnumerable(Of Control)
-        For Each Child As Control In Parent.Controls
-            Yield Child
-            For Each Inner As Control In Descendants(Child)
-                Yield Inner
-            Next
-        Next
-    End Function
-
     Private Shared Function NewLicense() As CLS_LicenseInfo
         Return New CLS_LicenseInfo() With {.Id = 7, .ClientId = 3, .SerialKey = "ABCD-EFGH-IJKL-MNOP", .LicenseKey = "KEY", .Status = CLS_LicenseInfo.eStatus.Active}
     End Function

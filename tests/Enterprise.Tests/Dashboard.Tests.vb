@@ -44,19 +44,6 @@ Public Class DashboardTests
         Assert.Empty(MessageWatch.Texts)
     End Sub
 
-    ''' <summary>Runs Act on the first visible open form that Match picks, once a modal loop shows it.</summary>
-    Private Shared Sub WhenShown(ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
-        Dim timer As New Timer() With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Match(f))
-                                   If form Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Act(form)
-                               End Sub
-        timer.Start()
-    End Sub
-
     Private Shared Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T
         Return CType(Parent.Controls.Find(Name, True).First(), T)
     End Function

@@ -26,23 +26,6 @@ Public Class EBookElementTests
         Thread.CurrentThread.CurrentCulture = New CultureInfo("es-MX")
     End Sub
 
-    ''' <summary>Runs Act on the first visible open form that Match takes, once a modal loop shows it.</summary>
-    Private Shared Sub WhenShown(ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
-        Dim timer As New System.Windows.Forms.Timer() With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Match(f))
-                                   If form Is Nothing Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Act(form)
-                               End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function Descendants(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
-    End Function
-
     <Fact>
     Public Sub BookElement_OpensTheCaptureOnTheBook_NarrowedToTheFilteredDocument()
         Dim book As CLS_BookInfo = Db.CreateBook("Clientes", EBookFixture.Field("Nombre"))

@@ -40,3 +40,29 @@ Public NotInheritable Class MessageBoxes
         Ticker.Dispose()
     End Sub
 End Class
+
+''' <summary>The tests' windows: acting on a window once a modal loop shows it, and walking a window's controls.</summary>
+Public Module TestWindows
+    ''' <summary>Runs Act on the first visible open form that Match picks, once a modal loop shows it.</summary>
+    Public Sub WhenShown(ByVal Match As Func(Of Form, Boolean), ByVal Act As Action(Of Form))
+        Dim timer As New Timer() With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim form As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso Match(f))
+                                   If form Is Nothing Then Return
+                                   timer.Stop()
+                                   timer.Dispose()
+                                   Act(form)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    ''' <summary>Runs Act on the first visible open form of type T, once a modal loop shows it.</summary>
+    Public Sub WhenShown(Of T As Form)(ByVal Act As Action(Of T))
+        WhenShown(Function(f) TypeOf f Is T, Sub(f) Act(CType(f, T)))
+    End Sub
+
+    ''' <summary>Every control inside Parent, each before its own children.</summary>
+    Public Function Descendants(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(Descendants(c)))
+    End Function
+End Module

@@ -44,19 +44,6 @@ Public Class WinFormsBaseTests
         Return Strip.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text).Where(Function(s) s <> "").ToArray()
     End Function
 
-    ''' <summary>Runs Act on the first open form of type T once the modal loop shows it.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal Act As Action(Of T))
-        Dim timer As New Timer() With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim form As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                   If form Is Nothing OrElse Not form.Visible Then Return
-                                   timer.Stop()
-                                   timer.Dispose()
-                                   Act(form)
-                               End Sub
-        timer.Start()
-    End Sub
-
     <Fact>
     Public Sub RibbonFormShowsItsPagesClientAndProgramMessage()
         Using form As New SampleRibbonForm()
