@@ -37,6 +37,13 @@ Public Class EBookFixture
         Return books.GetBook(id)
     End Function
 
+    ''' <summary>The id of the book Name, registered first (on text fields Fields) when missing.</summary>
+    Public Function BookId(ByVal Name As String, ParamArray Fields As String()) As Integer
+        Dim existing = New CLS_Book().GetBook(Name)
+        If existing IsNot Nothing Then Return existing.Id
+        Return CreateBook(Name, Fields.Select(Function(f) Field(f)).ToArray()).Id
+    End Function
+
     Public Shared Function Field(ByVal Name As String, Optional ByVal Type As String = "txt", Optional ByVal Section As Char = "E"c) As CLS_Template_Fields
         Return New CLS_Template_Fields With {.FieldName = Name, .Description = Name, .FieldType = Type, .SectionType = Section, .Length = 100}
     End Function

@@ -21,16 +21,10 @@ Public Class IntegratorTests
         Db.Use()
     End Sub
 
-    Private Function BookId(ByVal Name As String, ParamArray Fields As String()) As Integer
-        Dim existing = New CLS_Book().GetBook(Name)
-        If existing IsNot Nothing Then Return existing.Id
-        Return Db.CreateBook(Name, Fields.Select(Function(f) EBookFixture.Field(f)).ToArray()).Id
-    End Function
-
     <Fact>
     Public Sub BookRelationsPairAMasterFieldWithAComplementaryFieldAndRefuseAnUnpairedOne()
-        Dim master = BookId("RelPedidos", "Folio", "Cliente")
-        Dim complementary = BookId("RelClientes", "Clave", "Nombre")
+        Dim master = Db.BookId("RelPedidos", "Folio", "Cliente")
+        Dim complementary = Db.BookId("RelClientes", "Clave", "Nombre")
         Using host As New Form()
             Dim relations As New LORVAVEX.MINETRA.WinForms.eBook.Controls.BookRelationsXtraUserControl() With {.Dock = DockStyle.Fill}
             host.Controls.Add(relations)

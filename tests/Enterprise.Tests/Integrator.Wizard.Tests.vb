@@ -18,12 +18,6 @@ Public Class IntegratorConfigWizardTests
         Db.Use()
     End Sub
 
-    Private Function BookId(ByVal Name As String, ParamArray Fields As String()) As Integer
-        Dim existing = New CLS_Book().GetBook(Name)
-        If existing IsNot Nothing Then Return existing.Id
-        Return Db.CreateBook(Name, Fields.Select(Function(f) EBookFixture.Field(f)).ToArray()).Id
-    End Function
-
     ''' <summary>A control of the form by the name its designer gives it.</summary>
     Private Shared Function Ctl(Of T)(ByVal Form As Form, ByVal Name As String) As T
         Return CType(Form.GetType().GetProperty(Name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).GetValue(Form, Nothing), T)
@@ -36,7 +30,7 @@ Public Class IntegratorConfigWizardTests
 
     <Fact>
     Public Sub WizardStepOneRefusesAMissingCodeDescriptionOrBookAndATakenCode()
-        BookId("IntPedidos", "Folio", "Cliente")
+        Db.BookId("IntPedidos", "Folio", "Cliente")
         Dim taken As New CLS_IntegratorConfig_Info With {.Key = "TOMADO", .Description = "Ya existe", .BookName = "IntPedidos"}
         If Not New CLS_IntegratorConfig_BAL().IntegratorExists("TOMADO") Then Call New CLS_IntegratorConfig_BAL().Save(taken)
         Using boxes As New MessageBoxes(), form As New IntegratorConfigForm()
@@ -74,8 +68,8 @@ Public Class IntegratorConfigWizardTests
 
     <Fact>
     Public Sub WizardConfiguresAnIntegratorWithASubsetAPageAndAProcess()
-        BookId("IntPedidos", "Folio", "Cliente")
-        BookId("IntPartidas", "Folio", "Articulo")
+        Db.BookId("IntPedidos", "Folio", "Cliente")
+        Db.BookId("IntPartidas", "Folio", "Articulo")
         If New CLS_ScheduleConfigBAL().GetScheduleConfig("AGVENTAS") Is Nothing Then
             Call New CLS_ScheduleConfigBAL().Save(New CLS_ScheduleConfigInfo With {.Code = "AGVENTAS", .Name = "Agenda de ventas"})
         End If
