@@ -69,15 +69,11 @@ Namespace eBOOK.Controls
 
     End Class
 
-    ''' <summary>The subsets an integrator shows (step "subsets" of the configuration wizard).</summary>
-    Public Class CTRL_IntegratorSubset
-        Inherits CTRL_IntegratorConfigList(Of CLS_IntegratorSubset_Info)
-
-        Private ReadOnly bal As New CLS_IntegratorConfig_BAL
+    ''' <summary>A list of one integrator's records (IntegratorConfigInfo), with the wizard's load, add, save and delete.</summary>
+    Public MustInherit Class CTRL_IntegratorRecordList(Of T As Class)
+        Inherits CTRL_IntegratorConfigList(Of T)
 
         Public Property IntegratorConfigInfo As CLS_IntegratorConfig_Info
-        ''' <summary>The subset a new row starts from (Nothing: an empty one).</summary>
-        Public Property IntegratorSubsetInfo As CLS_IntegratorSubset_Info
 
         Public Sub CargarDatos()
             Reload()
@@ -94,6 +90,16 @@ Namespace eBOOK.Controls
         Public Sub Borrar()
             DeleteFocused()
         End Sub
+    End Class
+
+    ''' <summary>The subsets an integrator shows (step "subsets" of the configuration wizard).</summary>
+    Public Class CTRL_IntegratorSubset
+        Inherits CTRL_IntegratorRecordList(Of CLS_IntegratorSubset_Info)
+
+        Private ReadOnly bal As New CLS_IntegratorConfig_BAL
+
+        ''' <summary>The subset a new row starts from (Nothing: an empty one).</summary>
+        Public Property IntegratorSubsetInfo As CLS_IntegratorSubset_Info
 
         Protected Overrides Function ReadItems() As IEnumerable(Of CLS_IntegratorSubset_Info)
             If IntegratorConfigInfo Is Nothing OrElse IntegratorConfigInfo.Id <= 0 Then Return New List(Of CLS_IntegratorSubset_Info)
@@ -121,27 +127,9 @@ Namespace eBOOK.Controls
 
     ''' <summary>The related pages of an integrator (step "pages" of the configuration wizard).</summary>
     Public Class CTRL_IntegratorPages
-        Inherits CTRL_IntegratorConfigList(Of CLS_IntegratorPage_Info)
+        Inherits CTRL_IntegratorRecordList(Of CLS_IntegratorPage_Info)
 
         Private ReadOnly bal As New CLS_IntegratorPage_BAL
-
-        Public Property IntegratorConfigInfo As CLS_IntegratorConfig_Info
-
-        Public Sub CargarDatos()
-            Reload()
-        End Sub
-
-        Public Sub Agregar()
-            AddRow()
-        End Sub
-
-        Public Sub Editar()
-            SaveFocused()
-        End Sub
-
-        Public Sub Borrar()
-            DeleteFocused()
-        End Sub
 
         Protected Overrides Function ReadItems() As IEnumerable(Of CLS_IntegratorPage_Info)
             If IntegratorConfigInfo Is Nothing OrElse IntegratorConfigInfo.Id <= 0 Then Return New List(Of CLS_IntegratorPage_Info)
