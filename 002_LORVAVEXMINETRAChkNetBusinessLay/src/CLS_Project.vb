@@ -214,7 +214,8 @@ Public Class CLS_Project
 
     ''' <summary>
     ''' Verifies the project's three databases: each must answer (else it throws, naming it), and
-    ''' a table its script has and it lacks is created, bringing it to the current version.
+    ''' a table its script has and it lacks is created, bringing it to the current version, which
+    ''' (the project's Exe_Version, when set) is recorded in its System/Estuder ProductInfo.
     ''' </summary>
     Public Function VerifyProjectDatabases(ByVal Project As CLS_ProjectInfo) As Boolean
         Dim Targets As ProjectDatabase() = Databases(Project)
@@ -227,6 +228,12 @@ Public Class CLS_Project
                 End If
             Next
         Next
+        If Not String.IsNullOrEmpty(Project.Exe_Version) Then
+            Dim Product As New CoreFoundation.Estuder.BusinessLayer.CLS_ProductInfo() With {.ConnectionString = Targets(1).ConnectionString}
+            Dim Installed As CoreFoundation.Estuder.EntityObjects.CLS_ProductInfo = Product.GetEntityObject()
+            Installed.EstuderVersion = Project.Exe_Version
+            Product.Save(Installed)
+        End If
         SetProgress("Bases de datos verificadas", 100)
         Return True
     End Function

@@ -138,54 +138,85 @@ End Module
 Public Class ChkNetSetupTests
 
     <Fact>
-    Public Sub TheWizardCreatesDbMinetraRegistersItWithDbMinetraWSAndCreatesTheRootUser()
+    Public Sub TheStartRunsTheSetupWizardWhenNoDbMinetraIsKnownThroughDbMinetraRootUserAndMigration()
         Dim Serial As String = ProjectsTestData.NewName("SETUP")
         Dim DbName As String = ProjectsTestData.NewName("MINETRA")
         Dim License As New CLS_LicenseInfo With {.Id = 41, .SerialKey = Serial, .ClientId = 3, .MaximumProjects = 4, .MaximumUsers = 9, .ExpirationDate = Date.Today.AddYears(1)}
-        TestDatabase.UseConfig(Nothing, Nothing, TestDatabase.DatabaseOf(TestDatabase.Create("003_LORVAVEXMINETRACoreFoundation/src/Database/System.sql", "Estuder")))
-        [GLOBAL].CONFIG_CORP = New CLS_ConfigCorp(Path.Combine(Path.GetTempPath(), DbName & ".xml"))
+        ' The configuration that the last opened project left beside the program; no DbMinetra known yet.
+        Dim LastOpened As CLS_Config99 = TestDatabase.UseConfig(Nothing, Nothing, TestDatabase.DatabaseOf(TestDatabase.Create("003_LORVAVEXMINETRACoreFoundation/src/Database/System.sql", "Estuder")))
+        LastOpened.ClientName = Nothing
+        LastOpened.Save()
+        [GLOBAL].CONFIG_CORP = Nothing
+        Dim StartSetUp = Function() CBool(GetType(xCNC140010).Assembly.GetType("LORVAVEX.MINETRA.WinForms.Chk_Net.Start").GetMethod("SetUp", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, {License, New CLS_LicenseServiceProxy()}))
+        Dim Opens As Boolean = False
+        Dim Failure As Exception = Nothing
         SetupUi.RunOnUiThread(
             Sub()
-                Using Ui As New MessageBoxes(DialogResult.Yes), Wizard As New xCNC300010 With {.LicenseInfo = License, .LicenseServiceProxy = New CLS_LicenseServiceProxy()}
-                    Wizard.Show()
-                    Dim Pages As DevExpress.XtraWizard.WizardControl = CType(SetupUi.Member(Wizard, "WizardControl1"), DevExpress.XtraWizard.WizardControl)
-                    Pages.PerformClick("Next")
-                    ' The page's database box, then its server box (read-only in the window; a
-                    ' setting of the program would fill it).
-                    CType(SetupUi.Member(Wizard, "TextEdit2"), Control).Text = DbName
-                    CType(SetupUi.Member(Wizard, "ComboBoxEdit1"), Control).Text = TestDatabase.Server
-                    CType(SetupUi.Member(Wizard, "TextEdit3"), Control).Text = "sa"
-                    CType(SetupUi.Member(Wizard, "TextEdit4"), Control).Text = "test"
-                    Pages.PerformClick("Next")
-                    Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex = 2), String.Join(" | ", Ui.Texts))
+                Using Ui As New MessageBoxes(DialogResult.Yes)
+                    WhenShown(Of xCNC300010)(
+                        Sub(Wizard)
+                            Try
+                                Dim Pages As DevExpress.XtraWizard.WizardControl = CType(SetupUi.Member(Wizard, "WizardControl1"), DevExpress.XtraWizard.WizardControl)
+                                Pages.PerformClick("Next")
+                                ' The page's database box, then its server box (read-only in the window; a
+                                ' setting of the program would fill it).
+                                CType(SetupUi.Member(Wizard, "TextEdit2"), Control).Text = DbName
+                                CType(SetupUi.Member(Wizard, "ComboBoxEdit1"), Control).Text = TestDatabase.Server
+                                CType(SetupUi.Member(Wizard, "TextEdit3"), Control).Text = "sa"
+                                CType(SetupUi.Member(Wizard, "TextEdit4"), Control).Text = "test"
+                                Pages.PerformClick("Next")
+                                Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex = 2), String.Join(" | ", Ui.Texts))
 
-                    Assert.True(ProjectsTestData.HasTable(DbName, "PROJECTS"))
-                    Assert.Equal(DbName, [GLOBAL].CONFIG_CORP.DbRalriRaBase)
-                    Assert.Equal(TestDatabase.Server, [GLOBAL].CONFIG_CORP.DbMinetraServer)
-                    Using Service As New DbWs.Service()
-                        Dim Registered As DbWs.CLS_SQLConnectionInfo = Service.GetDbMinetraConnection(Serial)
-                        Assert.Equal(DbName, Registered.Database)
-                        Assert.Equal(TestDatabase.Server, Registered.Server)
-                    End Using
-                    Assert.Equal(Serial, New CLS_LocalLicense().GetEntityObject().LicenseCode)
+                                Assert.True(ProjectsTestData.HasTable(DbName, "PROJECTS"))
+                                Assert.Equal(DbName, [GLOBAL].CONFIG_CORP.DbRalriRaBase)
+                                Assert.Equal(TestDatabase.Server, [GLOBAL].CONFIG_CORP.DbMinetraServer)
+                                Using Service As New DbWs.Service()
+                                    Dim Registered As DbWs.CLS_SQLConnectionInfo = Service.GetDbMinetraConnection(Serial)
+                                    Assert.Equal(DbName, Registered.Database)
+                                    Assert.Equal(TestDatabase.Server, Registered.Server)
+                                End Using
+                                Assert.Equal(Serial, New CLS_LocalLicense().GetEntityObject().LicenseCode)
 
-                    Dim Root As LORVAVEX.MINETRA.WinForms.DORVOVIK.Controls.BasicCreateSuperUserUserControl = CType(SetupUi.Member(Wizard, "BasicCreateSuperUserUserControl1"), LORVAVEX.MINETRA.WinForms.DORVOVIK.Controls.BasicCreateSuperUserUserControl)
-                    CType(SetupUi.Member(Root, "InitialsTextEdit"), Control).Text = "RT"
-                    CType(SetupUi.Member(Root, "NameTextEdit"), Control).Text = "Raíz"
-                    CType(SetupUi.Member(Root, "UserNameTextEdit"), Control).Text = "root"
-                    CType(SetupUi.Member(Root, "PasswordTextEdit"), Control).Text = "secreto"
-                    CType(SetupUi.Member(Root, "EmailTextEdit"), Control).Text = "root@example.org"
-                    Pages.PerformClick("Next")
-                    Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex >= 3), String.Join(" | ", Ui.Texts))
-                    ' The migration page asks the licence service for the licence's projects; the stand-in has none.
-                    Assert.True(SetupUi.PumpUntil(Function() Ui.Texts.Any(Function(m) m.Contains("No projects were found for the license key"))), String.Join(" | ", Ui.Texts))
-                    Assert.Equal("RT", Scalar(DbName, "SELECT USUA_INIC FROM usuario WHERE USUA_LOGI = 'root'"))
-                    Assert.Equal(1, CInt(Scalar(DbName, "SELECT COUNT(*) FROM REL_GROUP_USER r JOIN ROLES g ON g.GROU_ID = r.Group_Id JOIN usuario u ON u.USUA_ID = r.User_Id WHERE u.USUA_LOGI = 'root' AND g.GROU_NOMB = 'Administrador'")))
-                    Using Service As New DbWs.Service()
-                        Assert.Equal("root", Service.GetRootUser(Serial).Login)
-                    End Using
+                                Dim Root As LORVAVEX.MINETRA.WinForms.DORVOVIK.Controls.BasicCreateSuperUserUserControl = CType(SetupUi.Member(Wizard, "BasicCreateSuperUserUserControl1"), LORVAVEX.MINETRA.WinForms.DORVOVIK.Controls.BasicCreateSuperUserUserControl)
+                                CType(SetupUi.Member(Root, "InitialsTextEdit"), Control).Text = "RT"
+                                CType(SetupUi.Member(Root, "NameTextEdit"), Control).Text = "Raíz"
+                                CType(SetupUi.Member(Root, "UserNameTextEdit"), Control).Text = "root"
+                                CType(SetupUi.Member(Root, "PasswordTextEdit"), Control).Text = "secreto"
+                                CType(SetupUi.Member(Root, "EmailTextEdit"), Control).Text = "root@example.org"
+                                Pages.PerformClick("Next")
+                                Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex >= 3), String.Join(" | ", Ui.Texts))
+                                ' The migration page asks the licence service for the licence's projects; the stand-in has none.
+                                Assert.True(SetupUi.PumpUntil(Function() Ui.Texts.Any(Function(m) m.Contains("No projects were found for the license key"))), String.Join(" | ", Ui.Texts))
+                                ' On past the migration (Yes to leaving it) and the products page to the last page.
+                                Pages.PerformClick("Next")
+                                Assert.True(SetupUi.PumpUntil(Function() Pages.SelectedPageIndex = 4), String.Join(" | ", Ui.Texts))
+                                Pages.PerformClick("Next")
+                                Pages.PerformClick("Next")
+                            Catch ex As Exception
+                                Failure = ex
+                                Wizard.Dispose()
+                            End Try
+                        End Sub)
+                    Opens = StartSetUp()
                 End Using
             End Sub)
+        If Failure IsNot Nothing Then Throw New Exception(Failure.Message, Failure)
+        ' Its last page asks for the projects manager.
+        Assert.True(Opens)
+        Assert.Equal("RT", Scalar(DbName, "SELECT USUA_INIC FROM usuario WHERE USUA_LOGI = 'root'"))
+        Assert.Equal(1, CInt(Scalar(DbName, "SELECT COUNT(*) FROM REL_GROUP_USER r JOIN ROLES g ON g.GROU_ID = r.Group_Id JOIN usuario u ON u.USUA_ID = r.User_Id WHERE u.USUA_LOGI = 'root' AND g.GROU_NOMB = 'Administrador'")))
+        Using Service As New DbWs.Service()
+            Assert.Equal("root", Service.GetRootUser(Serial).Login)
+        End Using
+        ' The next start finds the licence's DbMinetra (DbMinetraWS) and goes straight on, keeping it in its file.
+        [GLOBAL].CONFIG_CORP = Nothing
+        Try
+            Assert.True(StartSetUp())
+            Assert.Equal(DbName, [GLOBAL].CONFIG_CORP.DbRalriRaBase)
+        Finally
+            File.Delete([GLOBAL].CONFIG_CORP.FilePath)
+            File.Delete(LastOpened.ConfigFileName)
+        End Try
     End Sub
     ''' <summary>
     ''' The migration control of the wizard, shown in a window, with the project list that the licence
@@ -275,9 +306,10 @@ Public Class ChkNetSetupTests
 
     ''' <summary>
     ''' The products view (the Test window) over projects of DbMinetra, each with a product of the
-    ''' catalogue whose licence ends on the date given; the view's product rows once it has bound.
+    ''' catalogue whose licence ends on the date given; the view's product rows once it has bound
+    ''' (Look sees the control while the window is open).
     ''' </summary>
-    Private Shared Function ProductsView(ByVal Expirations As Date(), ByVal Versions As String()) As DataSet
+    Private Shared Function ProductsView(ByVal Expirations As Date(), ByVal Versions As String(), Optional ByVal Look As Action(Of UpdateProductsXtraUserControl) = Nothing) As DataSet
         Dim Serial As String = ProjectsTestData.NewName("PRODS")
         Dim DbMinetra As String = UseNewDbMinetra()
         TestDatabase.UseConfig(Nothing).LicenseSerial = Serial
@@ -300,10 +332,28 @@ Public Class ChkNetSetupTests
                     Assert.True(SetupUi.PumpUntil(Function() Grid.DataSource IsNot Nothing OrElse Ui.Texts.Count > 0), String.Join(" | ", Ui.Texts))
                     Assert.Empty(Ui.Texts)
                     Result = CType(SetupUi.Member(Control, "_dataSet"), DataSet)
+                    If Look IsNot Nothing Then Look(Control)
                 End Using
             End Sub)
         Return Result
     End Function
+
+    <Fact>
+    Public Sub TheProjectsGridShowsEachProjectsNameLicenceStateSerialAndServer()
+        Dim Shown As New Dictionary(Of String, String)
+        Dim View As DataSet = ProductsView({Date.Today.AddDays(-1)}, {"1.1.0"},
+                                           Sub(Control)
+                                               Dim Projects As DevExpress.XtraGrid.Views.Grid.GridView = CType(SetupUi.Member(Control, "GridView_Projects"), DevExpress.XtraGrid.Views.Grid.GridView)
+                                               For Each Column As DevExpress.XtraGrid.Columns.GridColumn In Projects.VisibleColumns
+                                                   Shown(Column.Caption) = Projects.GetRowCellDisplayText(0, Column)
+                                               Next
+                                           End Sub)
+        Dim Project As DataRow = View.Tables("GridView_Projects").Rows(0)
+        Assert.Equal(CStr(Project("Nombre")), Shown("Proyecto"))
+        Assert.Equal(CStr(CInt(LORVAVEX.MINETRA.WinForms.Chk_Net.Classes.Funciones.StatusLicenseProduct.Expired)), Shown("Estado"))
+        Assert.Equal(CStr(Project("LicenseSerial")), Shown("Serial"))
+        Assert.Equal(TestDatabase.Server, Shown("Máquina"))
+    End Sub
 
     <Fact>
     Public Sub TheProductsViewMarksALicenceDueWithin90DaysAndOneExpired()

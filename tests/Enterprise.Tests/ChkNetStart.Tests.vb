@@ -170,7 +170,7 @@ Public Class ChkNetStartTests
     End Sub
 
     <Fact>
-    Public Sub OpeningAProjectVerifiesItsThreeDatabasesAndSavesItsConfiguration()
+    Public Sub OpeningAProjectVerifiesItsThreeDatabasesRecordsItsVersionAndSavesItsConfiguration()
         Dim Project As CLS_ProjectInfo = ProjectsTestData.ExistingProject()
         ' Yes to bringing the project's databases to this version (the version check asks).
         Using Boxes As New MessageBoxes(DialogResult.Yes), Manager As xCNC180010 = ManagerOnTheLocalList(Project, False)
@@ -190,6 +190,12 @@ Public Class ChkNetStartTests
             ' The licence is saved in the project's System/Estuder database.
             Dim Saved As DataRow = SqlHelper.ExecuteDatatable("SELECT FIELD01, FIELD05 FROM LOCALLICENSE", TestDatabase.ConnectionString(Project.EstuderDatabase)).Rows.Cast(Of DataRow)().Single()
             Assert.Equal({CObj(License.Id), CObj(Project.ConfigurationName)}, {CObj(CInt(Saved(0))), Saved(1)})
+            ' The project's databases now carry this version: the next Open does not ask again.
+            Boxes.Texts.Clear()
+            Using Again As xCNC180010 = ManagerOnTheLocalList(Project, False)
+                Click(Again, "xCNC180010_Open_Project_BarButtonItem_2")
+            End Using
+            Assert.Contains("A project was created with new database structure", Boxes.Texts.Single())
         End Using
     End Sub
 

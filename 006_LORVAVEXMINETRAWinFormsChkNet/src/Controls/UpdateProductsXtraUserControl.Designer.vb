@@ -150,11 +150,13 @@ Partial Class UpdateProductsXtraUserControl
         Me.GridColumn2.Caption = "Proyecto"
         Me.GridColumn2.FieldName = "Nombre"
         Me.GridColumn2.Name = "GridColumn2"
+        Me.GridColumn2.Visible = True
+        Me.GridColumn2.VisibleIndex = 0
         '
         'GridColumn3
         '
         Me.GridColumn3.Caption = "Estado"
-        Me.GridColumn3.FieldName = "GridColumn_StatusProjectLicense"
+        Me.GridColumn3.FieldName = "GridColumn_ProductInProject"
         Me.GridColumn3.Name = "GridColumn3"
         Me.GridColumn3.Visible = True
         Me.GridColumn3.VisibleIndex = 1
@@ -163,7 +165,7 @@ Partial Class UpdateProductsXtraUserControl
         'GridColumn4
         '
         Me.GridColumn4.Caption = "Serial"
-        Me.GridColumn4.FieldName = "GridColumn_Sern"
+        Me.GridColumn4.FieldName = "LicenseSerial"
         Me.GridColumn4.Name = "GridColumn4"
         Me.GridColumn4.Visible = True
         Me.GridColumn4.VisibleIndex = 2
@@ -171,7 +173,7 @@ Partial Class UpdateProductsXtraUserControl
         'GridColumn5
         '
         Me.GridColumn5.Caption = "Máquina"
-        Me.GridColumn5.FieldName = "GridColumn_MachineName"
+        Me.GridColumn5.FieldName = "EstuderServer"
         Me.GridColumn5.Name = "GridColumn5"
         Me.GridColumn5.Visible = True
         Me.GridColumn5.VisibleIndex = 2
