@@ -20,8 +20,8 @@ Module Start
     ''' <summary>
     ''' True when the projects manager is to open: the corporate DbMinetra of the licence is known
     ''' (GLOBAL.CONFIG_CORP from its file or from DbMinetraWS), or the setup wizard made it and its
-    ''' last page asks for the manager. The program's configuration (GLOBAL.CONFIG, as the last
-    ''' opened project left it) runs under the accepted licence.
+    ''' last page asks for the manager. The program's configuration (GLOBAL.CONFIG, from its file)
+    ''' runs under the accepted licence.
     ''' </summary>
     Private Function SetUp(ByVal License As CoreFoundation.CHK_NET.EntityObjects.CLS_LicenseInfo, ByVal Proxy As CoreFoundation.Chk_Net.BusinessLayer.CLS_LicenseServiceProxy) As Boolean
         EVRERA.GLOBAL.CONFIG = New EVRERA.BusinessLayer.CLS_Config99(GlobalWinVariables.ClientName)
