@@ -211,6 +211,57 @@ Public Class BookCaptureTests
     End Sub
 
     <Fact>
+    Public Sub F4OnAHelpOverAnotherBook_StoresTheHelpsKey()
+        Dim suppliers As CLS_BookInfo = Db.CreateBook("Proveedores", EBookFixture.Field("Clave"), EBookFixture.Field("Nombre"))
+        For Each supplier In {({"P01", "Aceros Sur"}), ({"P02", "Vidrios Mar"})}
+            SqlHelper.ExecuteNonQuery(String.Format("INSERT INTO LI_HDRE{0} (Clave, Nombre, BookId) VALUES (@c, @n, {0})", suppliers.Id), Db.Connection, New SqlParameter("@c", supplier(0)), New SqlParameter("@n", supplier(1)))
+        Next
+        Dim help As New CLS_TabEstInfo With {.Description = "Proveedores", .TableName = "LI_HDRE" & suppliers.Id, .Code = String.Empty,
+                                             .Field1 = "Clave", .Header1 = "Clave", .Field2 = "Nombre", .Header2 = "Nombre"}
+        Call New CLS_HELP().Save(help)
+        Dim proveedor As CLS_Template_Fields = EBookFixture.Field("Proveedor")
+        proveedor.HelpId = help.Id
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(Db.CreateBook("Compras", proveedor))
+            Dim field As CTRL_BASE = Editor(CaptureOf(form), "Proveedor")
+            field.txtField.Focus()
+            Application.DoEvents()
+            WhenShown(Of xEBA200022)(Sub(explorer)
+                                         explorer.FindTextEdit.Text = "vidrios"
+                                         PressKey(explorer, Keys.Enter)
+                                     End Sub)
+            PressKey(form, Keys.F4)
+            Assert.Equal("P02", field.txtField.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F4OnAMultipleChoiceField_OpensTheMultipleHelpOnTheShownDocument()
+        Dim help As CLS_TabEstInfo = CreateHelp("Colores", {"R", "Rojo"}, {"V", "Verde"}, {"A", "Azul"})
+        Dim colores As CLS_Template_Fields = EBookFixture.Field("Colores")
+        colores.HelpId = help.Id
+        colores.Multiple = True
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(Db.CreateBook("Autos", colores, EBookFixture.Field("Modelo")))
+            Dim capture As CTRL_BookCapture = CaptureOf(form)
+            Editor(capture, "Modelo").txtField.Text = "Sedan"
+            Click(form, "SaveDocumentButton")
+            Dim field As CTRL_BASE = Editor(capture, "Colores")
+            field.txtField.Focus()
+            Application.DoEvents()
+            Dim documents As New List(Of Integer)
+            WhenShown(Of frm_AyudaMultiple)(Sub(choice)
+                                                documents.Add(choice.NumDoc)
+                                                choice.ChoiceList.SetItemChecked(0, True)
+                                                choice.ChoiceList.SetItemChecked(2, True)
+                                                choice.Close()
+                                            End Sub)
+            PressKey(form, Keys.F4)
+            Assert.Equal({1}, documents)
+            Assert.Equal("R,A", field.txtField.Tag)
+            Assert.Single(boxes.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub HelpWithNoRows_ChangesNothing()
         Dim help As CLS_TabEstInfo = CreateHelp("Vacia")
         Dim target As New TextBox() With {.Text = "X1", .Tag = "X1"}

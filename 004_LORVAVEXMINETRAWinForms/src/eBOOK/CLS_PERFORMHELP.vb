@@ -111,7 +111,7 @@ Public Class CLS_PERFORMHELP
                 Else
                     objDRV = Me.SelectFromHelp(Me.Help, filtroPadreBuilder.ToString)
                     If Not objDRV Is Nothing Then
-                        ' Text takes column 0 of the chosen row, which is not necessarily Field1.
+                        ' Text takes column 0 of the chosen row: the explorer puts the help's fields first, so it is Field1.
                         ' It is set before Tag, so when the CodeField column is missing, the empty
                         ' Catch below leaves Text updated and Tag unchanged.
                         Me.TargetTextBox.Text = objDRV.Item(0)

@@ -31,7 +31,7 @@ Namespace eBook
         Public Sub New(ByVal DocumentUI As Book.CLS_Book_Document)
             m_DocumentUI = DocumentUI
             btcFileName = New System.Windows.Forms.Label() With {.Name = "btcFileName", .Location = New Point(0, 5), .Size = New Size(112, 17), .AutoEllipsis = True}
-            txtField = New DevExpress.XtraEditors.TextEdit() With {.Name = "txtField", .Location = New Point(115, 2), .Size = New Size(144, 20), .TabIndex = 0}
+            txtField = New FieldTextEdit(Me) With {.Name = "txtField", .Location = New Point(115, 2), .Size = New Size(144, 20), .TabIndex = 0}
             btcFileValidate = New System.Windows.Forms.Label() With {.Name = "btcFileValidate", .Location = New Point(261, 2), .Size = New Size(16, 20)}
             epFieldError = New System.Windows.Forms.ErrorProvider()
             Controls.AddRange(New Control() {btcFileName, txtField, btcFileValidate})
@@ -43,6 +43,36 @@ Namespace eBook
             Me.New(DocumentUI)
             m_objField = Field
         End Sub
+
+        ''' <summary>
+        ''' The field's text box, which the F4 help (CLS_PERFORMHELP) is handed: for a multiple-choice
+        ''' help it asks it, late bound, for the document shown and that document's number.
+        ''' </summary>
+        Public Class FieldTextEdit
+            Inherits DevExpress.XtraEditors.TextEdit
+            Private ReadOnly Owner As CTRL_BASE
+
+            Public Sub New(ByVal Owner As CTRL_BASE)
+                Me.Owner = Owner
+            End Sub
+
+            ''' <summary>The document shown (Nothing for a field outside a document).</summary>
+            Public Function cnxxpgyg56pvtulsxaornavbr() As Book.CLS_Book_Document
+                Return Owner.m_DocumentUI
+            End Function
+
+            ''' <summary>The shown document's number (0 while it is new).</summary>
+            Public Function bpfmif3iylt87o2fs_3pqjnuyl() As Integer
+                Return If(Owner.m_DocumentUI Is Nothing, 0, Owner.m_DocumentUI.Document.DocumentNumber)
+            End Function
+
+            ''' <summary>The document number that the multiple-choice help takes (frm_AyudaMultiple.NumDoc).</summary>
+            Public ReadOnly Property AnioDocumento As Integer
+                Get
+                    Return bpfmif3iylt87o2fs_3pqjnuyl()
+                End Get
+            End Property
+        End Class
 
         Public ReadOnly Property Field As CLS_Template_Fields
             Get

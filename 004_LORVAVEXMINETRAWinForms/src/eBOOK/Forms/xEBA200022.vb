@@ -42,6 +42,10 @@ Namespace eBook.Forms
             Dim sql As String = String.Format("SELECT * FROM [{0}]", TableName.Trim)
             If Not String.IsNullOrWhiteSpace(ParentFilter) Then sql &= " WHERE " & ParentFilter
             Rows = SqlHelper.ExecuteDatatable(sql, If(String.IsNullOrEmpty(ConnectionString), LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString, ConnectionString))
+            ' The chosen row starts with the grid's columns in their order: callers read its column 0 as the key.
+            For Each name As String In AFGVGrid.Columns.Cast(Of DevExpress.XtraGrid.Columns.GridColumn)().Select(Function(c) c.FieldName).Where(Function(n) Rows.Columns.Contains(n)).Distinct().Reverse().ToList()
+                Rows.Columns(name).SetOrdinal(0)
+            Next
             Grid.DataSource = Rows.DefaultView
             FindTextEdit.Text = If(DefaultValue, String.Empty)
             ApplyFind()
