@@ -141,8 +141,8 @@ Public Class DashboardTests
         End Using
     End Sub
 
-    ''' <summary>Save writes the dashboard AES-256 encrypted and keeps its XML; Open reads it back,
-    ''' and also reads a plain XML dashboard.</summary>
+    ''' <summary>Save writes the dashboard AES-256 encrypted and keeps its XML; Open reads it back
+    ''' with the rows of its saved answer, and also reads a plain XML dashboard.</summary>
     <Fact>
     Public Sub SavesEncryptedAndOpensEncryptedOrPlainFiles()
         Dim file = Path.Combine(Folder, "sub", "ventas.xml")
@@ -177,6 +177,7 @@ Public Class DashboardTests
             AnswerFileDialog(file)
             DesignerOf(form).ShowOpenDialog()
             Assert.Equal("Ventas", DesignerOf(form).Dashboard.DataSources.Single().Name)
+            Assert.Equal(2, Rows(form).Rows.Count)
         End Using
     End Sub
 

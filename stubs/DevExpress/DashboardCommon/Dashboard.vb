@@ -96,12 +96,17 @@ Namespace DevExpress.DashboardCommon
             ToXml().Save(path)
         End Sub
 
+        ''' <summary>Raised when LoadFromXml has read a dashboard: a designer showing it fills its data.</summary>
+        Friend Event Loaded As EventHandler
+
         Public Sub LoadFromXml(ByVal stream As IO.Stream)
             FromXml(XDocument.Load(stream))
+            RaiseEvent Loaded(Me, EventArgs.Empty)
         End Sub
 
         Public Sub LoadFromXml(ByVal path As String)
             FromXml(XDocument.Load(path))
+            RaiseEvent Loaded(Me, EventArgs.Empty)
         End Sub
 
         Public Function ToXml() As XDocument

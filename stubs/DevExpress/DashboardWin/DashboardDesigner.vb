@@ -76,16 +76,23 @@ Namespace DevExpress.DashboardWin
 
         Private Sub Attach(ByVal d As Dashboard)
             AddHandler d.DataSources.CollectionChanged, Sub(s, e) ShowDashboard()
+            AddHandler d.Loaded, Sub(s, e) FillDataSources()
             ShowDashboard()
         End Sub
 
-        ''' <summary>Reads a dashboard, lets ConfigureDataConnection set each data source's
-        ''' connection and fills its queries; a source that can't be filled shows its error.</summary>
+        ''' <summary>Reads a dashboard and fills its data sources.</summary>
         Public Sub LoadDashboard(ByVal stream As IO.Stream)
             Dim d As New Dashboard()
             d.LoadFromXml(stream)
             Dashboard = d
-            For Each ds In d.DataSources.OfType(Of DashboardSqlDataSource)()
+            FillDataSources()
+        End Sub
+
+        ''' <summary>As the shown dashboard loads (LoadDashboard, or its own LoadFromXml): lets
+        ''' ConfigureDataConnection set each data source's connection and fills its queries; a
+        ''' source that can't be filled shows its error.</summary>
+        Private Sub FillDataSources()
+            For Each ds In _dashboard.DataSources.OfType(Of DashboardSqlDataSource)()
                 Dim e As New DashboardConfigureDataConnectionEventArgs(ds.Name, ds.Connection.Name, ds.ConnectionParameters)
                 RaiseEvent ConfigureDataConnection(Me, e)
                 ds.ConnectionParameters = e.ConnectionParameters
