@@ -7,6 +7,8 @@ Imports LORVAVEX.EVRERA.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBOOK.BusinessLayer
 Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects
 Imports LORVAVEX.MINETRA.WinForms.eBOOK.Forms
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.BusinessLayer.InternalBooks
+Imports LORVAVEX.MINETRA.CoreFoundation.eBook.EntityObjects.InternalBooks
 
 ''' <summary>
 ''' The dashboard designer window (004 DashboardRibbonForm) on an eBook database holding a report
@@ -179,6 +181,34 @@ Public Class DashboardTests
             Assert.Equal("Ventas", DesignerOf(form).Dashboard.DataSources.Single().Name)
             Assert.Equal(2, Rows(form).Rows.Count)
         End Using
+    End Sub
+
+    ''' <summary>A dashboard menu element opens the stored dashboard with its question answered from the
+    ''' session; the rows are those of that answer, and closing the window leaves the program running.</summary>
+    <Fact>
+    Public Sub DashboardElement_OpensOnTheSessionsAnswer_AndClosesCleanly()
+        Dim source As New DashboardSqlDataSource("Ventas", New DevExpress.DataAccess.ConnectionParameters.MsSqlConnectionParameters())
+        source.Queries.Add(New DevExpress.DataAccess.Sql.StoredProcQuery With {.Name = "VentasPorAnio", .StoredProcName = "VentasPorAnio"})
+        source.Queries(0).Parameters.Add(New DevExpress.DataAccess.Sql.QueryParameter("ANIO", GetType(Integer), 2025))
+        Dim layout As New Dashboard()
+        layout.DataSources.Add(source)
+        Dim stored As New CLS_DashboardInfo With {.Name = "Ventas", .Description = "Ventas", .XMLName = "ventas.xml", .XMLContent = CLS_Encryption.AES256_Encrypt(layout.ToXml().ToString())}
+        Dim id As Integer = New CLS_DashboardBAL().Save(stored, New List(Of CLS_DashboardQuestionInfo) From {New CLS_DashboardQuestionInfo With {.FilterName = "ANIO", .FilterPrompt = "Año", .FieldType = "INT"}})
+        TestDatabase.UseConfig(Nothing, TestDatabase.DatabaseOf(Db.Connection), TestDatabase.DatabaseOf(TestDatabase.Create("003_LORVAVEXMINETRACoreFoundation/src/Database/System.sql", "Estuder")))
+        Dim session As New LORVAVEX.MINETRA.CoreFoundation.Estuder.DataLayer.CLS_SESS_VARS()
+        session.putVar("ANIO", "2024")
+
+        Dim seen As New List(Of String)
+        Dim counted As New List(Of Integer)
+        AnswerYear("2024", seen)
+        WhenShown(Of DashboardRibbonForm)(Sub(form)
+                                              WaitFor(Function() Rows(form) IsNot Nothing)
+                                              counted.Add(Rows(form).Rows.Count)
+                                              form.Close()
+                                          End Sub)
+        Assert.True(New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_eBookElement().ExecuteDashboard(id, session.getSessionId()))
+        Assert.Equal({"2024"}, seen)
+        Assert.Equal({2}, counted)
     End Sub
 
     ''' <summary>Opened from another form with a saved dashboard and its questions: the user answers
