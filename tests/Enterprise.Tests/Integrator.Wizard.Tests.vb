@@ -69,7 +69,7 @@ Public Class IntegratorConfigWizardTests
     <Fact>
     Public Sub WizardConfiguresAnIntegratorWithASubsetAPageAndAProcess()
         Db.BookId("IntPedidos", "Folio", "Cliente")
-        Db.BookId("IntPartidas", "Folio", "Articulo")
+        Db.BookId("IntPartidas", "Pedido", "Articulo")
         If New CLS_ScheduleConfigBAL().GetScheduleConfig("AGVENTAS") Is Nothing Then
             Call New CLS_ScheduleConfigBAL().Save(New CLS_ScheduleConfigInfo With {.Code = "AGVENTAS", .Name = "Agenda de ventas"})
         End If
@@ -101,18 +101,19 @@ Public Class IntegratorConfigWizardTests
                 .Name = "Partidas"
                 .Description = "Partidas del pedido"
                 .BookName = "IntPartidas"
-                .FieldsRelations.Add(New CLS_IntegratorPage_Info.CLS_FieldRelation_Info With {.ParentFieldName = "Folio", .FieldName = "Folio"})
+                .FieldsRelations.Add(New CLS_IntegratorPage_Info.CLS_FieldRelation_Info With {.ParentFieldName = "Folio", .FieldName = "Pedido"})
             End With
             Ctl(Of DevExpress.XtraEditors.SimpleButton)(form, "btnEditTree_Step2").PerformClick()
             PressNext(form)
             Assert.Same(Ctl(Of Object)(form, "cwpSelDocsTargets"), Ctl(Of DevExpress.XtraWizard.WizardControl)(form, "wizIntegratorConfig").SelectedPage)
 
             Ctl(Of DevExpress.XtraEditors.SimpleButton)(form, "btnAddRelationship").PerformClick()
-            With Ctl(Of CTRL_Processes)(form, "ctrlProcessInfo10").Rows(0)
-                .Prompt = "Recalcular"
-                .ProgramSectionName = "IntegradorPrincipal"
-                .StoredProcedure = "spRecalcular"
-            End With
+            ' The user types the process in the step's editor.
+            Dim typed As New Dictionary(Of String, String) From {{"Prompt", "Recalcular"}, {"ProgramSectionName", "IntegradorPrincipal"},
+                                                                 {"ProcessType", "StoredProcedure"}, {"StoredProcedure", "spRecalcular"}}
+            For Each entry In typed
+                Ctl(Of CTRL_Processes)(form, "ctrlProcessInfo10").ButtonConfig.Controls.Find(entry.Key, True).Single().Text = entry.Value
+            Next
             Ctl(Of DevExpress.XtraEditors.SimpleButton)(form, "btnEditRelationship").PerformClick()
             PressNext(form)
             Assert.Empty(boxes.Texts)
@@ -127,9 +128,10 @@ Public Class IntegratorConfigWizardTests
             Assert.Equal(30, saved.RefreshDataTime)
             Assert.Equal("Pedidos abiertos", saved.Subsets.Single().SubsetName)
             Assert.Equal("IntPartidas", saved.Pages.Single().BookName)
-            Assert.Equal("Folio", saved.Pages.Single().FieldsRelations.Single().FieldName)
+            Assert.Equal({"Folio", "Pedido"}, {saved.Pages.Single().FieldsRelations.Single().ParentFieldName, saved.Pages.Single().FieldsRelations.Single().FieldName})
             Dim process = New CLS_Button().FindBy(New CLS_ButtonInfo With {.IdConfiguracion = id, .Prompt = "Recalcular"}).Single()
             Assert.Equal(CLS_ButtonInfo.eProgramName.IntegratorConfiguration.ToString(), process.ProgramName)
+            Assert.Equal({"IntegradorPrincipal", "spRecalcular", "StoredProcedure"}, {process.ProgramSectionName, process.StoredProcedure, process.ProcessType.ToString()})
         End Using
     End Sub
 

@@ -47,14 +47,14 @@ Public Class IntegratorCaptureTests
     End Function
 
 #Region "Helpers"
-    ''' <summary>An integrator over a master book and one related capture page joined by the field Folio.</summary>
+    ''' <summary>An integrator over a master book and one related capture page: the master's Folio is the page's Pedido.</summary>
     Private Function CreateIntegrator(ByVal Key As String) As CLS_IntegratorConfig_Info
         Dim master = Db.CreateBook(Key & "Pedidos", EBookFixture.Field("Folio"), EBookFixture.Field("Cliente"))
-        Dim related = Db.CreateBook(Key & "Entregas", EBookFixture.Field("Folio"), EBookFixture.Field("Direccion"))
+        Dim related = Db.CreateBook(Key & "Entregas", EBookFixture.Field("Pedido"), EBookFixture.Field("Direccion"))
         Dim id As Integer = New CLS_IntegratorConfig_BAL().Save(New CLS_IntegratorConfig_Info With {.Key = Key, .Description = "Pedidos y entregas", .BookName = master.Name})
         Dim page As New CLS_IntegratorPage_Info With {.Name = "Entrega", .Description = "Entrega del pedido", .BookName = related.Name,
                                                      .RelationType = CLS_IntegratorPage_Info.eRelationType.Captura}
-        page.FieldsRelations.Add(New CLS_IntegratorPage_Info.CLS_FieldRelation_Info With {.ParentFieldName = "Folio", .FieldName = "Folio"})
+        page.FieldsRelations.Add(New CLS_IntegratorPage_Info.CLS_FieldRelation_Info With {.ParentFieldName = "Folio", .FieldName = "Pedido"})
         Call New CLS_IntegratorPage_BAL().Save(id, page)
         Return New CLS_IntegratorConfig_BAL().GetIntegratorConfig(Key)
     End Function
@@ -116,7 +116,7 @@ Public Class IntegratorCaptureTests
                 Dim master = Rows("ICVENTASPedidos").Rows.Cast(Of DataRow)().Single()
                 Assert.Equal({"P-1", "ACME"}, {CStr(master("Folio")), CStr(master("Cliente"))})
                 Dim related = Rows("ICVENTASEntregas").Rows.Cast(Of DataRow)().Single()
-                Assert.Equal({"P-1", "Calle 1"}, {CStr(related("Folio")), CStr(related("Direccion"))})
+                Assert.Equal({"P-1", "Calle 1"}, {CStr(related("Pedido")), CStr(related("Direccion"))})
             End Using
                               End Sub)
     End Sub

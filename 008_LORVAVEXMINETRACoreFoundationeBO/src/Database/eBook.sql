@@ -307,7 +307,8 @@ CREATE TABLE [iIntegradorPestanas] (
     [PageName] NVARCHAR(500) NULL,
     [PageDescription] NVARCHAR(500) NULL,
     [RelationFieldName] NVARCHAR(500) NULL,
-    [RelationType] INT NULL
+    [RelationType] INT NULL,
+    [ParentRelationFieldName] NVARCHAR(500) NULL
 )
 GO
 

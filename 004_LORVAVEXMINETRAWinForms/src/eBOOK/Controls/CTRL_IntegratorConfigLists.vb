@@ -154,15 +154,29 @@ Namespace eBOOK.Controls
 
     ''' <summary>
     ''' The process buttons of one program section (ProcessInfo gives the program, section and
-    ''' configuration that new processes take); the processes are kept by CLS_Button.
+    ''' configuration that new processes take); the processes are kept by CLS_Button. The focused
+    ''' process is edited in ButtonConfig (the grid shows it read-only), which Edit saves.
     ''' </summary>
     Public Class CTRL_Processes
         Inherits CTRL_IntegratorConfigList(Of CLS_ButtonInfo)
 
         Private ReadOnly bal As New CLS_Button
+        Public ReadOnly ButtonConfig As New eBook.CTRL_ButtonConfig() With {.Name = "ButtonConfig", .Dock = DockStyle.Right, .Width = 380}
+
+        Public Sub New()
+            Controls.Add(ButtonConfig)
+            AddHandler GridView1.FocusedRowChanged, Sub() ButtonConfig.ProcessInfo = TryCast(GridView1.GetFocusedRow(), CLS_ButtonInfo)
+        End Sub
 
         Public Property ProcessInfo As CLS_ButtonInfo
         Public Property ShowGeneralInfoGroup As Boolean
+            Get
+                Return ButtonConfig.ShowGeneralInfoGroup
+            End Get
+            Set(ByVal value As Boolean)
+                ButtonConfig.ShowGeneralInfoGroup = value
+            End Set
+        End Property
         ''' <summary>While True, the next LoadData reads the processes again.</summary>
         Public Property bStart As Boolean
 
@@ -207,7 +221,8 @@ Namespace eBOOK.Controls
         End Function
 
         Protected Overrides Sub SaveItem(ByVal Item As CLS_ButtonInfo)
-            Item.Id = bal.Save(Item)
+            If ButtonConfig.ProcessInfo IsNot Item Then ButtonConfig.ProcessInfo = Item
+            ButtonConfig.Save()
         End Sub
 
         Protected Overrides Sub DeleteItem(ByVal Item As CLS_ButtonInfo)

@@ -118,7 +118,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
     ''' <summary>
     ''' The pages of an integrator (CLS_IntegratorPage_Info), kept in the integrator tabs' book
     ''' through CLS_IntegradorPestanasBAL: name, description, book, order, relation type and the
-    ''' related field.
+    ''' related fields (the master's and the page's).
     ''' </summary>
     Public Class CLS_IntegratorPage_BAL
 
@@ -135,7 +135,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
                                .RelationType = CType(t.RelationType, CLS_IntegratorPage_Info.eRelationType),
                                .BookName = If(t.BookId > 0, books.GetBookName(t.BookId), String.Empty)}
                            If Not String.IsNullOrEmpty(t.RelationFieldName) Then
-                               page.FieldsRelations.Add(New CLS_IntegratorPage_Info.CLS_FieldRelation_Info With {.ParentFieldName = t.RelationFieldName, .FieldName = t.RelationFieldName})
+                               page.FieldsRelations.Add(New CLS_IntegratorPage_Info.CLS_FieldRelation_Info With {.ParentFieldName = If(String.IsNullOrEmpty(t.ParentRelationFieldName), t.RelationFieldName, t.ParentRelationFieldName), .FieldName = t.RelationFieldName})
                            End If
                            Return page
                        End Function).ToList()
@@ -148,7 +148,8 @@ Namespace eBOOK.BusinessLayer.InternalBooks
                 .Id = Page.Id, .IdConfiguracion = IntegratorId, .BookId = If(book Is Nothing, 0, book.Id), .OrderIndex = Page.OrderIndex,
                 .PageName = If(Page.Name, String.Empty), .PageDescription = If(Page.Description, String.Empty),
                 .RelationType = CType(Page.RelationType, CLS_IntegradorPestanasInfo.eRelationType),
-                .RelationFieldName = If(Page.FieldsRelations.Count > 0, Page.FieldsRelations(0).FieldName, String.Empty)}
+                .RelationFieldName = If(Page.FieldsRelations.Count > 0, Page.FieldsRelations(0).FieldName, String.Empty),
+                .ParentRelationFieldName = If(Page.FieldsRelations.Count > 0, Page.FieldsRelations(0).ParentFieldName, String.Empty)}
             Dim id As Integer = tabs.Save(tab)
             If Page.Id = 0 Then Page.Id = id
             Return Page.Id

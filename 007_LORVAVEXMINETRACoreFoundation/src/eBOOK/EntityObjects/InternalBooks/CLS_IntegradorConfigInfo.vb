@@ -29,6 +29,8 @@ Namespace eBook.EntityObjects.InternalBooks
         Public Property PageDescription As String = String.Empty
         Public Property RelationFieldName As String = String.Empty
         Public Property RelationType As eRelationType
+        ''' <summary>The master's field of the relation (RelationFieldName is the page's); empty: the same name.</summary>
+        Public Property ParentRelationFieldName As String = String.Empty
     End Class
 
     ''' <summary>
