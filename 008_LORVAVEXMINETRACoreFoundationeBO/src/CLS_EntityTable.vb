@@ -36,8 +36,12 @@ Imports LORVAVEX.EVRERA.DataAccess
                 u Is GetType(Decimal) OrElse u Is GetType(Byte())
         End Function
 
+        ''' <summary>Columns of this table named otherwise than by the entity (property name, column).</summary>
+        Public ReadOnly Renamed As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+
         ''' <summary>The column that stores the property PropertyName.</summary>
         Public Function Column(ByVal PropertyName As String) As String
+            If Renamed.ContainsKey(PropertyName) Then Return Renamed(PropertyName)
             For Each holder As String In New String() {"FieldName", "FieldNames", "FieldsNames", "DatabaseFieldName", "DBFieldName"}
                 Dim nested As Type = GetType(T).GetNestedType(holder, BindingFlags.Public)
                 If nested IsNot Nothing Then

@@ -136,14 +136,10 @@ Public Class CRMMenuTests
     End Sub
 
     <Fact>
-    Public Sub ClientEditor_SavesAClient_AndTheSummaryShowsIt()
+    Public Sub ClientEditor_OffersTheProjectsCountries_SavesAClient_AndTheClientsWindowAndTheSummaryShowIt()
         Call New CLS_CRM().ExecuteAssemblyBookStructure()
-        Dim countries As New DataTable()
-        countries.Columns.Add("Id", GetType(Integer))
-        countries.Columns.Add("Name", GetType(String))
-        countries.Rows.Add(1, "México")
-        countries.Rows.Add(2, "Chile")
-        Dim search As New CompanySearchXtraUserControl With {.dtCountry = countries}
+        ' The project's countries and states, which the eClient book's helps list.
+        SqlHelper.ExecuteNonQuery("INSERT INTO eCountry (Name) VALUES ('México'); INSERT INTO eCountry (Name) VALUES ('Chile'); INSERT INTO eState (Name, CountryId) VALUES ('Santiago', 2)", Db.Connection)
 
         Using ui As New MessageBoxes()
             [GLOBAL].CONFIG.LicenseCode = "328"
@@ -154,14 +150,15 @@ Public Class CRMMenuTests
                           Find(Of TextBox)(f, "NombreComercialTextBox").Text = "Aceros del Norte"
                           Find(Of TextBox)(f, "RFCTextBox").Text = "ANO010101AAA"
                           Find(Of ComboBox)(f, "CountryComboBox").SelectedIndex = 1
+                          Find(Of ComboBox)(f, "StateComboBox").SelectedIndex = 0
                           Find(Of Button)(f, "SaveButton").PerformClick()
                           If f.DialogResult = DialogResult.None Then f.Close()
                       End Sub)
-            Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(0, search))
+            Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(0))
             Dim saved As CLS_ClientInfo = New Client().FindBy(New CLS_ClientInfo With {.Clave = "C-001"}).Single()
             Assert.Equal("Aceros del Norte SA", saved.RazonSocial)
             Assert.Equal("ANO010101AAA", saved.RFC)
-            Assert.Equal(2, saved.IdPais)
+            Assert.Equal({2, 1}, {saved.IdPais, saved.IdEstado})
 
             ' The editor opens on a saved client with its values and saves it in place.
             Dim country As String = Nothing
@@ -172,10 +169,20 @@ Public Class CRMMenuTests
                           Find(Of Button)(f, "SaveButton").PerformClick()
                           If f.DialogResult = DialogResult.None Then f.Close()
                       End Sub)
-            Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(saved.Id, search))
+            Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(saved.Id))
             Assert.Equal("Chile", country)
             Assert.Equal("8112345678", New Client().GetClient(CLng(saved.Id)).Telefono)
             Assert.Single(New Client().GetClients())
+
+            ' The clients window (CLIENTES) shows the client under the book's own fields.
+            Using clients As New CustomerForm() With {.DocumentNumber = saved.Id}
+                clients.Show()
+                clients.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(clients, {EventArgs.Empty})
+                Application.DoEvents()
+                Dim editors = Descendants(clients).OfType(Of LORVAVEX.MINETRA.WinForms.eBook.CTRL_BASE)().ToList()
+                Assert.Equal({"C-001", "Aceros del Norte SA", "Aceros del Norte", "ANO010101AAA"},
+                             {"Code", "Name", "ComercialName", "FTO_RFC"}.Select(Function(n) editors.First(Function(c) c.Field.FieldName = n).txtField.Text).ToArray())
+            End Using
 
             [GLOBAL].CONFIG.LicenseCode = "57960"
             Dim shown As New Dictionary(Of String, String)
@@ -186,7 +193,7 @@ Public Class CRMMenuTests
                           Next
                           f.Close()
                       End Sub)
-            MenuOptions.PerformClientEditForm(saved.Id, search)
+            MenuOptions.PerformClientEditForm(saved.Id)
             Assert.Equal("C-001", shown("Clave"))
             Assert.Equal("Aceros del Norte SA", shown("Razón social"))
             Assert.Equal("ANO010101AAA", shown("RFC"))

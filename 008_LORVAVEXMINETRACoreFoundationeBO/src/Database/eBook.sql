@@ -526,6 +526,20 @@ CREATE TABLE [OLAPCube] (
 )
 GO
 
+-- The countries and states that the helps "Paises" and "Estados" list (the eClient book's CodPais and IdEstado).
+CREATE TABLE [eCountry] (
+    [Id] INT IDENTITY(1,1) PRIMARY KEY,
+    [Name] NVARCHAR(500) NULL
+)
+GO
+
+CREATE TABLE [eState] (
+    [Id] INT IDENTITY(1,1) PRIMARY KEY,
+    [Name] NVARCHAR(500) NULL,
+    [CountryId] INT NULL
+)
+GO
+
 CREATE TABLE [OLAPCubeFieldsCfg] (
     [num_doc] INT IDENTITY(1,1) PRIMARY KEY,
     [OLAPCubeId] INT NULL,

@@ -8,11 +8,15 @@ Namespace DefaultBooks
     ''' <summary>
     ''' The records of a default book kept as CLS_ClientInfo (clients, workers) in the book's
     ''' header table: one document per record, NUM_DOC its Id, the other columns named by the
-    ''' record's FieldName class. The header table gets the record's columns it lacks on first use.
+    ''' book's template (TemplateColumns) or else by the record's FieldName class. The header table
+    ''' gets the record's columns it lacks on first use.
     ''' </summary>
     Public MustInherit Class CLS_DefaultBookDAL
 
         Protected MustOverride ReadOnly Property BookName As String
+
+        ''' <summary>The template's fields that hold a record's values under another name (property name, field).</summary>
+        Protected Overridable ReadOnly Property TemplateColumns As New Dictionary(Of String, String)
 
         Public Sub New()
             If LORVAVEX.EVRERA.GLOBAL.CONFIG IsNot Nothing Then ConnectionString = LORVAVEX.EVRERA.GLOBAL.CONFIG.SystemConnectionString
@@ -24,13 +28,26 @@ Namespace DefaultBooks
         Friend Function Map() As CLS_EntityTable(Of CLS_ClientInfo)
             Dim book As CLS_BookInfo = New CLS_Conf_Bloq(ConnectionString).GetBook(BookName)
             If book Is Nothing Then Throw New Exception(String.Format("El libro '{0}' no está registrado.", BookName))
-            Dim m As New CLS_EntityTable(Of CLS_ClientInfo)(CLS_Conf_Bloq.HeaderTableOf(book))
+            Dim m As CLS_EntityTable(Of CLS_ClientInfo) = Table(CLS_Conf_Bloq.HeaderTableOf(book))
             m.EnsureColumns(ConnectionString)
             Return m
         End Function
 
+        Private Function Table(ByVal Name As String) As CLS_EntityTable(Of CLS_ClientInfo)
+            Dim m As New CLS_EntityTable(Of CLS_ClientInfo)(Name)
+            For Each c In TemplateColumns
+                m.Renamed.Add(c.Key, c.Value)
+            Next
+            Return m
+        End Function
+
+        ''' <summary>The column (the book's field) that holds the record's property PropertyName.</summary>
+        Public Function ColumnOf(ByVal PropertyName As String) As String
+            Return Table(String.Empty).Column(PropertyName)
+        End Function
+
         Friend Function Col(ByVal PropertyName As String) As String
-            Return "[" & New CLS_EntityTable(Of CLS_ClientInfo)(String.Empty).Column(PropertyName) & "]"
+            Return "[" & ColumnOf(PropertyName) & "]"
         End Function
 
         Protected Function GetRecord(ByVal Id As Long) As CLS_ClientInfo
@@ -148,6 +165,11 @@ Namespace DefaultBooks
                 Return "eClient"
             End Get
         End Property
+
+        ''' <summary>The eClient template's fields (Client.ClientsFieldCollection) that hold the client's values.</summary>
+        Protected Overrides ReadOnly Property TemplateColumns As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
+            {"Clave", "Code"}, {"RazonSocial", "Name"}, {"NombreComercial", "ComercialName"}, {"RFC", "FTO_RFC"}, {"Telefono", "Telefonos"},
+            {"Calle", "Direccion"}, {"IdPais", "CodPais"}}
 
         Public Function GetClient(ByVal Id As Long) As CLS_ClientInfo
             Return GetRecord(Id)

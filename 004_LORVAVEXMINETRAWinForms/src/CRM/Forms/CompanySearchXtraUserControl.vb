@@ -94,9 +94,9 @@ Namespace CRM.Forms
 
 #Region "Lookups"
 
-        ''' <summary>The rows of the help bound to a column of the eClient book; an empty table when none is bound.</summary>
+        ''' <summary>The rows of the help bound to the book's field of a client's column; an empty table when none is bound.</summary>
         Friend Shared Function LookupTable(ByVal Column As String) As DataTable
-            Dim helpId As Integer = New Client().GetBindingTable(Column)
+            Dim helpId As Integer = New Client().GetBindingTable(New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.DefaultBooks.CLS_ClientDAL().ColumnOf(Column))
             If helpId <= 0 Then Return New DataTable(Column)
             Dim helps As New CLS_HELP()
             Return helps.GetHelpTable(helps.GetHelp(helpId), String.Empty)

@@ -53,7 +53,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
         End Property
 
         ''' <summary>
-        ''' Links the country and state helps to the CountryId and StateId fields of section "E" of
+        ''' Links the country and state helps to the CodPais and IdEstado fields of section "E" of
         ''' the client template. A field is changed only while its HelpId is 0, so an existing
         ''' assignment is never overwritten and repeated runs change nothing. Errors reach the
         ''' caller as a new Exception carrying only the message text.
@@ -68,7 +68,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 Dim clientBookinfo As EntityObjects.CLS_BookInfo = clientBook.GetBook(BookName)
                 Dim fld As New BusinessLayer.CLS_Template_Fields
                 Dim fldRS As BusinessLayer.CLS_Template_Field_Collection
-                fld.FieldName = "CountryId"
+                fld.FieldName = "CodPais"
                 fld.SectionType = "E"
                 fld.TemplateId = clientBookinfo.TemplateId
                 fldRS = BusinessLayer.CLS_Template_Fields.FindBy(fld)
@@ -84,7 +84,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 End If
 
                 fld = New BusinessLayer.CLS_Template_Fields
-                fld.FieldName = "StateId"
+                fld.FieldName = "IdEstado"
                 fld.SectionType = "E"
                 fld.TemplateId = clientBookinfo.TemplateId
                 fldRS = BusinessLayer.CLS_Template_Fields.FindBy(fld)
@@ -92,9 +92,9 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     fld = fldRS(0)
                     If fld.HelpId = 0 Then
                         ' The state list depends on the chosen country through ParentField and
-                        ' FilterField. These are set only together with HelpId, so a StateId field
+                        ' FilterField. These are set only together with HelpId, so an IdEstado field
                         ' that already has a help keeps whatever parent and filter it had.
-                        fld.ParentField = "CountryId"
+                        fld.ParentField = "CodPais"
                         fld.FilterField = DataLayer.DefaultBooks.State.CountryIdField
                         fld.HelpId = StateId
                         fld.Save()
