@@ -307,7 +307,8 @@ CREATE TABLE [iIntegradorPestanas] (
     [PageName] NVARCHAR(500) NULL,
     [PageDescription] NVARCHAR(500) NULL,
     [RelationFieldName] NVARCHAR(500) NULL,
-    [RelationType] INT NULL
+    [RelationType] INT NULL,
+    [ParentRelationFieldName] NVARCHAR(500) NULL
 )
 GO
 
@@ -522,6 +523,20 @@ CREATE TABLE [OLAPCube] (
     [LayoutFileName] NVARCHAR(500) NULL,
     [AllowPrintPreview] BIT NULL,
     [AllowExportExcel] BIT NULL
+)
+GO
+
+-- The countries and states that the helps "Paises" and "Estados" list (the eClient book's CodPais and IdEstado).
+CREATE TABLE [eCountry] (
+    [Id] INT IDENTITY(1,1) PRIMARY KEY,
+    [Name] NVARCHAR(500) NULL
+)
+GO
+
+CREATE TABLE [eState] (
+    [Id] INT IDENTITY(1,1) PRIMARY KEY,
+    [Name] NVARCHAR(500) NULL,
+    [CountryId] INT NULL
 )
 GO
 
