@@ -201,11 +201,12 @@ Public Class DashboardTests
         Dim seen As New List(Of String)
         Dim counted As New List(Of Integer)
         AnswerYear("2024", seen)
-        WhenShown(Of DashboardRibbonForm)(Sub(form)
-                                              WaitFor(Function() Rows(form) IsNot Nothing)
-                                              counted.Add(Rows(form).Rows.Count)
-                                              form.Close()
-                                          End Sub)
+        ' Matched once loaded: the question's dialog runs inside the form's Load, whose loop can't end under this handler.
+        WhenShown(Function(f) TypeOf f Is DashboardRibbonForm AndAlso DesignerOf(CType(f, DashboardRibbonForm)).Dashboard.DataSources.Count > 0,
+                  Sub(f)
+                      counted.Add(Rows(CType(f, DashboardRibbonForm)).Rows.Count)
+                      f.Close()
+                  End Sub)
         Assert.True(New LORVAVEX.MINETRA.WinForms.eBOOK.CLS_eBookElement().ExecuteDashboard(id, session.getSessionId()))
         Assert.Equal({"2024"}, seen)
         Assert.Equal({2}, counted)
