@@ -41,6 +41,7 @@ done
 ws_data=$(mktemp -d)
 dirs+=("$ws_data")
 cp -r stubs/WebServices/data/. "$ws_data"/
+export WEB_STANDIN_DATA="$ws_data"
 mono stubs/WebServices/bin/Debug/net48/WebServicesStandIn.exe 18080 "$ws_data" >"$ws_data/stand-in.log" 2>&1 &
 pids+=("$!")
 for _ in $(seq 50); do

@@ -321,20 +321,11 @@ Public Class CoreFoundationBitacoraTests
         Assert.True(Bitacora.CleanBitacora(-1))
         Assert.False(Bitacora.ExisteEnBitacora(Today, Now.AddMinutes(1), CLS_BitacoraInfo.eType.Process))
 
-        ' The upload runs on a thread of its own, as the program runs it in the background: Mono's
-        ' WCF client leaves an ambient transaction on the thread that made the call.
-        Dim Failure As Exception = Nothing
-        Dim Upload As New Threading.Thread(Sub()
-                                               Try
-                                                   Dim Statistics As New Corp.BusinessLayer.CLS_BitacoraEstadisticas_BAL()
-                                                   Statistics.SendStatistics()
-                                               Catch ex As Exception
-                                                   Failure = ex
-                                               End Try
-                                           End Sub)
-        Upload.Start()
-        Upload.Join()
-        Assert.Null(Failure)
+        ' The upload sends each queued entry once (the web-service stand-in keeps them) and empties the queue.
+        Dim Statistics As New Corp.BusinessLayer.CLS_BitacoraEstadisticas_BAL()
+        Statistics.SendStatistics()
+        Dim Sent As XElement = XElement.Load(IO.Path.Combine(Environment.GetEnvironmentVariable("WEB_STANDIN_DATA"), "StatisticalService", "Statistics.xml"))
+        Assert.Equal({"Entrada", "Proceso de cierre"}, Sent.Elements("row").Select(Function(Row) CStr(Row.Element("descbita"))))
         Assert.Equal(0, QueuedStatistics())
     End Sub
 End Class

@@ -28,14 +28,32 @@ Namespace BusinessLayer
             If Found Is Nothing Then
                 Throw New ConfigurationErrorsException(String.Format("No client endpoint '{0}' in the configuration.", EndpointName))
             End If
-            WSHttpBinding_ = New WSHttpBinding()
+            WSHttpBinding_ = New NoTransactionFlowBinding(SecurityMode.Message)
             If Group.Bindings IsNot Nothing AndAlso Not String.IsNullOrEmpty(Found.BindingConfiguration) Then
                 ' The named binding's security mode (Mono does not build a WSHttpBinding from its name).
                 For Each Element As WSHttpBindingElement In Group.Bindings.WSHttpBinding.Bindings
-                    If Element.Name = Found.BindingConfiguration Then WSHttpBinding_ = New WSHttpBinding(Element.Security.Mode)
+                    If Element.Name = Found.BindingConfiguration Then WSHttpBinding_ = New NoTransactionFlowBinding(Element.Security.Mode)
                 Next
             End If
             EndpointAddress_ = New EndpointAddress(Found.Address)
         End Sub
+
+        ''' <summary>
+        ''' A WS-HTTP binding without the transaction-flow element while TransactionFlow is off: Mono's
+        ''' element opens a transaction scope on the thread that opens the client and never ends it.
+        ''' </summary>
+        Private Class NoTransactionFlowBinding
+            Inherits WSHttpBinding
+
+            Public Sub New(ByVal Mode As SecurityMode)
+                MyBase.New(Mode)
+            End Sub
+
+            Public Overrides Function CreateBindingElements() As Channels.BindingElementCollection
+                Dim Elements As Channels.BindingElementCollection = MyBase.CreateBindingElements()
+                If Not TransactionFlow Then Elements.Remove(Of Channels.TransactionFlowBindingElement)()
+                Return Elements
+            End Function
+        End Class
     End Class
 End Namespace
