@@ -35,6 +35,7 @@ Namespace SqlServerStandIn
         Private _functions As Dictionary(Of String, TableFunction)
         Private _out As TokenWriter
         Private _inProc As Boolean
+        Private _browse As Boolean
 
         Public Sub New(ByVal client As TcpClient, ByVal dataDir As String)
             _client = client
@@ -471,6 +472,8 @@ Namespace SqlServerStandIn
                 Case "SET"
                     If w(1).Kind = TokenKind.Var Then
                         _vars(w(1).Text.ToLowerInvariant()) = Evaluate(w.Skip(3).ToList())
+                    ElseIf second = "NO_BROWSETABLE" Then
+                        _browse = w(2).Is_("ON")
                     End If
                 Case "DECLARE"
                     DeclareVariables(w)
@@ -535,6 +538,8 @@ Namespace SqlServerStandIn
             Using cmd As SqliteCommand = NewCommand(sql)
                 Using r As SqliteDataReader = cmd.ExecuteReader()
                     If r.FieldCount > 0 Then
+                        ' Browse mode (SqlCommandBuilder's KeyInfo): each column's base table, base column and key.
+                        Dim schema As DataTable = If(_browse AndAlso first = "SELECT", r.GetSchemaTable(), Nothing)
                         Dim rows As New List(Of Object())()
                         Dim declared(r.FieldCount - 1) As String
                         Dim haveTypes As Boolean = False
@@ -564,7 +569,17 @@ Namespace SqlServerStandIn
                         For k As Integer = 0 To r.FieldCount - 1
                             columns.Add(ResultTypes.Column(r.GetName(k), declared(k), rows, k))
                         Next
+                        Dim tables As New List(Of String)()
+                        For k As Integer = 0 To If(schema Is Nothing, -1, r.FieldCount - 1)
+                            Dim table As String = TryCast(schema.Rows(k)("BaseTableName"), String)
+                            If Not String.IsNullOrEmpty(table) AndAlso Not tables.Contains(table) Then tables.Add(table)
+                            columns(k).TableNum = If(String.IsNullOrEmpty(table), 0, tables.IndexOf(table) + 1)
+                            columns(k).BaseColumn = TryCast(schema.Rows(k)("BaseColumnName"), String)
+                            columns(k).IsKey = Equals(schema.Rows(k)("IsKey"), True)
+                            columns(k).Identity = Equals(schema.Rows(k)("IsAutoIncrement"), True)
+                        Next
                         _out.ColumnMetadata(columns)
+                        If schema IsNot Nothing Then _out.BrowseInfo(columns, tables)
                         For Each values As Object() In rows
                             _out.Row(columns, values)
                         Next

@@ -200,7 +200,7 @@ Namespace SqlServerStandIn
             _w.Write(CUShort(columns.Count))
             For Each c As ResultColumn In columns
                 _w.Write(0UI)
-                _w.Write(CUShort(&H1 Or &H8))
+                _w.Write(CUShort(&H1 Or &H8 Or If(c.Identity, &H10, 0)))
                 Select Case c.Kind
                     Case ColumnKind.Int32, ColumnKind.Int64, ColumnKind.Int16, ColumnKind.Byte
                         _w.Write(CByte(&H26))
@@ -232,6 +232,37 @@ Namespace SqlServerStandIn
                 End Select
                 BVarChar(c.Name)
             Next
+        End Sub
+
+        ''' <summary>
+        ''' TABNAME (the base tables, one-part names) and COLINFO (per column: its table's number, 0 for
+        ''' an expression; key; the base column's name when it differs), sent after COLMETADATA in browse mode.
+        ''' </summary>
+        Public Sub BrowseInfo(ByVal columns As IList(Of ResultColumn), ByVal tables As IList(Of String))
+            Dim names As New MemoryStream()
+            For Each table As String In tables
+                names.WriteByte(1)
+                names.Write(BitConverter.GetBytes(CUShort(table.Length)), 0, 2)
+                names.Write(Encoding.Unicode.GetBytes(table), 0, table.Length * 2)
+            Next
+            _w.Write(CByte(&HA4))
+            _w.Write(CUShort(names.Length))
+            _w.Write(names.ToArray())
+            Dim info As New MemoryStream()
+            For i As Integer = 0 To columns.Count - 1
+                Dim c As ResultColumn = columns(i)
+                Dim renamed As Boolean = c.TableNum > 0 AndAlso Not String.IsNullOrEmpty(c.BaseColumn) AndAlso c.BaseColumn <> c.Name
+                info.WriteByte(CByte(i + 1))
+                info.WriteByte(CByte(c.TableNum))
+                info.WriteByte(CByte(If(c.TableNum = 0, &H4, 0) Or If(c.IsKey, &H8, 0) Or If(renamed, &H20, 0)))
+                If renamed Then
+                    info.WriteByte(CByte(c.BaseColumn.Length))
+                    info.Write(Encoding.Unicode.GetBytes(c.BaseColumn), 0, c.BaseColumn.Length * 2)
+                End If
+            Next
+            _w.Write(CByte(&HA5))
+            _w.Write(CUShort(info.Length))
+            _w.Write(info.ToArray())
         End Sub
 
         ''' <summary>One ROW token with the values already converted to each column's kind.</summary>
@@ -375,5 +406,10 @@ Namespace SqlServerStandIn
         Public Kind As ColumnKind
         Public Size As Integer
         Public Scale As Integer
+        ' Browse mode: the base table's number in TABNAME (0 = expression), base column, key, identity.
+        Public TableNum As Integer
+        Public BaseColumn As String
+        Public IsKey As Boolean
+        Public Identity As Boolean
     End Class
 End Namespace

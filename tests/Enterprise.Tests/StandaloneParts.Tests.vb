@@ -4,7 +4,7 @@ Imports System.Xml.Serialization
 Imports LORVAVEX.EVRERA.BackgroundTask
 Imports LORVAVEX.MINETRA.xBook.WSConsultaCiudadano
 
-''' <summary>The jobs of the parts that need no server: 001, 005, 009 and 010's background task.</summary>
+''' <summary>The jobs of the parts that need no server: 001, 005, 009 and 010's background task (and 001's SqlStore on the SQL stand-in).</summary>
 Public Class StandalonePartsTests
 
     <Fact>
@@ -72,6 +72,29 @@ Public Class StandalonePartsTests
         store.LoadConfiguration()
         Assert.False(store.IsLoaded())
         Assert.False(String.IsNullOrEmpty(store.GetLastError()))
+    End Sub
+
+    <Fact>
+    Public Sub SqlStore_ConfigureAdapter_OnAKeyedTableOfTheSqlStandIn_BuildsCommandsThatInsertUpdateAndDelete()
+        Dim database As String = TestDatabase.Create("003_LORVAVEXMINETRACoreFoundation/src/Database/System.sql", "Estuder")
+        Dim store As New SqlStore(Path.GetTempFileName())
+        Using connection As New SqlClient.SqlConnection(database)
+            store.ConfigureAdapter("SELECT Id, CreationDate, LogType, Message, SentAttempt FROM BitacoraEstadisticas", connection)
+            Assert.True(store.IsLoaded(), store.GetLastError())
+            Dim table As New DataTable()
+            store.GetAdapter().Fill(table)
+            table.Rows.Add(DBNull.Value, Today, 1, "nueva", 0)
+            table.Rows.Add(DBNull.Value, Today, 2, "borrada", 0)
+            store.GetAdapter().Update(table)
+            table.Clear()
+            store.GetAdapter().Fill(table)
+            table.Select("Message = 'nueva'").Single()("SentAttempt") = 1
+            table.Select("Message = 'borrada'").Single().Delete()
+            store.GetAdapter().Update(table)
+            table.Clear()
+            store.GetAdapter().Fill(table)
+            Assert.Equal("nueva:1", String.Join(",", table.AsEnumerable().Select(Function(Row) Row("Message") & ":" & Row("SentAttempt"))))
+        End Using
     End Sub
 
 End Class
