@@ -1,5 +1,5 @@
 ' Stand-in for SQL Server: the TDS packet layer (MS-TDS 2.2.3) and the token stream that the
-' server writes back (COLMETADATA, ROW, DONE, ERROR, ENVCHANGE, LOGINACK).
+' server writes back (COLMETADATA, TABNAME, COLINFO, ROW, DONE, ERROR, ENVCHANGE, LOGINACK).
 Imports System.IO
 Imports System.Net.Sockets
 Imports System.Numerics
