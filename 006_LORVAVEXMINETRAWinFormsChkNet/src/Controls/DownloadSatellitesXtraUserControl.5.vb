@@ -312,7 +312,7 @@ Partial Public Class DownloadSatellitesXtraUserControl
                     ' other entry names are deleted. Example: if A and B both list x.dll,
                     ' uninstalling A leaves x.dll on disk.
                     If mSatelites.Find(Function(ByVal a As CLS_ProductsDLL.SateliteInfo) a.NameSatelite <> pSateliteInfo.ProgramCode AndAlso a.NameDll = itemCopy.NameDll) Is Nothing Then
-                        Dim mFullname = String.Format("{0}\Satelites\{1}", Application.StartupPath, itemCopy.NameDll)
+                        Dim mFullname = Path.Combine(Application.StartupPath, itemCopy.NameDll)
                         If File.Exists(mFullname) Then
                             File.Delete(mFullname)
                         End If
@@ -326,7 +326,7 @@ Partial Public Class DownloadSatellitesXtraUserControl
                 ' The local DLL is deleted only when there is no connection or when the web
                 ' service delete reports failure.
                 If (Not CLS_ProductsProcess.IsConectedToInternet() OrElse Not CLS_ProductsProcess.DeleteProductoByWs(pSateliteInfo.ProgramCode, pSateliteInfo.Version, String.Empty)) Then
-                    Dim mFullname = String.Format("{0}\Satelites\{1}.dll", Application.StartupPath, pSateliteInfo.ProgramCode)
+                    Dim mFullname = Path.Combine(Application.StartupPath, pSateliteInfo.ProgramCode & ".dll")
                     If File.Exists(mFullname) Then
                         File.Delete(mFullname)
                     End If

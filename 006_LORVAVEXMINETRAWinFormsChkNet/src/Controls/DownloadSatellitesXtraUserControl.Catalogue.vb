@@ -28,6 +28,8 @@ Namespace Controls
             LayoutView1 = New LayoutView()
             RepositoryItemCheckEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit()
             RepositoryItemHyperLinkEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemHyperLinkEdit()
+            RepositoryItemHyperLinkEdit2 = New DevExpress.XtraEditors.Repository.RepositoryItemHyperLinkEdit()
+            RepositoryItemHyperLinkEdit4 = New DevExpress.XtraEditors.Repository.RepositoryItemHyperLinkEdit()
             RepositoryItemPictureEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit()
             RepositoryItemMemoEdit1 = New DevExpress.XtraEditors.Repository.RepositoryItemMemoEdit()
 
@@ -43,9 +45,11 @@ Namespace Controls
             LayoutViewColumn4 = NewColumn("Actualización", "UpdateAvailable", 6, DevExpress.Data.UnboundColumnType.Boolean)
             LayoutViewColumn4.ColumnEdit = RepositoryItemCheckEdit1
             LayoutViewColumn7 = NewColumn("Llave", "SerialKey", 7, DevExpress.Data.UnboundColumnType.String)
+            LayoutViewColumn7.ColumnEdit = RepositoryItemHyperLinkEdit4
             LayoutViewColumn8 = NewColumn("Vence", "ExpirationDate", 8, DevExpress.Data.UnboundColumnType.String)
             LayoutViewColumn11 = NewColumn("Versión del proyecto", "ProjectVersion", 9, DevExpress.Data.UnboundColumnType.String)
             LayoutViewColumn5 = NewColumn("Acción", "Action", 10, DevExpress.Data.UnboundColumnType.String)
+            LayoutViewColumn5.ColumnEdit = RepositoryItemHyperLinkEdit2
             colComment = NewColumn("Estado", "Message", 11)
             colFTP_LOC = NewColumn("Descarga", Classes.ConstantsProduct.ProductURL, 12)
             colFTP_LOC.ColumnEdit = RepositoryItemHyperLinkEdit1
@@ -61,18 +65,21 @@ Namespace Controls
             LayoutView1.GridControl = GridControl1
             GridControl1.MainView = LayoutView1
             GridControl1.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {LayoutView1})
-            GridControl1.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {RepositoryItemCheckEdit1, RepositoryItemHyperLinkEdit1, RepositoryItemPictureEdit1, RepositoryItemMemoEdit1})
+            GridControl1.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {RepositoryItemCheckEdit1, RepositoryItemHyperLinkEdit1, RepositoryItemHyperLinkEdit2, RepositoryItemHyperLinkEdit4, RepositoryItemPictureEdit1, RepositoryItemMemoEdit1})
             GridControl1.Dock = DockStyle.Fill
             GridControl1.Name = "GridControl1"
             Controls.Add(GridControl1)
             Name = "DownloadSatellitesXtraUserControl"
             Size = New Size(900, 500)
 
-            ' Load fills the catalogue once; a double-click on a card installs or updates it.
+            ' Load fills the catalogue once; a double-click on a card installs or updates it, its
+            ' action link uninstalls it and its key link opens the satellite's key.
             _loadData = True
             _isRefresh = True
             IsOnClick = True
             AddHandler LayoutView1.DoubleClick, AddressOf GridView_DoubleClick
+            AddHandler RepositoryItemHyperLinkEdit2.Click, AddressOf XtraRepositoryItemHyperLinkEdit_DeleteClick
+            AddHandler RepositoryItemHyperLinkEdit4.Click, AddressOf XtraRepositoryItemHyperLinkEditSerialKey_InstallClick
         End Sub
 
         Private Function NewColumn(ByVal Caption As String, ByVal FieldName As String, ByVal Index As Integer,

@@ -90,6 +90,7 @@ Public Class xCNC100014
             Try
                 Using frm As New xProducts
                     frm.EstuderMainForm = Me.FindForm()
+                    frm.Project = Me.Project
                     frm.ShowDialog(Me.FindForm)
                     ' This is a late-bound call through Object, and any exception from it is
                     ' swallowed so it cannot fail the click.

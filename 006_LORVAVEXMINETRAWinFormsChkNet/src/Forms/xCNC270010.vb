@@ -320,10 +320,10 @@ Namespace Forms
                             Else
                                 Me.wpgLog.AllowNext = True
 
-                                ' When the dependency check completes, the wizard goes back to the
-                                ' welcome page.
+                                ' When the dependency check completes, the wizard moves on to the
+                                ' install page (committing the log page starts the install).
                                 If StatusVerifyInr.Status = CLS_Process.StatusStepType._Completed Then
-                                    Me.wbkMain.SelectedPage = wbpWelcome
+                                    Me.wbkMain.SelectedPage = wpgUpdateVerification
 
                                 End If
 
@@ -374,7 +374,7 @@ Namespace Forms
                     .FormNameBarStaticItem.Caption = .Name
                 End With
                 Me.wbkMain.NextText() = "Verificar >>"
-                Me.wbkMain.Text = String.Format(Me.wbkMain.Text, SatelliteName)
+                Me.lblCaptionUpdateWelcome.Text = String.Format(Me.lblCaptionUpdateWelcome.Text, SatelliteName)
                 ' Fills {0} with the satellite name and {1} with the version in the resource text.
                 Me.lblCaptionVerificacionRequerimientos.Text = String.Format(Me.lblCaptionVerificacionRequerimientos.Text, SatelliteName, SatelliteVersion)
                 If String.IsNullOrEmpty(SatelliteName) OrElse String.IsNullOrEmpty(SatelliteVersion) Then

@@ -1,6 +1,6 @@
 ' Stand-in for DevExpress.XtraWizard (the DevExpress WinForms suite is not served here): a wizard
 ' that shows one page at a time under a header and above Back/Next/Finish/Cancel buttons, raising
-' the pages' PageValidating, PageCommit and PageInit and its own SelectedPageChanging/Changed,
+' the pages' PageValidating, PageCommit, PageRollback and PageInit and its own SelectedPageChanging/Changed,
 ' FinishClick and CancelClick.
 Imports System.ComponentModel
 
@@ -430,12 +430,15 @@ Namespace DevExpress.XtraWizard
             Return Nothing
         End Function
 
-        ''' <summary>Moves to another page, asking SelectedPageChanging first; True when it moved.</summary>
+        ''' <summary>Moves to another page, asking SelectedPageChanging first; True when it moved. Moving
+        ''' forward commits the page left (PageCommit), moving back rolls it back (PageRollback), also when code sets SelectedPage.</summary>
         Private Function ChangePage(ByVal target As BaseWizardPage, ByVal dir As Direction) As Boolean
             Dim prev = _selected
             Dim e As New WizardPageChangingEventArgs(prev, target, dir)
             RaiseEvent SelectedPageChanging(Me, e)
             If e.Cancel OrElse e.Page Is Nothing Then Return False
+            If prev IsNot Nothing AndAlso dir = Direction.Forward Then prev.RaiseCommit()
+            If prev IsNot Nothing AndAlso dir = Direction.Backward Then prev.RaiseRollback()
             _selected = e.Page
             UpdateView()
             _selected.RaiseInit()
@@ -464,9 +467,9 @@ Namespace DevExpress.XtraWizard
                 If Not String.IsNullOrEmpty(v.ErrorText) Then MessageBox.Show(FindForm(), v.ErrorText, Text, MessageBoxButtons.OK, v.ErrorIconType)
                 Return
             End If
-            _selected.RaiseCommit()
             Dim target = NextPage(_selected, 1)
             If target Is Nothing Then
+                _selected.RaiseCommit()
                 Finish()
             Else
                 ChangePage(target, Direction.Forward)
@@ -480,7 +483,6 @@ Namespace DevExpress.XtraWizard
             If args.Handled Then Return
             Dim v = _selected.RaiseValidating(Direction.Backward)
             If Not v.Valid Then Return
-            _selected.RaiseRollback()
             SetPreviousPage()
         End Sub
 
