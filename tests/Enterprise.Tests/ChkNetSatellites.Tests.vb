@@ -11,6 +11,8 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Imports LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Classes
 Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Controls
+Imports LORVAVEX.MINETRA.WinForms.Chk_Net.Forms
+Imports DevExpress.XtraWizard
 Imports CoreProject = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.BusinessLayer.CLS_Project
 
 ''' <summary>
@@ -59,13 +61,13 @@ Public Module SatelliteTestData
 
     ''' <summary>Deletes what installs leave in the program folder and the downloads folder.</summary>
     Public Sub CleanProgramFolder()
-        For Each Name As String In {"Welcome.exe", "Welcome.Resources.dll", "Reports.exe", "DDLProducts.xml"}
+        For Each Name As String In {"Welcome.exe", "Welcome.Resources.dll", "Reports.exe", "athcoreResource.exe", "DDLProducts.xml"}
             Dim FullName As String = Path.Combine(ProgramFolder, Name)
             If File.Exists(FullName) Then File.Delete(FullName)
         Next
         Dim Versions As String = Path.Combine(ProgramFolder, "Versions")
         If Directory.Exists(Versions) Then Directory.Delete(Versions, True)
-        Dim Downloads As String = New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "", "1.0.0").DownloadFullFolderName
+        Dim Downloads As String = New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "", "1.0.0.0").DownloadFullFolderName
         If Directory.Exists(Downloads) Then Directory.Delete(Downloads, True)
     End Sub
 
@@ -100,24 +102,24 @@ Public Class ChkNetSatelliteTests
     Public Sub TheCatalogueComesFromProductsServiceWithTheInstalledAndRegisteredVersions()
         Dim Project As CLS_ProjectInfo = OpenProject()
         Assert.True(CLS_ProductsProcess.UpdateTableProducts(Project))
-        Assert.True(Install(Project, "Welcome", "1.0.0", False).installComplete)
-        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0")
+        Assert.True(Install(Project, "Welcome", "1.0.0.0", False).installComplete)
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
 
         Using Host As New Form(), Catalogue As New DownloadSatellitesXtraUserControl With {.Project = Project}
             Host.Controls.Add(Catalogue)
             Catalogue.LoadData()
             Dim View As ColumnView = CType(FindControl(Of GridControl)(Catalogue).MainView, ColumnView)
-            Assert.Equal({"Agenda", "Reports", "Welcome"}, Enumerable.Range(0, View.RowCount).Select(Function(i) CStr(View.GetRowCellValue(i, "ProductName"))).ToArray())
-            Assert.Equal("2.0.0", View.GetRowCellValue(1, "AvailableVersion"))
-            Assert.Equal("", View.GetRowCellValue(1, "InstalledVersion"))
-            Assert.Null(View.GetRowCellValue(1, "ProjectVersion"))
-            ' Welcome: 1.0.0 in the program folder and in the project, 1.1.0 published.
-            Assert.Equal("1.1.0", View.GetRowCellValue(2, "AvailableVersion"))
-            Assert.Equal("1.0.0.0", View.GetRowCellValue(2, "InstalledVersion"))
-            Assert.Equal("1.0.0", View.GetRowCellValue(2, "ProjectVersion"))
-            Assert.True(CBool(View.GetRowCellValue(2, "IsInstalled")))
-            Assert.True(CBool(View.GetRowCellValue(2, "UpdateAvailable")))
-            Assert.Equal("SIN LLAVE", View.GetRowCellValue(2, "SerialKey"))
+            Assert.Equal({"Agenda", "athcore", "Reports", "Welcome"}, Enumerable.Range(0, View.RowCount).Select(Function(i) CStr(View.GetRowCellValue(i, "ProductName"))).ToArray())
+            Assert.Equal("2.0.0.0", View.GetRowCellValue(2, "AvailableVersion"))
+            Assert.Equal("", View.GetRowCellValue(2, "InstalledVersion"))
+            Assert.Null(View.GetRowCellValue(2, "ProjectVersion"))
+            ' Welcome: 1.0.0.0 in the program folder and in the project, 1.1.0.0 published.
+            Assert.Equal("1.1.0.0", View.GetRowCellValue(3, "AvailableVersion"))
+            Assert.Equal("1.0.0.0", View.GetRowCellValue(3, "InstalledVersion"))
+            Assert.Equal("1.0.0.0", View.GetRowCellValue(3, "ProjectVersion"))
+            Assert.True(CBool(View.GetRowCellValue(3, "IsInstalled")))
+            Assert.True(CBool(View.GetRowCellValue(3, "UpdateAvailable")))
+            Assert.Equal("SIN LLAVE", View.GetRowCellValue(3, "SerialKey"))
         End Using
     End Sub
 
@@ -125,12 +127,12 @@ Public Class ChkNetSatelliteTests
     Public Sub InstallingDownloadsUnzipsMovesBacksUpRecordsTheFilesAndLogs()
         Dim Project As CLS_ProjectInfo = OpenProject()
         Dim Installer As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = True, .isInstallProcess = True, .OnlyUpdateDlls = True,
-                                                         .SatelliteName = "Welcome", .SatelliteVersion = "1.0.0"}
+                                                         .SatelliteName = "Welcome", .SatelliteVersion = "1.0.0.0"}
         ' The wizard makes the log's folder before it starts the installer.
         Directory.CreateDirectory(Path.Combine(ProgramFolder, "Versions"))
         Dim Steps = Run(Installer, Sub()
                                        Installer.VerifyRequirementstInstall()
-                                       Installer.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Welcome", .NewVersion = "1.0.0"})
+                                       Installer.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Welcome", .NewVersion = "1.0.0.0"})
                                    End Sub)
 
         Assert.True(Installer.installComplete)
@@ -138,8 +140,8 @@ Public Class ChkNetSatelliteTests
         ' The three databases were backed up, as the project's policy (doBackup) asks.
         Assert.Equal(3, Directory.GetFiles(CoreProject.BackupFolder, "*.bak").Length)
         Dim Recorded = CLS_ProductsDLL.LoadXML()
-        Assert.Contains(Recorded, Function(s) s.NameSatelite = "Welcome" AndAlso s.VersionSatelite = "1.0.0" AndAlso s.NameDll = "Welcome.exe")
-        Dim Logs As String() = Directory.GetFiles(Path.Combine(ProgramFolder, "Versions"), "UP_Welcome_1.0.0*.log")
+        Assert.Contains(Recorded, Function(s) s.NameSatelite = "Welcome" AndAlso s.VersionSatelite = "1.0.0.0" AndAlso s.NameDll = "Welcome.exe")
+        Dim Logs As String() = Directory.GetFiles(Path.Combine(ProgramFolder, "Versions"), "UP_Welcome_1.0.0.0*.log")
         ' The log's name carries the second it is written in, so a run that crosses a second writes more than one.
         Assert.NotEmpty(Logs)
         Assert.Contains("Descarga", String.Concat(Logs.Select(AddressOf File.ReadAllText)))
@@ -152,7 +154,7 @@ Public Class ChkNetSatelliteTests
     <Fact>
     Public Sub TheBackupPolicyDecidesWhetherTheDatabasesAreBackedUp()
         Dim Project As CLS_ProjectInfo = OpenProject()
-        Dim Installer = Install(Project, "Reports", "2.0.0", False)
+        Dim Installer = Install(Project, "Reports", "2.0.0.0", False)
         Assert.True(Installer.installComplete)
         Assert.False(Directory.Exists(CoreProject.BackupFolder) AndAlso Directory.GetFiles(CoreProject.BackupFolder).Length > 0)
     End Sub
@@ -160,24 +162,24 @@ Public Class ChkNetSatelliteTests
     <Fact>
     Public Sub UpdatingBacksUpAndZipsTheOldFilesAndTheHistoryShowsTheVersionsBetween()
         Dim Project As CLS_ProjectInfo = OpenProject()
-        Assert.True(Install(Project, "Welcome", "1.0.0", False).installComplete)
-        File.Delete(New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "", "1.0.0").DownloadFullFileName)
+        Assert.True(Install(Project, "Welcome", "1.0.0.0", False).installComplete)
+        File.Delete(New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "", "1.0.0.0").DownloadFullFileName)
 
         Dim Updater As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = False, .isInstallProcess = False, .OnlyUpdateDlls = True}
         Updater.CallBack = New CLS_BackgroundCallBack()
-        Updater.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Welcome", .Version = "1.0.0", .NewVersion = "1.1.0"})
+        Updater.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Welcome", .Version = "1.0.0.0", .NewVersion = "1.1.0.0"})
 
         Assert.True(Updater.installComplete)
         Assert.True(File.Exists(Path.Combine(ProgramFolder, "Welcome.Resources.dll")))
-        Dim Backup As String = New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "1.0.0", "1.1.0").BackupFullFileName
+        Dim Backup As String = New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "1.0.0.0", "1.1.0.0").BackupFullFileName
         Assert.True(File.Exists(Backup))
         Using Zip = Ionic.Zip.ZipFile.Read(Backup)
             Assert.Contains(Zip.Entries, Function(e) e.FileName.EndsWith("Welcome.exe"))
         End Using
 
-        Dim History = CLS_ProductsProcess.GetVersiones("Welcome", "1.0.0", "1.1.0")
-        Assert.Equal({"1.1.0"}, History.Select(Function(v) v.Version).ToArray())
-        Using Form As New LORVAVEX.MINETRA.WinForms.Chk_Net.Forms.xCNC290010 With {.SatelliteName = "Welcome", .OldVersion = "0.9.0", .NewVersion = "1.1.0"}
+        Dim History = CLS_ProductsProcess.GetVersiones("Welcome", "1.0.0.0", "1.1.0.0")
+        Assert.Equal({"1.1.0.0"}, History.Select(Function(v) v.Version).ToArray())
+        Using Form As New LORVAVEX.MINETRA.WinForms.Chk_Net.Forms.xCNC290010 With {.SatelliteName = "Welcome", .OldVersion = "0.9.0.0", .NewVersion = "1.1.0.0"}
             Form.LoadData()
             Dim Grid = FindControl(Of DevExpress.XtraVerticalGrid.VGridControl)(Form)
             Assert.Equal(2, Grid.Rows.Count)
@@ -185,15 +187,12 @@ Public Class ChkNetSatelliteTests
     End Sub
 
     <Fact>
-    Public Sub ADownloadThatFailsLeavesTheSatelliteUninstalled()
-        ' The catalogue publishes Agenda 1.0.0, but its package is not on the server.
+    Public Sub ADownloadThatFailsInTheInstallWizardSaysSoAndLeavesTheSatelliteUninstalled()
+        ' The catalogue publishes Agenda 1.0.0.0, but its package is not on the server.
         Dim Project As CLS_ProjectInfo = OpenProject()
-        Dim Installer As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = False, .isInstallProcess = True, .OnlyUpdateDlls = True}
-        Dim Steps = Run(Installer, Sub() Installer.NewInstallSatellites(New CLS_SatelliteInstaller.CLS_ProductInfo With {.Name = "Agenda", .NewVersion = "1.0.0"}))
-        Assert.False(Installer.installComplete)
+        InCatalogue(Project, Sub(Ui, Grid) Assert.Equal(0, RunWizard(Of xCNC270010)(Ui, Grid, "Agenda", "wbkMain")))
         Assert.False(File.Exists(Path.Combine(ProgramFolder, "Agenda.exe")))
-        Assert.Contains(Steps, Function(r) r.StepCustom = "Status" AndAlso CType(r.Obj, CLS_SatelliteInstaller.StatusStep).CurrentStep = CLS_Process.StepTypeUpdate.DownloadSatellite AndAlso
-                                          CType(r.Obj, CLS_SatelliteInstaller.StatusStep).Status = CLS_Process.StatusStepType._Error)
+        Assert.Null(New CLS_SatelliteBAL().GetSatellite("Agenda"))
     End Sub
 
     <Fact>
@@ -230,15 +229,87 @@ Public Class ChkNetSatelliteTests
     End Sub
 
     <Fact>
-    Public Sub UninstallingRemovesTheSatelliteFromTheProjectAndItsFilesFromTheFolder()
+    Public Sub TheCatalogueInstallsASatelliteThroughTheInstallWizardWithItsChkStep()
         Dim Project As CLS_ProjectInfo = OpenProject()
-        Assert.True(Install(Project, "Welcome", "1.0.0", False).installComplete)
-        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0")
-        Dim Satellites As String = Path.Combine(ProgramFolder, "Satelites")
-        Using Catalogue As New DownloadSatellitesXtraUserControl With {.Project = Project}
-            Dim Uninstall = GetType(DownloadSatellitesXtraUserControl).GetMethod("UnInstallSatellite", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-            Assert.True(CBool(Uninstall.Invoke(Catalogue, {New CLS_SatelliteBAL().GetSatellite("Welcome")})))
-        End Using
-        Assert.Null(New CLS_SatelliteBAL().GetSatellite("Welcome"))
+        InCatalogue(Project, Sub(Ui, Grid) Assert.Equal(3, RunWizard(Of xCNC270010)(Ui, Grid, "Welcome", "wbkMain")))
+        ' The latest version, installed in full: its CHK step (rule of kind 2: VerifyDatabases.exe) checked the project's databases.
+        Assert.Equal("1.1.0.0", FileVersionInfo.GetVersionInfo(Path.Combine(ProgramFolder, "Welcome.exe")).FileVersion)
+        Assert.Equal("1.1.0.0", New CLS_SatelliteBAL().GetSatellite("Welcome").Version)
     End Sub
+
+    <Fact>
+    Public Sub TheCatalogueUpdatesASatelliteThroughTheUpdateWizardAndBacksUpTheOldFiles()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Assert.True(Install(Project, "Welcome", "1.0.0.0", False).installComplete)
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
+        InCatalogue(Project, Sub(Ui, Grid) Assert.Equal(3, RunWizard(Of xCNC280010)(Ui, Grid, "Welcome", "WizardControl1")))
+        Assert.Equal("1.1.0.0", FileVersionInfo.GetVersionInfo(Path.Combine(ProgramFolder, "Welcome.exe")).FileVersion)
+        Assert.Equal("1.1.0.0", New CLS_SatelliteBAL().GetSatellite("Welcome").Version)
+        Using Zip = Ionic.Zip.ZipFile.Read(New CLS_SatelliteInstaller.CLS_Processes.CLS_PathFiles("Welcome", "1.0.0.0", "1.1.0.0").BackupFullFileName)
+            Assert.Contains(Zip.Entries, Function(e) e.FileName.EndsWith("Welcome.exe"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheCataloguesActionLinkUninstallsTheSatelliteFromTheProjectAndTheProgramFolder()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        ' The core program (athcore) is in the program folder, as where CHK_NET runs.
+        Assert.True(Install(Project, "athcore", "1.0.0.0", False).installComplete)
+        Assert.True(Install(Project, "Welcome", "1.0.0.0", False).installComplete)
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
+        InCatalogue(Project, Sub(Ui, Grid)
+                                 Dim Row As Integer = Focus(Grid, "Welcome")
+                                 SetupUi.CallMember(Grid, "OnCellContentClick", New DataGridViewCellEventArgs(Grid.Columns("colAction").Index, Row))
+                                 Assert.Contains(Ui.Texts, Function(m) m.Contains("uninstall product Welcome"))
+                             End Sub)
+        Assert.Null(New CLS_SatelliteBAL().GetSatellite("Welcome"))
+        Assert.False(File.Exists(Path.Combine(ProgramFolder, "Welcome.exe")))
+    End Sub
+
+    ''' <summary>
+    ''' The catalogue window (xCNC100014) on the project, on a window thread (SetupUi), once its
+    ''' Products button has listed the catalogue; Act gets its message boxes and card grid.
+    ''' </summary>
+    Private Shared Sub InCatalogue(ByVal Project As CLS_ProjectInfo, ByVal Act As Action(Of MessageBoxes, GridControl))
+        SetupUi.RunOnUiThread(
+            Sub()
+                Using Ui As New MessageBoxes(DialogResult.Yes), Window As New xCNC100014 With {.Project = Project}
+                    Window.Show()
+                    ' Xvfb has no window manager to activate the window, as a user's click would.
+                    SetupUi.CallMember(Window, "OnActivated", EventArgs.Empty)
+                    CType(SetupUi.Member(Window, "bbiPackages"), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                    Dim Grid As GridControl = FindControl(Of GridControl)(Window)
+                    Assert.True(SetupUi.PumpUntil(Function() Grid.MainView.RowCount = 4), String.Join(" | ", Ui.Texts))
+                    Act(Ui, Grid)
+                End Using
+            End Sub)
+    End Sub
+
+    ''' <summary>Focuses the product's card; its row.</summary>
+    Private Shared Function Focus(ByVal Grid As GridControl, ByVal Product As String) As Integer
+        Dim View As ColumnView = CType(Grid.MainView, ColumnView)
+        View.FocusedRowHandle = Enumerable.Range(0, View.RowCount).First(Function(i) CStr(View.GetRowCellValue(i, "ProductName")) = Product)
+        Return View.FocusedRowHandle
+    End Function
+
+    ''' <summary>
+    ''' Double-clicks the product's card and goes through the install or update wizard it opens (the
+    ''' key dialog of a new satellite is left with OK: the licence service refuses every key): Next on
+    ''' the welcome page, then Finish once the wizard shows its last page. The page it stopped on.
+    ''' </summary>
+    Private Shared Function RunWizard(Of T As Form)(ByVal Ui As MessageBoxes, ByVal Grid As GridControl, ByVal Product As String, ByVal Wizard As String) As Integer
+        Dim Stopped As Integer = -1
+        WhenShown(Of xCNC250010)(Sub(f) f.DialogResult = DialogResult.OK)
+        WhenShown(Of T)(Sub(f)
+                            Dim Pages As WizardControl = CType(SetupUi.Member(f, Wizard), WizardControl)
+                            Pages.PerformClick("Next")
+                            SetupUi.PumpUntil(Function() Pages.SelectedPageIndex <> 1 AndAlso Pages.SelectedPageIndex <> 2, 120)
+                            Stopped = Pages.SelectedPageIndex
+                            If Stopped = 3 Then Pages.PerformClick("Next") Else f.Close()
+                        End Sub)
+        Focus(Grid, Product)
+        SetupUi.CallMember(Grid, "OnDoubleClick", EventArgs.Empty)
+        Assert.True(Stopped >= 0, String.Join(" | ", Ui.Texts))
+        Return Stopped
+    End Function
 End Class

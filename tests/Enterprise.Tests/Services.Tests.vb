@@ -63,11 +63,11 @@ Public Class ServicesTests
             service.AuthSoapHdValue = New Products.AuthSoapHd With {.UserName = "user", .Password = "password"}
             Dim list As Products.CLS_ProductoInfo() = service.GetProductos(SerialKey, 1)
             Dim welcome As Products.CLS_ProductoInfo = list.Single(Function(p) p.Nombre = "Welcome")
-            Assert.Equal("1.1.0", welcome.Version)
+            Assert.Equal("1.1.0.0", welcome.Version)
 
-            Dim installation As Products.CLS_InstalacionInfo = service.GetInstalacion("Welcome", "1.1.0")
+            Dim installation As Products.CLS_InstalacionInfo = service.GetInstalacion("Welcome", "1.1.0.0")
             Assert.Equal({"Welcome.exe", "Welcome.Resources.dll"}, installation.Archivos.Select(Function(a) a.Nombre).ToArray())
-            Assert.Single(installation.Reglas)
+            Assert.Equal(2, installation.Reglas.Length)
             Using client As New WebClient()
                 Dim package As Byte() = client.DownloadData(installation.URLDescarga)
                 Assert.Equal(AscW("P"c), CInt(package(0)))
