@@ -190,7 +190,10 @@ Public Class ChkNetSatelliteTests
     Public Sub ADownloadThatFailsInTheInstallWizardSaysSoAndLeavesTheSatelliteUninstalled()
         ' The catalogue publishes Agenda 1.0.0.0, but its package is not on the server.
         Dim Project As CLS_ProjectInfo = OpenProject()
-        InCatalogue(Project, Sub(Ui, Grid) Assert.Equal(0, RunWizard(Of xCNC270010)(Ui, Grid, "Agenda", "wbkMain")))
+        InCatalogue(Project, Sub(Ui, Grid)
+                                 Assert.Equal(0, RunWizard(Of xCNC270010)(Ui, Grid, "Agenda", "wbkMain"))
+                                 Assert.Contains("No se pudo descargar el satélite.", Ui.Texts)
+                             End Sub)
         Assert.False(File.Exists(Path.Combine(ProgramFolder, "Agenda.exe")))
         Assert.Null(New CLS_SatelliteBAL().GetSatellite("Agenda"))
     End Sub
@@ -264,6 +267,20 @@ Public Class ChkNetSatelliteTests
                              End Sub)
         Assert.Null(New CLS_SatelliteBAL().GetSatellite("Welcome"))
         Assert.False(File.Exists(Path.Combine(ProgramFolder, "Welcome.exe")))
+    End Sub
+
+    <Fact>
+    Public Sub TheCataloguesUpdateButtonShowsTheProjectsProductsInTheProductsDialog()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Dim Listed As Integer = -1
+        InCatalogue(Project, Sub(Ui, Grid)
+                                 WhenShown(Of xProducts)(Sub(f)
+                                                             Listed = FindControl(Of GridControl)(f).MainView.RowCount
+                                                             f.Close()
+                                                         End Sub)
+                                 CType(SetupUi.Member(Grid.FindForm(), "bbiUpdate"), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                             End Sub)
+        Assert.Equal(4, Listed)
     End Sub
 
     ''' <summary>

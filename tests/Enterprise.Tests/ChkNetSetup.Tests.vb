@@ -307,7 +307,7 @@ Public Class ChkNetSetupTests
 
     <Fact>
     Public Sub TheProductsViewMarksALicenceDueWithin90DaysAndOneExpired()
-        Dim View As DataSet = ProductsView({Date.Today.AddDays(30), Date.Today.AddDays(-1)}, {"1.1.0", "1.1.0"})
+        Dim View As DataSet = ProductsView({Date.Today.AddDays(30), Date.Today.AddDays(-1)}, {"1.1.0.0", "1.1.0.0"})
         Dim Products As DataTable = View.Tables("GridView_ProductsWithLicense")
         Dim Status = Function(Project As Integer) CInt(Products.Select("Id_Project = " & Project)(0)("GridColumn_StatusProductLicense"))
         Assert.Equal(CInt(LORVAVEX.MINETRA.WinForms.Chk_Net.Classes.Funciones.StatusLicenseProduct.NearExpired), Status(73001))
@@ -321,7 +321,7 @@ Public Class ChkNetSetupTests
     ''' </summary>
     <Fact>
     Public Sub TheExpiryRuleRollsTheProductsUpToTheirProjectAndFlagsOldVersions()
-        Dim View As DataSet = ProductsView({Date.Today.AddDays(120), Date.Today.AddDays(60)}, {"1.0.0", "1.1.0"})
+        Dim View As DataSet = ProductsView({Date.Today.AddDays(120), Date.Today.AddDays(60)}, {"1.0.0.0", "1.1.0.0"})
         Dim Products As DataTable = View.Tables("GridView_ProductsWithLicense")
         Dim Projects As DataTable = View.Tables("GridView_Projects")
         Dim Project = Function(Id As Integer) Projects.Select("ID = " & Id)(0)
