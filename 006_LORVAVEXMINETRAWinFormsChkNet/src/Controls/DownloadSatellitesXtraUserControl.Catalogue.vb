@@ -50,6 +50,7 @@ Namespace Controls
             LayoutViewColumn11 = NewColumn("Versión del proyecto", "ProjectVersion", 9, DevExpress.Data.UnboundColumnType.String)
             LayoutViewColumn5 = NewColumn("Acción", "Action", 10, DevExpress.Data.UnboundColumnType.String)
             LayoutViewColumn5.ColumnEdit = RepositoryItemHyperLinkEdit2
+            RepositoryItemHyperLinkEdit2.NullText = "Desinstalar"
             colComment = NewColumn("Estado", "Message", 11)
             colFTP_LOC = NewColumn("Descarga", Classes.ConstantsProduct.ProductURL, 12)
             colFTP_LOC.ColumnEdit = RepositoryItemHyperLinkEdit1

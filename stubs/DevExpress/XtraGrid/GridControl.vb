@@ -225,7 +225,8 @@ Namespace DevExpress.XtraGrid
             End If
             If c IsNot Nothing AndAlso View IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso Not Rows(e.RowIndex).IsNewRow Then
                 If c.UnboundType <> UnboundColumnType.Bound AndAlso TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn Then
-                    e.Value = c.DisplayFormat.GetDisplayText(View.GetRowCellValue(e.RowIndex, c))
+                    Dim Value As Object = View.GetRowCellValue(e.RowIndex, c)
+                    e.Value = If(c.ColumnEdit IsNot Nothing AndAlso (Value Is Nothing OrElse IsDBNull(Value)), c.ColumnEdit.GetDisplayText(Value), c.DisplayFormat.GetDisplayText(Value))
                     e.FormattingApplied = True
                 ElseIf c.ColumnEdit IsNot Nothing AndAlso TypeOf Columns(e.ColumnIndex) Is DataGridViewTextBoxColumn Then
                     e.Value = c.ColumnEdit.GetDisplayText(e.Value)

@@ -122,6 +122,11 @@ Namespace DevExpress.XtraEditors.Repository
                 OnChanged()
             End Set
         End Property
+
+        ''' <summary>An empty value shows NullText.</summary>
+        Public Overrides Function GetDisplayText(ByVal value As Object) As String
+            Return If(value Is Nothing OrElse IsDBNull(value), NullText, MyBase.GetDisplayText(value))
+        End Function
     End Class
 
     Public Class RepositoryItemButtonEdit
