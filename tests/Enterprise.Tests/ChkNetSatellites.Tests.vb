@@ -292,11 +292,14 @@ Public Class ChkNetSatelliteTests
             Sub()
                 Using Ui As New MessageBoxes(DialogResult.Yes), Window As New xCNC100014 With {.Project = Project}
                     Window.Show()
-                    ' Xvfb has no window manager to activate the window, as a user's click would.
+                    ' Xvfb has no window manager to activate the window, as a user's click would. The
+                    ' first activation refreshes the stored rows in the background; then Products.
                     SetupUi.CallMember(Window, "OnActivated", EventArgs.Empty)
+                    Dim Refresh = Function() CType(SetupUi.Member(Window, "bgwUpdateDB"), CLS_BackgroundCallBack).ThreadToRun
+                    Assert.True(SetupUi.PumpUntil(Function() Not Refresh().IsAlive))
                     CType(SetupUi.Member(Window, "bbiPackages"), DevExpress.XtraBars.BarButtonItem).PerformClick()
                     Dim Grid As GridControl = FindControl(Of GridControl)(Window)
-                    Assert.True(SetupUi.PumpUntil(Function() Grid.MainView.RowCount = 4), String.Join(" | ", Ui.Texts))
+                    Assert.True(SetupUi.PumpUntil(Function() Not Refresh().IsAlive AndAlso Grid.MainView.RowCount = 4), String.Join(" | ", Ui.Texts))
                     Act(Ui, Grid)
                 End Using
             End Sub)
