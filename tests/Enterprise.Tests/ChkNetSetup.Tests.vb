@@ -138,14 +138,14 @@ End Module
 Public Class ChkNetSetupTests
 
     <Fact>
-    Public Sub TheStartRunsTheSetupWizardWhenNoDbMinetraIsKnownThroughDbMinetraRootUserAndMigration()
+    Public Sub AFirstStartRunsTheSetupWizardThroughDbMinetraRootUserAndMigration()
         Dim Serial As String = ProjectsTestData.NewName("SETUP")
         Dim DbName As String = ProjectsTestData.NewName("MINETRA")
         Dim License As New CLS_LicenseInfo With {.Id = 41, .SerialKey = Serial, .ClientId = 3, .MaximumProjects = 4, .MaximumUsers = 9, .ExpirationDate = Date.Today.AddYears(1)}
-        ' The configuration that the last opened project left beside the program; no DbMinetra known yet.
-        Dim LastOpened As CLS_Config99 = TestDatabase.UseConfig(Nothing, Nothing, TestDatabase.DatabaseOf(TestDatabase.Create("003_LORVAVEXMINETRACoreFoundation/src/Database/System.sql", "Estuder")))
-        LastOpened.ClientName = Nothing
-        LastOpened.Save()
+        ' A fresh program folder: no Config99.xml (no project opened yet), no ConfigCorp.xml (no DbMinetra known).
+        For Each Name As String In {"Config99.xml", CLS_ConfigCorp.DefaultFileName}
+            File.Delete(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Name))
+        Next
         [GLOBAL].CONFIG_CORP = Nothing
         Dim StartSetUp = Function() CBool(GetType(xCNC140010).Assembly.GetType("LORVAVEX.MINETRA.WinForms.Chk_Net.Start").GetMethod("SetUp", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, {License, New CLS_LicenseServiceProxy()}))
         Dim Opens As Boolean = False
@@ -175,7 +175,8 @@ Public Class ChkNetSetupTests
                                     Assert.Equal(DbName, Registered.Database)
                                     Assert.Equal(TestDatabase.Server, Registered.Server)
                                 End Using
-                                Assert.Equal(Serial, New CLS_LocalLicense().GetEntityObject().LicenseCode)
+                                ' The local licence is kept in the DbMinetra just made.
+                                Assert.Equal(Serial, Scalar(DbName, "SELECT FIELD12 FROM LOCALLICENSE"))
 
                                 Dim Root As LORVAVEX.MINETRA.WinForms.DORVOVIK.Controls.BasicCreateSuperUserUserControl = CType(SetupUi.Member(Wizard, "BasicCreateSuperUserUserControl1"), LORVAVEX.MINETRA.WinForms.DORVOVIK.Controls.BasicCreateSuperUserUserControl)
                                 CType(SetupUi.Member(Root, "InitialsTextEdit"), Control).Text = "RT"
@@ -215,7 +216,6 @@ Public Class ChkNetSetupTests
             Assert.Equal(DbName, [GLOBAL].CONFIG_CORP.DbRalriRaBase)
         Finally
             File.Delete([GLOBAL].CONFIG_CORP.FilePath)
-            File.Delete(LastOpened.ConfigFileName)
         End Try
     End Sub
     ''' <summary>

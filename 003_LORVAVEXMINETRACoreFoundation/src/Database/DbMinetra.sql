@@ -127,3 +127,23 @@ GO
 -- The project each product row of DbMinetra belongs to (the products view relates them).
 ALTER TABLE dbo.PRODUCTOS_SATELITE ADD Id_Project INT NULL
 GO
+-- The local licence that the setup wizard keeps with the DbMinetra it makes (CLS_LocalLicense.SaveDbMinetraLocal).
+CREATE TABLE dbo.LOCALLICENSE (
+    FIELD01 INT NOT NULL PRIMARY KEY,
+    FIELD02 INT NULL,
+    FIELD03 INT NULL,
+    FIELD04 INT NULL,
+    FIELD05 NVARCHAR(200) NULL,
+    FIELD06 DATETIME NULL,
+    FIELD07 INT NULL,
+    FIELD08 INT NULL,
+    FIELD09 INT NULL,
+    FIELD10 DATETIME NULL,
+    FIELD11 INT NULL,
+    FIELD12 NVARCHAR(100) NULL,
+    FIELD13 BIT NULL,
+    FIELD14 NVARCHAR(50) NULL,
+    FIELD15 NVARCHAR(100) NULL,
+    FIELD16 BIT NULL
+)
+GO

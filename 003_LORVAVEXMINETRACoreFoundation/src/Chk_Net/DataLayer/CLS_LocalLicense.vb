@@ -5,7 +5,8 @@ Imports LORVAVEX.MINETRA.CoreFoundation.CHK_NET.EntityObjects
 Namespace Chk_Net.DataLayer
     ''' <summary>
     ''' The project's copy of its licence (table LOCALLICENSE of the System/Estuder database, one
-    ''' row, columns FIELD01-FIELD16), kept to check the licence without the licence service.
+    ''' row, columns FIELD01-FIELD16), kept to check the licence without the licence service; the
+    ''' setup wizard keeps one in DbMinetra (SaveDbMinetraLocal).
     ''' </summary>
     Public Class CLS_LocalLicense
         Private _ConnectionString As String
@@ -55,9 +56,11 @@ Namespace Chk_Net.DataLayer
 
         ''' <summary>
         ''' Keeps the licence the service gave as the local licence: it replaces the stored one,
-        ''' keeping its project and last verification.
+        ''' keeping its project and last verification. With no connection string set, it is kept in
+        ''' the corporate DbMinetra (GLOBAL.CONFIG_CORP), as the setup wizard makes it.
         ''' </summary>
         Public Function SaveDbMinetraLocal(ByVal LicenseInfo As CLS_LicenseInfo) As Integer
+            If String.IsNullOrEmpty(_ConnectionString) Then _ConnectionString = DB.CorpConnectionString()
             Dim Current As CLS_LocalLicenseInfo = GetEntityObject()
             Dim Info As New CLS_LocalLicenseInfo() With {
                 .LicenseId = LicenseInfo.Id, .ClientId = LicenseInfo.ClientId, .ClientType = LicenseInfo.ClientType, .ExpirationDate = LicenseInfo.ExpirationDate,
