@@ -178,7 +178,7 @@ Public Class ChkNetStartTests
             If File.Exists(ConfigFile) Then File.Delete(ConfigFile)
             Click(Manager, "xCNC180010_Open_Project_BarButtonItem_2")
             Assert.Equal(2, Boxes.Texts.Count)
-            Assert.Contains("Server version is [PRODUCT_ESTUDER]", Boxes.Texts(0))
+            Assert.Contains("Server version is [PRODUCT_ESTUDER] and yours is [1.0.2.4]", Boxes.Texts(0))
             Assert.Contains("A project was created with new database structure", Boxes.Texts(1))
             Assert.Equal(Project.PasswordDatabase, LORVAVEX.EVRERA.GLOBAL.CONFIG.DbPass)
             Assert.Equal(Project.EstuderDatabase, LORVAVEX.EVRERA.GLOBAL.CONFIG.DbEstuder)

@@ -128,7 +128,7 @@ Public Class xCNC180010
 
                     ' A project already at this version is left as it is. A lower one is updated
                     ' without asking; otherwise the user is asked, and only Yes runs it.
-                    If LastVersion.EstuderVersion <> VersionBarStaticItem.Caption AndAlso (LastVersion.EstuderVersion < VersionBarStaticItem.Caption OrElse MessageBox.Show(String.Format("On the Server is running a version of this application with lower version than you are using. " & ControlChars.NewLine & "Server version is [{0}] and yours is [{1}]. To change the version on the server to yours click Yes else click No.", LastVersion.EstuderVersion, Me.ProductVersion, ControlChars.NewLine), "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
+                    If LastVersion.EstuderVersion <> VersionBarStaticItem.Caption AndAlso (LastVersion.EstuderVersion < VersionBarStaticItem.Caption OrElse MessageBox.Show(String.Format("On the Server is running a version of this application with lower version than you are using. " & ControlChars.NewLine & "Server version is [{0}] and yours is [{1}]. To change the version on the server to yours click Yes else click No.", LastVersion.EstuderVersion, me_ExeVersion(), ControlChars.NewLine), "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes) Then
                         'Se procede a las actualizaciones necesarias para estar al dia con la ultima version
                         Me.SetProgramMessage("Updating the project databases to the current version")
                         Dim ProjectObject As New LORVAVEX.MINETRA.Chk_Net.BusinessLayer.CLS_Project
