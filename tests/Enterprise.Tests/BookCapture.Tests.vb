@@ -240,7 +240,8 @@ Public Class BookCaptureTests
         Dim colores As CLS_Template_Fields = EBookFixture.Field("Colores")
         colores.HelpId = help.Id
         colores.Multiple = True
-        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(Db.CreateBook("Autos", colores, EBookFixture.Field("Modelo")))
+        Dim book As CLS_BookInfo = Db.CreateBook("Autos", colores, EBookFixture.Field("Modelo"))
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(book)
             Dim capture As CTRL_BookCapture = CaptureOf(form)
             Editor(capture, "Modelo").txtField.Text = "Sedan"
             Click(form, "SaveDocumentButton")
@@ -256,8 +257,25 @@ Public Class BookCaptureTests
                                             End Sub)
             PressKey(form, Keys.F4)
             Assert.Equal({1}, documents)
-            Assert.Equal("R,A", field.txtField.Tag)
-            Assert.Single(boxes.Texts)
+            Assert.Equal({"R,A", "R,A"}, {field.txtField.Tag, field.txtField.Text})
+            Click(form, "SaveDocumentButton")
+            Assert.Equal("R,A", HeaderRows(book).Rows(0).Field(Of String)("Colores"))
+            Assert.Equal(2, boxes.Texts.Count)
+        End Using
+
+        ' Reopened, the document shows the choice, and its help comes checked as it was saved.
+        Using boxes As New MessageBoxes(), form As BookCaptureForm = OpenCapture(book, 1)
+            Dim field As CTRL_BASE = Editor(CaptureOf(form), "Colores")
+            Assert.Equal("R,A", field.txtField.Text)
+            field.txtField.Focus()
+            Application.DoEvents()
+            Dim checkedRows As Integer() = Nothing
+            WhenShown(Of frm_AyudaMultiple)(Sub(choice)
+                                                checkedRows = choice.ChoiceList.CheckedIndices.Cast(Of Integer)().ToArray()
+                                                choice.Close()
+                                            End Sub)
+            PressKey(form, Keys.F4)
+            Assert.Equal({0, 2}, checkedRows)
         End Using
     End Sub
 

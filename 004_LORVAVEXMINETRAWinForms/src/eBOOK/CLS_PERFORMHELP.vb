@@ -102,11 +102,12 @@ Public Class CLS_PERFORMHELP
                     End If
                     If Not Me.MultipleHelp Is Nothing Then
                         ' Seleccion is seeded from the field's Tag, or an empty string when Tag is
-                        ' Nothing. The dialog result is not checked, so after closing, Tag always
-                        ' takes whatever Seleccion then holds.
+                        ' Nothing. The dialog result is not checked, so after closing, Tag and Text
+                        ' always take whatever Seleccion then holds.
                         Me.MultipleHelp.Seleccion = IIf(Me.TargetTextBox.Tag IsNot Nothing, Me.TargetTextBox.Tag, String.Empty)
                         Me.MultipleHelp.ShowDialog()
                         Me.TargetTextBox.Tag = Me.MultipleHelp.Seleccion
+                        Me.TargetTextBox.Text = Me.MultipleHelp.Seleccion
                     End If
                 Else
                     objDRV = Me.SelectFromHelp(Me.Help, filtroPadreBuilder.ToString)
@@ -178,6 +179,7 @@ Public Class CLS_PERFORMHELP
                         Me.MultipleHelp.Seleccion = IIf(Me.TargetTextBox.Tag IsNot Nothing, Me.TargetTextBox.Tag, String.Empty)
                         Me.MultipleHelp.ShowDialog()
                         Me.TargetTextBox.Tag = Me.MultipleHelp.Seleccion
+                        Me.TargetTextBox.Text = Me.MultipleHelp.Seleccion
                     End If
                 Else
                     objDRV = Me.SelectFromHelp(Me.Help, filtroPadreBuilder.ToString, ConnectionString)

@@ -141,11 +141,12 @@ Namespace eBook
             Return True
         End Function
 
-        ''' <summary>Shows the value that the document (number num_doc, header cve_enc) holds for the field.</summary>
+        ''' <summary>Shows the value that the document (number num_doc, header cve_enc) holds for the field; a multiple-choice field's Tag takes its codes too, which its help comes checked with.</summary>
         Public Overridable Sub SetDocumentNumber(ByVal num_doc As Integer, ByVal cve_enc As Integer)
             m_DocumentNumber = num_doc
             m_HeaderNumber = cve_enc
             If m_DocumentUI IsNot Nothing AndAlso m_objField IsNot Nothing Then txtField.Text = m_DocumentUI.GetText(m_objField)
+            If m_objField IsNot Nothing AndAlso m_objField.Multiple Then txtField.Tag = txtField.Text
         End Sub
 
         Public Overridable Sub ClearControl()
