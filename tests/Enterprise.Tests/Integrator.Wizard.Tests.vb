@@ -133,6 +133,19 @@ Public Class IntegratorConfigWizardTests
             Assert.Equal(CLS_ButtonInfo.eProgramName.IntegratorConfiguration.ToString(), process.ProgramName)
             Assert.Equal({"IntegradorPrincipal", "spRecalcular", "StoredProcedure"}, {process.ProgramSectionName, process.StoredProcedure, process.ProcessType.ToString()})
         End Using
+
+        ' Reopened, the process step shows the saved process in its editor, and an edit there is saved.
+        Using boxes As New MessageBoxes(), form As New IntegratorConfigForm() With {.IntegratorConfigInfo = New CLS_IntegratorConfig_BAL().GetIntegratorConfig("VENTAS")}
+            form.Show()
+            Application.DoEvents()
+            For i = 1 To 4 : PressNext(form) : Next
+            Dim editor = Ctl(Of CTRL_Processes)(form, "ctrlProcessInfo10").ButtonConfig
+            Assert.Equal("Recalcular", editor.Controls.Find("Prompt", True).Single().Text)
+            editor.Controls.Find("StoredProcedure", True).Single().Text = "spRecalcularTodo"
+            Ctl(Of DevExpress.XtraEditors.SimpleButton)(form, "btnEditRelationship").PerformClick()
+            Assert.Empty(boxes.Texts)
+        End Using
+        Assert.Equal("spRecalcularTodo", New CLS_Button().FindBy(New CLS_ButtonInfo With {.IdConfiguracion = New CLS_IntegratorConfig_BAL().GetIntegratorConfig("VENTAS").Id}).Single().StoredProcedure)
     End Sub
 
 End Class

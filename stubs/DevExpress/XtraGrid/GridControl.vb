@@ -41,6 +41,7 @@ Namespace DevExpress.XtraGrid
 
         Private _mainView As BaseView
         Private _building As Boolean
+        Private _list As IBindingList
 
         Public Sub New()
             AutoGenerateColumns = False
@@ -96,8 +97,21 @@ Namespace DevExpress.XtraGrid
             Set(value As Object)
                 MyBase.DataSource = value
                 Attach()
+                If _list IsNot Nothing Then RemoveHandler _list.ListChanged, AddressOf List_ListChanged
+                _list = TryCast(DevExpress.Utils.DataSourceHelper.GetList(value, DataMember), IBindingList)
+                If _list IsNot Nothing Then AddHandler _list.ListChanged, AddressOf List_ListChanged
+                FocusFirstRow()
             End Set
         End Property
+
+        ' As the DevExpress grid does, a bound list that has rows has its first row focused.
+        Private Sub FocusFirstRow()
+            If Not IsDisposed AndAlso CurrentCell Is Nothing AndAlso Rows.Count > 0 AndAlso View IsNot Nothing Then View.FocusedRowHandle = 0
+        End Sub
+
+        Private Sub List_ListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
+            FocusFirstRow()
+        End Sub
 
         Public Sub RefreshDataSource()
             If MyBase.DataSource IsNot Nothing Then
@@ -212,6 +226,7 @@ Namespace DevExpress.XtraGrid
         Protected Overrides Sub OnDataBindingComplete(e As DataGridViewBindingCompleteEventArgs)
             MyBase.OnDataBindingComplete(e)
             If View IsNot Nothing Then View.FillUnboundCells()
+            FocusFirstRow()
             ClearSelection()
             If CurrentCell IsNot Nothing Then Rows(CurrentCell.RowIndex).Selected = True
         End Sub
