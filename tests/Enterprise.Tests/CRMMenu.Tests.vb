@@ -140,6 +140,8 @@ Public Class CRMMenuTests
         Call New CLS_CRM().ExecuteAssemblyBookStructure()
         ' The project's countries and states, which the eClient book's helps list.
         SqlHelper.ExecuteNonQuery("INSERT INTO eCountry (Name) VALUES ('México'); INSERT INTO eCountry (Name) VALUES ('Chile'); INSERT INTO eState (Name, CountryId) VALUES ('Santiago', 2)", Db.Connection)
+        ' and its sales executives, which the help of the book's cuentaContable lists.
+        SqlHelper.ExecuteNonQuery("INSERT INTO eEjecutivoVentas (CveEjecutivo, Nombre) VALUES ('E01', 'Ana Ruiz'); INSERT INTO eEjecutivoVentas (CveEjecutivo, Nombre) VALUES ('E02', 'Luis Soto')", Db.Connection)
 
         Using ui As New MessageBoxes()
             [GLOBAL].CONFIG.LicenseCode = "328"
@@ -151,6 +153,7 @@ Public Class CRMMenuTests
                           Find(Of TextBox)(f, "RFCTextBox").Text = "ANO010101AAA"
                           Find(Of ComboBox)(f, "CountryComboBox").SelectedIndex = 1
                           Find(Of ComboBox)(f, "StateComboBox").SelectedIndex = 0
+                          Find(Of ComboBox)(f, "ExecutiveComboBox").SelectedIndex = 1
                           Find(Of Button)(f, "SaveButton").PerformClick()
                           If f.DialogResult = DialogResult.None Then f.Close()
                       End Sub)
@@ -161,16 +164,17 @@ Public Class CRMMenuTests
             Assert.Equal({2, 1}, {saved.IdPais, saved.IdEstado})
 
             ' The editor opens on a saved client with its values and saves it in place.
-            Dim country As String = Nothing
+            Dim country As String = Nothing, executive As String = Nothing
             WhenShown(Function(f) TypeOf f Is ClientEditForm,
                       Sub(f)
                           country = Find(Of ComboBox)(f, "CountryComboBox").Text
+                          executive = Find(Of ComboBox)(f, "ExecutiveComboBox").Text
                           Find(Of TextBox)(f, "TelefonoTextBox").Text = "8112345678"
                           Find(Of Button)(f, "SaveButton").PerformClick()
                           If f.DialogResult = DialogResult.None Then f.Close()
                       End Sub)
             Assert.Equal(DialogResult.OK, MenuOptions.PerformClientEditForm(saved.Id))
-            Assert.Equal("Chile", country)
+            Assert.Equal({"Chile", "Luis Soto"}, {country, executive})
             Assert.Equal("8112345678", New Client().GetClient(CLng(saved.Id)).Telefono)
             Assert.Single(New Client().GetClients())
 
@@ -180,8 +184,21 @@ Public Class CRMMenuTests
                 clients.GetType().GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(clients, {EventArgs.Empty})
                 Application.DoEvents()
                 Dim editors = Descendants(clients).OfType(Of LORVAVEX.MINETRA.WinForms.eBook.CTRL_BASE)().ToList()
-                Assert.Equal({"C-001", "Aceros del Norte SA", "Aceros del Norte", "ANO010101AAA"},
-                             {"Code", "Name", "ComercialName", "FTO_RFC"}.Select(Function(n) editors.First(Function(c) c.Field.FieldName = n).txtField.Text).ToArray())
+                Assert.Equal({"C-001", "Aceros del Norte SA", "Aceros del Norte", "ANO010101AAA", "E02"},
+                             {"Code", "Name", "ComercialName", "FTO_RFC", "cuentaContable"}.Select(Function(n) editors.First(Function(c) c.Field.FieldName = n).txtField.Text).ToArray())
+                ' F4 on its Cuenta Contable, emptied, lists the project's sales executives.
+                Dim listed As New List(Of String)
+                WhenShown(Function(f) TypeOf f Is xEBA200022,
+                          Sub(f)
+                              Dim view = CType(f, xEBA200022).AFGVGrid
+                              For h = 0 To view.RowCount - 1 : listed.Add(CStr(view.GetRowCellValue(h, "Nombre"))) : Next
+                              f.Close()
+                          End Sub)
+                Dim account = editors.First(Function(c) c.Field.FieldName = "cuentaContable" AndAlso c.Field.HelpId > 0).txtField
+                account.Text = String.Empty
+                account.Focus()
+                clients.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(clients, {New KeyEventArgs(Keys.F4)})
+                Assert.Equal({"Ana Ruiz", "Luis Soto"}, listed)
             End Using
 
             [GLOBAL].CONFIG.LicenseCode = "57960"

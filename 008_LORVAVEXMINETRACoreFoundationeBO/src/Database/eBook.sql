@@ -540,6 +540,13 @@ CREATE TABLE [eState] (
 )
 GO
 
+-- The sales executives that the help "Ejecutivos de Ventas" lists (the eClient book's cuentaContable).
+CREATE TABLE [eEjecutivoVentas] (
+    [CveEjecutivo] NVARCHAR(50) PRIMARY KEY,
+    [Nombre] NVARCHAR(500) NULL
+)
+GO
+
 CREATE TABLE [OLAPCubeFieldsCfg] (
     [num_doc] INT IDENTITY(1,1) PRIMARY KEY,
     [OLAPCubeId] INT NULL,

@@ -169,7 +169,7 @@ Namespace DefaultBooks
         ''' <summary>The eClient template's fields (Client.ClientsFieldCollection) that hold the client's values.</summary>
         Protected Overrides ReadOnly Property TemplateColumns As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {
             {"Clave", "Code"}, {"RazonSocial", "Name"}, {"NombreComercial", "ComercialName"}, {"RFC", "FTO_RFC"}, {"Telefono", "Telefonos"},
-            {"Calle", "Direccion"}, {"IdPais", "CodPais"}}
+            {"Calle", "Direccion"}, {"IdPais", "CodPais"}, {"CveEjecutivo", "cuentaContable"}}
 
         Public Function GetClient(ByVal Id As Long) As CLS_ClientInfo
             Return GetRecord(Id)

@@ -56,7 +56,7 @@ Namespace CRM.Forms
         Private Sub ClientEditForm_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
             Try
                 If dtCoreBusiness Is Nothing Then dtCoreBusiness = CompanySearchXtraUserControl.LookupTable(CLS_ClientInfo.FieldName.CoreBusinessId)
-                If dtExecutives Is Nothing Then dtExecutives = CompanySearchXtraUserControl.LookupTable(CLS_ClientInfo.FieldName.ExecutiveId)
+                If dtExecutives Is Nothing Then dtExecutives = CompanySearchXtraUserControl.LookupTable(CLS_ClientInfo.FieldName.CveEjecutivo)
                 If dtCountry Is Nothing Then dtCountry = CompanySearchXtraUserControl.LookupTable(CLS_ClientInfo.FieldName.IdPais)
                 If dtState Is Nothing Then dtState = CompanySearchXtraUserControl.LookupTable(CLS_ClientInfo.FieldName.IdEstado)
                 If dtMarketSegment Is Nothing Then dtMarketSegment = CompanySearchXtraUserControl.LookupTable(CLS_ClientInfo.FieldName.MarketSegmentId)
@@ -80,7 +80,7 @@ Namespace CRM.Forms
                 TelefonoTextBox.Text = m_Client.Telefono
                 EmailTextBox.Text = m_Client.Email
                 CompanySearchXtraUserControl.SelectLookup(CoreBusinessComboBox, m_Client.CoreBusinessId)
-                CompanySearchXtraUserControl.SelectLookup(ExecutiveComboBox, m_Client.ExecutiveId)
+                CompanySearchXtraUserControl.SelectLookup(ExecutiveComboBox, m_Client.CveEjecutivo)
                 CompanySearchXtraUserControl.SelectLookup(CountryComboBox, m_Client.IdPais)
                 CompanySearchXtraUserControl.SelectLookup(StateComboBox, m_Client.IdEstado)
                 CompanySearchXtraUserControl.SelectLookup(MarketSegmentComboBox, m_Client.MarketSegmentId)
@@ -100,7 +100,7 @@ Namespace CRM.Forms
                     .Telefono = TelefonoTextBox.Text.Trim
                     .Email = EmailTextBox.Text.Trim
                     .CoreBusinessId = CompanySearchXtraUserControl.LookupValue(CoreBusinessComboBox)
-                    .ExecutiveId = CompanySearchXtraUserControl.LookupValue(ExecutiveComboBox)
+                    .CveEjecutivo = CStr(ExecutiveComboBox.SelectedValue)
                     .IdPais = CompanySearchXtraUserControl.LookupValue(CountryComboBox)
                     .IdEstado = CompanySearchXtraUserControl.LookupValue(StateComboBox)
                     .MarketSegmentId = CompanySearchXtraUserControl.LookupValue(MarketSegmentComboBox)

@@ -51,7 +51,7 @@ Namespace CRM.Forms
         Private Sub CompanySearchXtraUserControl_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
             Try
                 If dtCoreBusiness Is Nothing Then dtCoreBusiness = LookupTable(CLS_ClientInfo.FieldName.CoreBusinessId)
-                If dtExecutives Is Nothing Then dtExecutives = LookupTable(CLS_ClientInfo.FieldName.ExecutiveId)
+                If dtExecutives Is Nothing Then dtExecutives = LookupTable(CLS_ClientInfo.FieldName.CveEjecutivo)
                 If dtCountry Is Nothing Then dtCountry = LookupTable(CLS_ClientInfo.FieldName.IdPais)
                 If dtState Is Nothing Then dtState = LookupTable(CLS_ClientInfo.FieldName.IdEstado)
                 If dtMarketSegment Is Nothing Then dtMarketSegment = LookupTable(CLS_ClientInfo.FieldName.MarketSegmentId)
@@ -117,7 +117,7 @@ Namespace CRM.Forms
         End Sub
 
         ''' <summary>Selects the entry whose value is Value; none when no entry has it.</summary>
-        Friend Shared Sub SelectLookup(ByVal Combo As ComboBox, ByVal Value As Integer)
+        Friend Shared Sub SelectLookup(ByVal Combo As ComboBox, ByVal Value As Object)
             Dim Table As DataTable = TryCast(Combo.DataSource, DataTable)
             Dim index As Integer = -1
             If Table IsNot Nothing Then
