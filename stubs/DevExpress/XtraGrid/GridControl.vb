@@ -170,6 +170,8 @@ Namespace DevExpress.XtraGrid
                     If c.AppearanceCell.Options.UseTextOptions Then col.DefaultCellStyle.Alignment = CType(CInt(c.AppearanceCell.TextOptions.ToContentAlignment()), DataGridViewContentAlignment)
                     If c.AppearanceCell.Options.UseFont AndAlso c.AppearanceCell.Font IsNot Nothing Then col.DefaultCellStyle.Font = c.AppearanceCell.Font
                     Columns.Add(col)
+                    ' A card is as tall as its largest field.
+                    If TypeOf v Is DevExpress.XtraGrid.Views.Layout.LayoutView AndAlso col.DefaultCellStyle.Font IsNot Nothing Then RowTemplate.Height = Math.Max(RowTemplate.Height, col.DefaultCellStyle.Font.Height + 8)
                 Next
                 ApplyOptions()
                 ApplySort()

@@ -361,6 +361,9 @@ Namespace DevExpress.XtraGrid.Views.Base
                 Dim values As Dictionary(Of String, Object) = Nothing
                 Dim v As Object = Nothing
                 If _unbound.TryGetValue(RowKey(row), values) AndAlso values.TryGetValue(field, v) Then Return v
+                ' An expression that is a text literal ('...') gives that text.
+                Dim Expression As String = Columns.ColumnByFieldName(field).UnboundExpression
+                If Expression.Length > 1 AndAlso Expression.StartsWith("'") AndAlso Expression.EndsWith("'") Then Return Expression.Substring(1, Expression.Length - 2)
                 Return Nothing
             End If
             If TypeOf row Is DataRowView Then

@@ -115,7 +115,20 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class LayoutViewColumn
         Inherits GridColumn
 
+        Private _layoutViewField As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+
+        ''' <summary>The column's place on the card: a column whose field is on the card, not among the
+        ''' view's hidden items, is shown.</summary>
         Public Property LayoutViewField As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+            Get
+                Return _layoutViewField
+            End Get
+            Set(value As DevExpress.XtraGrid.Views.Layout.LayoutViewField)
+                _layoutViewField = value
+                Dim Layout = TryCast(View, DevExpress.XtraGrid.Views.Layout.LayoutView)
+                Visible = value IsNot Nothing AndAlso (Layout Is Nothing OrElse Not Layout.HiddenItems.Contains(value))
+            End Set
+        End Property
         Public ReadOnly Property OptionsField As New DevExpress.XtraGrid.Views.Layout.LayoutViewFieldOptions()
     End Class
 End Namespace
