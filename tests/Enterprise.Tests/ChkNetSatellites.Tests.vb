@@ -254,33 +254,66 @@ Public Class ChkNetSatelliteTests
     End Sub
 
     <Fact>
-    Public Sub TheCataloguesActionLinkUninstallsTheSatelliteFromTheProjectAndTheProgramFolder()
+    Public Sub TheCoreInstallsFromItsCardAndTheActionLinksUninstallSatellitesFromTheProjectAndTheProgramFolder()
         Dim Project As CLS_ProjectInfo = OpenProject()
-        ' The core program (athcore) is in the program folder, as where CHK_NET runs.
-        Assert.True(Install(Project, "athcore", "1.0.0.0", False).installComplete)
-        Assert.True(Install(Project, "Welcome", "1.0.0.0", False).installComplete)
-        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
+        For Each Satellite In {({"Welcome", "1.0.0.0"}), ({"Reports", "2.0.0.0"})}
+            Assert.True(Install(Project, Satellite(0), Satellite(1), False).installComplete)
+            Call New CLS_SatelliteBAL().RegisterSatellite(Satellite(0), Satellite(1))
+        Next
         InCatalogue(Project, Sub(Ui, Grid)
-                                 Dim Row As Integer = Focus(Grid, "Welcome")
-                                 SetupUi.CallMember(Grid, "OnCellContentClick", New DataGridViewCellEventArgs(Grid.Columns("colAction").Index, Row))
-                                 Assert.Contains(Ui.Texts, Function(m) m.Contains("uninstall product Welcome"))
+                                 ' The core program (athcore) from its card, with its CHK step, as where CHK_NET runs.
+                                 Assert.Equal(3, RunWizard(Of xCNC270010)(Ui, Grid, "athcore", "wbkMain"))
+                                 For Each Satellite In {"Welcome", "Reports"}
+                                     SetupUi.CallMember(Grid, "OnCellContentClick", New DataGridViewCellEventArgs(Grid.Columns("colAction").Index, Focus(Grid, Satellite)))
+                                     Assert.Contains(Ui.Texts, Function(m) m.Contains("uninstall product " & Satellite))
+                                 Next
                              End Sub)
-        Assert.Null(New CLS_SatelliteBAL().GetSatellite("Welcome"))
-        Assert.False(File.Exists(Path.Combine(ProgramFolder, "Welcome.exe")))
+        Assert.True(File.Exists(Path.Combine(ProgramFolder, "athcoreResource.exe")))
+        For Each Satellite In {"Welcome", "Reports"}
+            Assert.Null(New CLS_SatelliteBAL().GetSatellite(Satellite))
+            Assert.False(File.Exists(Path.Combine(ProgramFolder, Satellite & ".exe")))
+        Next
     End Sub
 
     <Fact>
-    Public Sub TheCataloguesUpdateButtonShowsTheProjectsProductsInTheProductsDialog()
+    Public Sub TheCataloguesKeyLinkOpensTheKeyDialogForTheCardsProduct()
         Dim Project As CLS_ProjectInfo = OpenProject()
-        Dim Listed As Integer = -1
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
+        Dim Opened As String = Nothing
+        InCatalogue(Project, Sub(Ui, Grid)
+                                 WhenShown(Of xCNC240010)(Sub(f)
+                                                              Opened = f.ProgramCode
+                                                              f.Close()
+                                                          End Sub)
+                                 SetupUi.CallMember(Grid, "OnCellContentClick", New DataGridViewCellEventArgs(Grid.Columns("colSerialKey").Index, Focus(Grid, "Welcome")))
+                                 Assert.Empty(Ui.Texts)
+                             End Sub)
+        Assert.Equal("Welcome", Opened)
+    End Sub
+
+    <Fact>
+    Public Sub TheCataloguesUpdateButtonShowsTheProjectsProductsWithTheirStateAndKeyInTheProductsDialog()
+        Dim Project As CLS_ProjectInfo = OpenProject()
+        Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
+        Dim Cards As String() = Nothing, KeyAsked As String = Nothing
         InCatalogue(Project, Sub(Ui, Grid)
                                  WhenShown(Of xProducts)(Sub(f)
-                                                             Listed = FindControl(Of GridControl)(f).MainView.RowCount
+                                                             Dim Products As GridControl = FindControl(Of GridControl)(f)
+                                                             Dim View As ColumnView = CType(Products.MainView, ColumnView)
+                                                             Cards = Enumerable.Range(0, View.RowCount).Select(Function(i) String.Join("/", View.GetRowCellDisplayText(i, "ProductName"), View.GetRowCellValue(i, "IsInstalled"), View.GetRowCellDisplayText(i, "SerialKey"))).ToArray()
+                                                             ' Reports is not in the project: its install link asks for its key (the licence service refuses it).
+                                                             WhenShown(Of xCNC250010)(Sub(k)
+                                                                                          KeyAsked = k.Text
+                                                                                          k.Close()
+                                                                                      End Sub)
+                                                             View.FocusedRowHandle = 2
+                                                             SetupUi.CallMember(Products, "OnCellContentClick", New DataGridViewCellEventArgs(Products.Columns("InstallLayoutViewColumn").Index, 2))
                                                              f.Close()
                                                          End Sub)
                                  CType(SetupUi.Member(Grid.FindForm(), "bbiUpdate"), DevExpress.XtraBars.BarButtonItem).PerformClick()
                              End Sub)
-        Assert.Equal(4, Listed)
+        Assert.Equal({"Agenda/False/", "athcore/False/", "Reports/False/", "Welcome/True/No ha sido Registrado"}, Cards)
+        Assert.Equal("Registrar Licencia del Producto Reports", KeyAsked)
     End Sub
 
     ''' <summary>

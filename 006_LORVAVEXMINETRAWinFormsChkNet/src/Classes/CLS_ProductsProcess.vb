@@ -188,7 +188,8 @@ Public Class CLS_ProductsProcess
 
     Public Shared Function getProductos() As DataTable
         Try
-            ' OSSinstall, ProductVersion and Message are created but not filled here. Checked and
+            ' OSSinstall, ProductVersion, Message, SerialKey and ExpirationDate are created but not
+            ' filled here (the cards fill the key and its expiry from the project). Checked and
             ' IsInstalled always start False.
             Dim ret As New DataTable(DataTableNames.Productos)
             ret.Columns.Add(ConstantsProduct.ProductName, GetType(String))
@@ -202,6 +203,8 @@ Public Class CLS_ProductsProcess
             ret.Columns.Add("InstalledVersion", GetType(String))
             ret.Columns.Add("AvailableVersion", GetType(String))
             ret.Columns.Add("Message", GetType(String))
+            ret.Columns.Add("SerialKey", GetType(String))
+            ret.Columns.Add("ExpirationDate", GetType(String))
 
             Dim s As New CLS_ProductoSatelliteBAL With {.ConnectionString = CONFIG.SystemConnectionString}
             Dim dataModules As Generic.List(Of CLS_ProductoSatelliteInfo) = s.GetProductos

@@ -44,9 +44,9 @@ Namespace Controls
             colSelect.ColumnEdit = RepositoryItemCheckEdit1
             LayoutViewColumn4 = NewColumn("Actualización", "UpdateAvailable", 6, DevExpress.Data.UnboundColumnType.Boolean)
             LayoutViewColumn4.ColumnEdit = RepositoryItemCheckEdit1
-            LayoutViewColumn7 = NewColumn("Llave", "SerialKey", 7, DevExpress.Data.UnboundColumnType.String)
+            LayoutViewColumn7 = NewColumn("Llave", "SerialKey", 7)
             LayoutViewColumn7.ColumnEdit = RepositoryItemHyperLinkEdit4
-            LayoutViewColumn8 = NewColumn("Vence", "ExpirationDate", 8, DevExpress.Data.UnboundColumnType.String)
+            LayoutViewColumn8 = NewColumn("Vence", "ExpirationDate", 8)
             LayoutViewColumn11 = NewColumn("Versión del proyecto", "ProjectVersion", 9, DevExpress.Data.UnboundColumnType.String)
             LayoutViewColumn5 = NewColumn("Acción", "Action", 10, DevExpress.Data.UnboundColumnType.String)
             LayoutViewColumn5.ColumnEdit = RepositoryItemHyperLinkEdit2
@@ -223,7 +223,7 @@ Namespace Controls
         End Property
         Private ReadOnly Property Column_ProductCode As LayoutViewColumn
             Get
-                Return LayoutViewColumn6
+                Return colSatelliteID
             End Get
         End Property
 #End Region

@@ -101,7 +101,7 @@ Partial Class InstallSatellitesXtraUserControl
         Me.CodeLayoutViewColumn.AppearanceCell.Font = New System.Drawing.Font("Segoe UI", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.CodeLayoutViewColumn.AppearanceCell.Options.UseFont = True
         Me.CodeLayoutViewColumn.Caption = "Código"
-        Me.CodeLayoutViewColumn.FieldName = "Code"
+        Me.CodeLayoutViewColumn.FieldName = "ProductName"
         Me.CodeLayoutViewColumn.LayoutViewField = Me.LayoutViewField1
         Me.CodeLayoutViewColumn.Name = "CodeLayoutViewColumn"
         Me.CodeLayoutViewColumn.OptionsColumn.AllowEdit = False
@@ -121,7 +121,7 @@ Partial Class InstallSatellitesXtraUserControl
         '
         Me.ProgramNameLayoutViewColumn.Caption = "Producto"
         Me.ProgramNameLayoutViewColumn.ColumnEdit = Me.RepositoryItemMemoEdit1
-        Me.ProgramNameLayoutViewColumn.FieldName = "ProgramName"
+        Me.ProgramNameLayoutViewColumn.FieldName = "ProductDescription"
         Me.ProgramNameLayoutViewColumn.LayoutViewField = Me.LayoutViewField2
         Me.ProgramNameLayoutViewColumn.Name = "ProgramNameLayoutViewColumn"
         Me.ProgramNameLayoutViewColumn.OptionsColumn.AllowEdit = False
@@ -152,7 +152,7 @@ Partial Class InstallSatellitesXtraUserControl
         'AssemblyNameLayoutViewColumn
         '
         Me.AssemblyNameLayoutViewColumn.Caption = "Ensamblado"
-        Me.AssemblyNameLayoutViewColumn.FieldName = "AssemblyName"
+        Me.AssemblyNameLayoutViewColumn.FieldName = "ProductName"
         Me.AssemblyNameLayoutViewColumn.LayoutViewField = Me.LayoutViewField3
         Me.AssemblyNameLayoutViewColumn.Name = "AssemblyNameLayoutViewColumn"
         '
@@ -169,7 +169,7 @@ Partial Class InstallSatellitesXtraUserControl
         '
         Me.FullInstalledLayoutViewColumn.Caption = "Instalado"
         Me.FullInstalledLayoutViewColumn.ColumnEdit = Me.RepositoryItemCheckEdit7
-        Me.FullInstalledLayoutViewColumn.FieldName = "FullInstalled"
+        Me.FullInstalledLayoutViewColumn.FieldName = "IsInstalled"
         Me.FullInstalledLayoutViewColumn.LayoutViewField = Me.LayoutViewField4
         Me.FullInstalledLayoutViewColumn.Name = "FullInstalledLayoutViewColumn"
         '
@@ -249,7 +249,7 @@ Partial Class InstallSatellitesXtraUserControl
         '
         Me.LogoLayoutViewColumn.Caption = "Logo"
         Me.LogoLayoutViewColumn.ColumnEdit = Me.RepositoryItemPictureEdit1
-        Me.LogoLayoutViewColumn.FieldName = "Logo"
+        Me.LogoLayoutViewColumn.FieldName = "ProductIcon"
         Me.LogoLayoutViewColumn.LayoutViewField = Me.LayoutViewField7
         Me.LogoLayoutViewColumn.Name = "LogoLayoutViewColumn"
         Me.LogoLayoutViewColumn.OptionsColumn.AllowEdit = False
@@ -276,7 +276,7 @@ Partial Class InstallSatellitesXtraUserControl
         '
         Me.WebSiteLayoutViewColumn.Caption = "Sitio Web"
         Me.WebSiteLayoutViewColumn.ColumnEdit = Me.RepositoryItemHyperLinkEdit3
-        Me.WebSiteLayoutViewColumn.FieldName = "WebSite"
+        Me.WebSiteLayoutViewColumn.FieldName = "ProductURL"
         Me.WebSiteLayoutViewColumn.LayoutViewField = Me.LayoutViewField8
         Me.WebSiteLayoutViewColumn.Name = "WebSiteLayoutViewColumn"
         Me.WebSiteLayoutViewColumn.OptionsColumn.AllowGroup = DevExpress.Utils.DefaultBoolean.[False]
