@@ -220,6 +220,53 @@ Public Class CRMMenuTests
     End Sub
 
     <Fact>
+    Public Sub ClientSearch_ExecutiveFilterListsItsClients_AndEachFilterCanBeSetBackToNone()
+        Call New CLS_CRM().ExecuteAssemblyBookStructure()
+        ' Executives of a text key and of a numeric one; a client of each, one of none.
+        SqlHelper.ExecuteNonQuery("INSERT INTO eEjecutivoVentas (CveEjecutivo, Nombre) VALUES ('EV-20', 'Tomas Quiroga'); INSERT INTO eEjecutivoVentas (CveEjecutivo, Nombre) VALUES ('30', 'Rocio Paz')", Db.Connection)
+        Dim header As String = LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.CLS_Conf_Bloq.HeaderTableOf(New CLS_Book().GetBook(Client.BookName))
+        Try
+            For Each c As CLS_ClientInfo In {New CLS_ClientInfo With {.Clave = "CL-77", .NombreComercial = "Ferretera Paz", .CveEjecutivo = "30", .IdPais = 2},
+                                             New CLS_ClientInfo With {.Clave = "CL-78", .NombreComercial = "Textiles Quiroga", .CveEjecutivo = "EV-20", .IdPais = 1},
+                                             New CLS_ClientInfo With {.Clave = "CL-79", .NombreComercial = "Ferretera Sur", .IdPais = 2}}
+                Call New Client().Save(c)
+            Next
+            Dim countries As New DataTable()
+            countries.Columns.Add("Id", GetType(Integer))
+            countries.Columns.Add("Name")
+            countries.Rows.Add(1, "México")
+            countries.Rows.Add(2, "Chile")
+            Using ui As New MessageBoxes(), form As New Form()
+                Dim search As New CompanySearchXtraUserControl With {.Dock = DockStyle.Fill, .dtCountry = countries}
+                form.Controls.Add(search)
+                form.Show()
+                Dim executive = Find(Of ComboBox)(search, "ExecutiveComboBox"), country = Find(Of ComboBox)(search, "CountryComboBox")
+                Dim listed = Function() As String()
+                                 Find(Of Button)(search, "SearchButton").PerformClick()
+                                 Return Find(Of DataGridView)(search, "ResultsGrid").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Code").Value)).Where(Function(k) k.StartsWith("CL-")).ToArray()
+                             End Function
+                Assert.Equal({"CL-77", "CL-78", "CL-79"}, listed())
+                executive.SelectedIndex = executive.FindStringExact("Rocio Paz")
+                Assert.Equal({"CL-77"}, listed())
+                executive.SelectedIndex = executive.FindStringExact("Tomas Quiroga")
+                Assert.Equal({"CL-78"}, listed())
+                ' The empty first entry sets a filter back to none; country and name still narrow.
+                executive.SelectedIndex = 0
+                country.SelectedIndex = country.FindStringExact("Chile")
+                Assert.Equal({"CL-77", "CL-79"}, listed())
+                Find(Of TextBox)(search, "NameTextBox").Text = "Ferretera S"
+                Assert.Equal({"CL-79"}, listed())
+                country.SelectedIndex = 0
+                Find(Of TextBox)(search, "NameTextBox").Text = String.Empty
+                Assert.Equal({"CL-77", "CL-78", "CL-79"}, listed())
+                Assert.Empty(ui.Texts)
+            End Using
+        Finally
+            SqlHelper.ExecuteNonQuery("DELETE FROM eEjecutivoVentas WHERE CveEjecutivo IN ('EV-20', '30'); DELETE FROM " & header & " WHERE Code LIKE 'CL-%'", Db.Connection)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub LicenceCode_PicksTheClientWindow()
         Dim picked As New Dictionary(Of String, Type)
         For Each code As String In {"57960", " 328 ", "21121", "", "4410"}

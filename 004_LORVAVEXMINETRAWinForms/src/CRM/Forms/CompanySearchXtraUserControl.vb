@@ -56,12 +56,12 @@ Namespace CRM.Forms
                 If dtState Is Nothing Then dtState = LookupTable(CLS_ClientInfo.FieldName.IdEstado)
                 If dtMarketSegment Is Nothing Then dtMarketSegment = LookupTable(CLS_ClientInfo.FieldName.MarketSegmentId)
                 If dtStatus Is Nothing Then dtStatus = LookupTable(CLS_ClientInfo.FieldName.StatusId)
-                BindLookup(CoreBusinessComboBox, dtCoreBusiness)
-                BindLookup(ExecutiveComboBox, dtExecutives)
-                BindLookup(CountryComboBox, dtCountry)
-                BindLookup(StateComboBox, dtState)
-                BindLookup(MarketSegmentComboBox, dtMarketSegment)
-                BindLookup(StatusComboBox, dtStatus)
+                BindLookup(CoreBusinessComboBox, dtCoreBusiness, True)
+                BindLookup(ExecutiveComboBox, dtExecutives, True)
+                BindLookup(CountryComboBox, dtCountry, True)
+                BindLookup(StateComboBox, dtState, True)
+                BindLookup(MarketSegmentComboBox, dtMarketSegment, True)
+                BindLookup(StatusComboBox, dtStatus, True)
             Catch Ex As Exception
                 MessageBox.Show(String.Format("Ha ocurrido una excepción al cargar los catálogos de clientes: '{0}'", Ex.Message), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try
@@ -70,9 +70,13 @@ Namespace CRM.Forms
         ''' <summary>Lists the clients that meet every filter given.</summary>
         Public Sub Search()
             Try
-                ResultsGrid.DataSource = New Client().GetSimpleSearchTable(NameTextBox.Text.Trim, RFCTextBox.Text.Trim, CodeTextBox.Text.Trim, LookupValue(CoreBusinessComboBox),
-                                                                           LookupValue(ExecutiveComboBox), LookupValue(MarketSegmentComboBox), LookupValue(StatusComboBox), String.Empty,
-                                                                           LookupValue(CountryComboBox), LookupValue(StateComboBox), PhoneTextBox.Text.Trim, 0)
+                Dim clients As DataTable = New Client().GetSimpleSearchTable(NameTextBox.Text.Trim, RFCTextBox.Text.Trim, CodeTextBox.Text.Trim, LookupValue(CoreBusinessComboBox),
+                                                                             0, LookupValue(MarketSegmentComboBox), LookupValue(StatusComboBox), String.Empty,
+                                                                             LookupValue(CountryComboBox), LookupValue(StateComboBox), PhoneTextBox.Text.Trim, 0)
+                ' The executive is the client's text key (CveEjecutivo), which the integer ExecutiveId can't hold.
+                Dim executive As String = Convert.ToString(ExecutiveComboBox.SelectedValue)
+                If executive <> String.Empty Then clients.DefaultView.RowFilter = String.Format("[{0}] = '{1}'", New LORVAVEX.MINETRA.CoreFoundation.eBOOK.DataLayer.DefaultBooks.CLS_ClientDAL().ColumnOf(CLS_ClientInfo.FieldName.CveEjecutivo), executive.Replace("'", "''"))
+                ResultsGrid.DataSource = clients
             Catch Ex As Exception
                 MessageBox.Show(String.Format("Ha ocurrido una excepción al buscar los clientes: '{0}'", Ex.Message), "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try
@@ -106,14 +110,21 @@ Namespace CRM.Forms
             Return New ComboBox With {.Name = Name, .DropDownStyle = ComboBoxStyle.DropDownList, .Width = 250}
         End Function
 
-        ''' <summary>Lists Table in Combo: the first column is the value, the second (or the first) the name shown.</summary>
-        Friend Shared Sub BindLookup(ByVal Combo As ComboBox, ByVal Table As DataTable)
+        ''' <summary>
+        ''' Lists Table in Combo: the first column is the value, the second (or the first) the name shown.
+        ''' WithNone puts an empty entry first, chosen, which stands for no value.
+        ''' </summary>
+        Friend Shared Sub BindLookup(ByVal Combo As ComboBox, ByVal Table As DataTable, Optional ByVal WithNone As Boolean = False)
             Combo.DataSource = Nothing
             If Table Is Nothing OrElse Table.Columns.Count = 0 Then Return
+            If WithNone Then
+                Table = Table.Copy()
+                Table.Rows.InsertAt(Table.NewRow(), 0)
+            End If
             Combo.ValueMember = Table.Columns(0).ColumnName
             Combo.DisplayMember = Table.Columns(Math.Min(1, Table.Columns.Count - 1)).ColumnName
             Combo.DataSource = Table
-            Combo.SelectedIndex = -1
+            Combo.SelectedIndex = If(WithNone, 0, -1)
         End Sub
 
         ''' <summary>Selects the entry whose value is Value; none when no entry has it.</summary>
