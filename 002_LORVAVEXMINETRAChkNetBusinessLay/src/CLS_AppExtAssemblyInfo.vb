@@ -44,7 +44,7 @@ Public Class CLS_AppExtAssemblyInfo
                             ' starts as not installed.
                             oRow("ISINSTALLED") = False
                             oRow("ICON") = oStr.GetAssemblyIcon
-                            oRow("PROCESINTEGRITY") = oStr.GetAssemblyUrl
+                            oRow("WEBREFERENCE") = oStr.GetAssemblyUrl
                             oResult.Rows.Add(oRow)
                         End If
                     End If
@@ -140,6 +140,7 @@ Public Class CLS_AppExtAssemblyInfo
     ''' <remarks></remarks>
     Public Shared Function VerifyInstalledAssemblies(ByVal Progress As Object) As Integer
         Dim Lista As DataTable = GetAssemblies()
+        Dim iCount As Integer = 0
         If Not Lista Is Nothing AndAlso Lista.Rows.Count > 0 Then
             ' This relies on GLOBAL.CONFIG already holding the project configuration, for
             ' example from an earlier install or uninstall call.
@@ -147,18 +148,18 @@ Public Class CLS_AppExtAssemblyInfo
             If Not oListAssembliesInstalled Is Nothing AndAlso oListAssembliesInstalled.Count > 0 Then
                 'Verificando Cual Falta Por Instalar
                 For Each sAssembly As String In oListAssembliesInstalled
-                    ' The name is placed inside single quotes in a DataTable filter
-                    ' expression, so a book name containing a quote breaks the filter.
                     ' Installed names with no matching listed book are skipped.
-                    Dim oRows() As DataRow = Lista.Select(String.Format("BOOKNAME = '{0}'", sAssembly), String.Empty, DataViewRowState.CurrentRows)
+                    Dim oRows() As DataRow = Lista.Select(String.Format("BOOKNAME = '{0}'", sAssembly.Replace("'", "''")), String.Empty, DataViewRowState.CurrentRows)
                     If Not oRows Is Nothing AndAlso oRows.Length > 0 Then
                         ' Only the first match is used when several books share a BOOKNAME.
                         ' Each reinstall sets the globals again and runs the book structure
                         ' again.
                         InstallAssembly(EVRERA.[GLOBAL].CONFIG, oRows(0)("QUALIFIEDNAME").ToString().Trim(), Progress)
+                        iCount += 1
                     End If
                 Next
             End If
         End If
+        Return iCount
     End Function
 End Class
