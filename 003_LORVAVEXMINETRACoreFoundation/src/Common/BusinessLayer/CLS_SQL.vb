@@ -14,7 +14,7 @@ Public Class CLS_SQL
     End Function
 
     ''' <summary>
-    ''' Only the first MachineName.Length characters of the server name are compared, ignoring case.
+    ''' The server name must equal the machine name, or start with it followed by "\", ignoring case.
     ''' So machine "PC01" matches server "PC01\SQLEXPRESS".
     ''' </summary>
     Public Shared Function MachineIsDatabaseServer(ByVal Server As String, ByVal UserName As String, ByVal Password As String, ByVal Database As String) As Boolean
@@ -22,6 +22,7 @@ Public Class CLS_SQL
         Dim sqlServer As String = SQLFunctions.GetSQLServerName(Server, UserName, Password, Database)
         ' A server name shorter than the machine name cannot start with it.
         If sqlServer.Length >= MachineName.Length Then
+            If sqlServer.Length > MachineName.Length AndAlso sqlServer(MachineName.Length) <> "\"c Then Return False
             sqlServer = sqlServer.Substring(0, MachineName.Length)
         Else
             Return False
