@@ -93,6 +93,7 @@ Public Class CLS_Message
           ' SmtpLogin is passed both as the login and as the sender address.
           EVRERA.BusinessLayer.CLS_Email.SendNotificationEmail(EstuderConfigurationInfo.SmtpServer, EstuderConfigurationInfo.SmtpPort, EstuderConfigurationInfo.SmtpLogin, EstuderConfigurationInfo.SmtpPass, EstuderConfigurationInfo.SmtpSSL,
                       EstuderConfigurationInfo.SmtpLogin, UserInfo.Email, FlagInfo.ScheduleCode, FlagInfo.Asunto, FlagInfo.Message, FlagInfo.InitialDate, FlagInfo.FinalDate, FlagInfo.Ubicacion)
+          Return True
         End If
       End If
     End If
@@ -178,6 +179,7 @@ Public Class CLS_Message
       ' CInt throws on a non-numeric port; the catch rethrows a plain Exception carrying only the
       ' message.
       EVRERA.BusinessLayer.CLS_Email.SendEmailMessage(SmtpServer, CInt(SmtpPort), SmtpLogin, SmtpPass, StrFrom, DisplayNameFrom, StrTo, StrSubject, StrMessage, HighPriority, UseHTML, AttachFileList, EnableSSL)
+      Return True
     Catch ex As Exception
       Throw New Exception(ex.Message)
     End Try
