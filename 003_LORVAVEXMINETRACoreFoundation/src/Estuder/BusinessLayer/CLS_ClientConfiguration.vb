@@ -60,6 +60,7 @@ Public Class CLS_ClientConfiguration
                     ' InstallBackgroundImage test for. An empty name would not match it.
                     ConfigInfo.ImageName = " "
                     m_DAL.Update(ConfigInfo)
+                    Return 1
                 End If
             End If
         Catch ex As Exception
@@ -207,6 +208,7 @@ Public Class CLS_ClientConfiguration
                     ConfigInfo.LogoFileName = " "
 
                     m_DAL.Update(ConfigInfo)
+                    Return 1
                 End If
             End If
         Catch ex As Exception
