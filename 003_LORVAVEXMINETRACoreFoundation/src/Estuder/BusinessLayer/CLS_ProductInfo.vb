@@ -65,7 +65,9 @@ Public Class CLS_ProductInfo
             End If
 
             Return CInt(ProductInfo.Id)
-        Catch
+        Catch ex As Exception
+            Dim Message As String = String.Format("Se generó una exepción en Save: {0}", ex.ToString())
+            Console.WriteLine(Message)
             Return -1
         End Try
     End Function
