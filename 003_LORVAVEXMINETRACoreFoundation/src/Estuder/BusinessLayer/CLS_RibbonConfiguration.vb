@@ -33,7 +33,7 @@ Namespace Estuder.BusinessLayer
 			 ' Matches OptionName against the table's second column and takes the id from the
 			 ' first column of the first matching row. The result stays 0 when the table is
 			 ' Nothing or empty, or when no row matches.
-			 Dim rows() As DataRow = Menu.Select(String.Format("{0}='{1}'", Menu.Columns(1).ColumnName, OptionName), "", DataViewRowState.CurrentRows)
+			 Dim rows() As DataRow = Menu.Select(String.Format("{0}='{1}'", Menu.Columns(1).ColumnName, If(OptionName, String.Empty).Replace("'", "''")), "", DataViewRowState.CurrentRows)
 			 If rows IsNot Nothing Then
 				If rows.Length > 0 Then
 				   menuOptionId = CInt(rows(0)(0))
