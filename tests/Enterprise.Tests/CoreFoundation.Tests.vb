@@ -431,6 +431,7 @@ Public Class CoreFoundationTaskListTests
             New CLS_TaskItemInfo() With {.ItemDescription = "Cerrar", .ItemParam = "cierre.exe", .ItemTypeId = 1},
             New CLS_TaskItemInfo() With {.ItemDescription = "Avisar", .ItemParam = "aviso.exe", .ItemTypeId = 1}}
         Dim Id As Integer = Definition.SaveTaskList()
+        Assert.Equal(Id, Definition.Id)
         Assert.Equal(Id, Definition.GetTaskListId("Cierre mensual"))
 
         Dim Run As New Estuder.BusinessLayer.CLS_TaskList(Id)
@@ -465,6 +466,8 @@ Public Class CoreFoundationTaskListTests
         Assert.Equal(New String() {"Iniciar ejecución lista Cierre mensual", "Ejecución del paso Respaldar", "Ejecución del paso Cerrar", "Resetear lista Cierre mensual"},
                      Log.AsEnumerable().Select(Function(Row) CStr(Row("Event_Desc"))).ToArray())
 
+        Reloaded.UpdateTaskList()
+        Assert.Equal(3, Reloaded.ListDetail.Count)
         Assert.True(Reloaded.DeleteTaskList(Id))
         Assert.Throws(Of Exception)(Function() New Estuder.BusinessLayer.CLS_TaskList(Id))
     End Sub

@@ -341,6 +341,7 @@ Public Class CLS_TaskList
                     End If
 
                 Next
+                Me.ListDetail.Clear()
             End If
             Dim max_items As Integer
             Dim ItemNbr As Integer
@@ -397,6 +398,7 @@ Public Class CLS_TaskList
                 ' instead of inserting.
                 If Me.taskListInfo.Id = 0 Then
                     Me.taskListInfo.Id = hs.Insert(taskListInfo)
+                    Me.Id = Me.taskListInfo.Id
                 Else
                     hs.Update(taskListInfo)
                 End If
