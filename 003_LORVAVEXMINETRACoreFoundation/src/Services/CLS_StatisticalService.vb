@@ -48,6 +48,8 @@ Namespace Services
                     ' opened is left untouched. This runs before the Catch below rethrows.
                     If client_aux.State = CommunicationState.Opened Then
                         client_aux.Close()
+                    ElseIf client_aux.State = CommunicationState.Faulted Then
+                        client_aux.Abort()
                     End If
                 End Try
 
@@ -79,6 +81,8 @@ Namespace Services
                 Finally
                     If client_aux.State = CommunicationState.Opened Then
                         client_aux.Close()
+                    ElseIf client_aux.State = CommunicationState.Faulted Then
+                        client_aux.Abort()
                     End If
                 End Try
             Catch ex As System.Exception
@@ -107,6 +111,8 @@ Namespace Services
                 Finally
                     If client_aux.State = CommunicationState.Opened Then
                         client_aux.Close()
+                    ElseIf client_aux.State = CommunicationState.Faulted Then
+                        client_aux.Abort()
                     End If
                 End Try
 
