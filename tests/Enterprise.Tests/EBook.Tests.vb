@@ -137,7 +137,7 @@ Public Class EBookRegistryTests
         Dim books As New CLS_Book()
         Assert.Equal("LIBRO DE SERVICIO", books.GetBookType(New CLS_BookInfo()))
         Assert.Equal("LIBRO MENSUAL", books.GetBookType(New CLS_BookInfo With {.IsExcelBook = True, .IsVirtualBook = True, .isMonthlyBook = True}))
-        Assert.Equal(" PARA ", books.GetBookType(New CLS_BookInfo With {.IsInternalBook = True, .isMonthlyBook = True, .IsForModule = True}))
+        Assert.Equal("LIBRO PARA NOMINA", books.GetBookType(New CLS_BookInfo With {.IsInternalBook = True, .isMonthlyBook = True, .IsForModule = True, .ModuleName = "NOMINA"}))
         Assert.Equal("LIBRO DE ESPACIO DE TRABAJO", books.GetBookType(New CLS_BookInfo With {.IsExcelBook = True, .IsInternalBook = True, .IsWorkSpace = True}))
     End Sub
 End Class

@@ -120,7 +120,7 @@ Public Class CLS_Book
 				End If
 
 				If .IsForModule Then
-					_bookType = " PARA "
+					_bookType = "LIBRO PARA " & .ModuleName
 				End If
 			End With
 
@@ -265,28 +265,28 @@ Public Class CLS_Book
 				_field = New eBook.BusinessLayer.CLS_Template_Fields()
 				_field.Description = "Indica el número del documento asignada."
 				_field.FieldName = "Autonumber_NumDoc"
-				_field.FieldType = "SmallDateTime"
+				_field.FieldType = "Int"
 				_field.SectionType = "E"c
 				fieldCollect.Add(_field)
 
 				_field = New eBook.BusinessLayer.CLS_Template_Fields()
 				_field.Description = "Lleva el año en números e indica al libro que documento pertenece"
 				_field.FieldName = "InsertFecha_Year"
-				_field.FieldType = "SmallDateTime"
+				_field.FieldType = "SmallInt"
 				_field.SectionType = "E"c
 				fieldCollect.Add(_field)
 
 				_field = New eBook.BusinessLayer.CLS_Template_Fields()
 				_field.Description = "Lleva el mes en números e indica al libro en que mes."
 				_field.FieldName = "InsertFecha_Month"
-				_field.FieldType = "SmallDateTime"
+				_field.FieldType = "TinyInt"
 				_field.SectionType = "E"c
 				fieldCollect.Add(_field)
 
 				_field = New eBook.BusinessLayer.CLS_Template_Fields()
 				_field.Description = "Lleva el status del libro"
 				_field.FieldName = "Status"
-				_field.FieldType = "SmallDateTime"
+				_field.FieldType = "TinyInt"
 				_field.SectionType = "E"c
 				fieldCollect.Add(_field)
 			End If
@@ -356,10 +356,10 @@ Public Class CLS_Book
 							bookInfo.MandatoryParameters = Book.MandatoryParameters
 
 							' Errors from this save are swallowed, so template verification and
-							' returning bookId still happen. The fresh CLS_Book takes its
-							' connection from CONFIG, not from this instance's ConnectionString.
+							' returning bookId still happen. The fresh CLS_Book uses this
+							' instance's ConnectionString.
 							Try
-								Dim _book As New CLS_Book
+								Dim _book As New CLS_Book With {.ConnectionString = _ConnectionString}
 								_book.Save(bookInfo)
 							Catch ex As Exception
 							End Try
