@@ -144,8 +144,14 @@ Public Class CLS_FileAttach
             If tmpFile.Exists Then
                 Dim fs As New IO.FileStream(tmpFile.FullName, IO.FileMode.Open, IO.FileAccess.Read)
                 ' CInt throws an OverflowException for files longer than Int32.MaxValue bytes.
-                Dim binaryData() As Byte = New Byte(CInt(fs.Length) - 1) {}
-                fs.Read(binaryData, 0, fs.Length)
+                Dim binaryData() As Byte
+                Try
+                    binaryData = New Byte(CInt(fs.Length) - 1) {}
+                    fs.Read(binaryData, 0, fs.Length)
+                Catch
+                    fs.Close()
+                    Throw
+                End Try
                 ' The limit is 10 * 1024 * 1024 = 10,485,760 bytes; a file of exactly that size is
                 ' accepted.
                 If fs.Length > 10 * 1024 * 1024 Then
