@@ -1152,6 +1152,7 @@ Namespace eBook.BusinessLayer.DefaultBooks
                 baseFld.Read_Only = False
                 baseFld.SectionType = "E"
                 baseFld.TabIndex = 165
+                tfc.Add(baseFld)
 
                 baseFld = New BusinessLayer.CLS_Template_Fields()
                 baseFld.Description = "Observaciones"
@@ -1490,8 +1491,8 @@ Namespace eBook.BusinessLayer.DefaultBooks
                     integInfo.Clave = m_DefaultIntegradorCode
                     integInfo.Descripcion = "Integrador para el Maestro de Clientes"
                     integInfo.Nombre = "Maestro de Clientes"
-                    integInfo.ScheduleId = defaultSchedule.Id
-                    integInfo.UsarAgenda = True
+                    If Not defaultSchedule Is Nothing Then integInfo.ScheduleId = defaultSchedule.Id
+                    integInfo.UsarAgenda = Not defaultSchedule Is Nothing
                     ' The integrator is saved before the subset link and the contacts tab because
                     ' both store integInfo.Id. The Id from Save replaces the one on the object.
                     integInfo.Id = integBALc.Save(integInfo)
