@@ -171,8 +171,8 @@ Public Class EBookDefaultBooksTests
         Dim stateField = CLS_Template_Fields.FindBy(New CLS_Template_Fields With {.TemplateId = book.TemplateId, .FieldName = "state_id"}).OrderBy(Function(f) f.Id).First()
         Dim rfcField = CLS_Template_Fields.FindBy(New CLS_Template_Fields With {.TemplateId = book.TemplateId, .FieldName = "rfc"}).Single()
         Assert.Equal(State.GetOrCreateHelp(), stateField.HelpId)
-        Assert.Equal("rfc", stateField.ParentField)
-        Assert.Equal(Country.GetOrCreateHelp(), rfcField.HelpId)
+        Assert.Equal("country_id", stateField.ParentField)
+        Assert.Equal(Trabajador.GetOrCreateRFCHelp(), rfcField.HelpId)
     End Sub
 
     <Fact>

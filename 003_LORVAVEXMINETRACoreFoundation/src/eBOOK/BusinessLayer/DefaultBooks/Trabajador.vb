@@ -69,6 +69,7 @@ Public Class Trabajador
             ' The country help is fetched or created before the book is looked up, so it is
             ' created even when the book does not exist.
             Dim LocalHelpId As Integer = Country.GetOrCreateHelp()
+            Dim RFCHelpId As Integer = GetOrCreateRFCHelp()
 
             Dim bookBAL As New CLS_Book
             Dim book As CLS_BookInfo = bookBAL.GetBook(BookName)
@@ -84,9 +85,23 @@ Public Class Trabajador
                         ' Only the first match returned by FindBy is updated.
                         field = fieldArrayList.Item(0)
                         If field.HelpId = 0 Then
-                            field.HelpId = LocalHelpId
+                            field.HelpId = RFCHelpId
                             field.Save()
                         End If
+                    End If
+                End If
+
+                'Pais
+                field = New CLS_Template_Fields()
+                field.FieldName = "country_id"
+                field.SectionType = "E"
+                field.TemplateId = book.TemplateId
+                fieldArrayList = CLS_Template_Fields.FindBy(field)
+                If (fieldArrayList IsNot Nothing) AndAlso fieldArrayList.Count > 0 Then
+                    field = fieldArrayList.Item(0)
+                    If field.HelpId = 0 Then
+                        field.HelpId = LocalHelpId
+                        field.Save()
                     End If
                 End If
 
@@ -105,7 +120,7 @@ Public Class Trabajador
                         ' ParentField and FilterField are written in the same step as HelpId. A
                         ' field whose HelpId is already set keeps whatever parent and filter it
                         ' had.
-                        field.ParentField = "rfc"
+                        field.ParentField = "country_id"
                         field.FilterField = DataLayer.DefaultBooks.State.CountryIdField
                         field.HelpId = CountryHelpId
                         field.Save()
@@ -148,7 +163,7 @@ Public Class Trabajador
                 End If
             End If
             ayuda.Field1 = "name"
-            ayuda.Code = String.Format("SELECT Id,Codigo,Nombre FROM {0} WHERE Status = 0 ORDER BY Id ", TrabajadorId.ToString())
+            ayuda.Code = String.Format("SELECT Id,Codigo,Nombre FROM {0} WHERE Status = 0 ORDER BY Id ", TableName)
             ayuda.Header1 = "Nombre"
             ayuda.TableName = TableName
             Id = Help.Insert(ayuda)
@@ -182,7 +197,7 @@ Public Class Trabajador
                 End If
                 ayuda.Field1 = "RFC"
                 ayuda.Field2 = "name"
-                ayuda.Code = String.Format("SELECT Id,Codigo,Nombre FROM {0} WHERE Status = 0 ORDER BY Id ", TrabajadorId.ToString())
+                ayuda.Code = String.Format("SELECT Id,Codigo,Nombre FROM {0} WHERE Status = 0 ORDER BY Id ", TableName)
                 ayuda.Header1 = "RFC"
                 ayuda.Header2 = "Nombre"
                 ayuda.TableName = TableName
@@ -1051,6 +1066,9 @@ Public Class Trabajador
 
         'Aseguramos la agenda
         Dim Agenda As CLS_ScheduleConfigInfo = GetOrCreateDefaultSchedule()
+        If Agenda Is Nothing Then
+            Return Nothing
+        End If
         ' GetEntityObject may return an instance whose Id is 0 or less. That instance is filled in
         ' and saved rather than replaced, so only a Nothing result creates a new object.
         If Integrador Is Nothing Then
