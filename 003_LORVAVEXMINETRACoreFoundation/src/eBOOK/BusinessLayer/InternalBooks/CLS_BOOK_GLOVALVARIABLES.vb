@@ -83,10 +83,10 @@ Public Class CLS_BOOK_GLOVALVARIABLES
                     If Variables.Length > 0 Then
                         For Each v As CLS_BOOK_GLOVALVARIABLES In Variables
                             If Not v Is Nothing Then
-                                ' The row takes its book id from the item itself, not from the
-                                ' BookId parameter.
+                                ' The row takes its book id from the BookId parameter, not from
+                                ' the item itself.
                                 outValue = New DataLayer.CLS_BOOK_GLOBALVARS With {
-                                    .BOOK_Id = v.BookId,
+                                    .BOOK_Id = BookId,
                                     .Book_Field = v.BookField
                                 }.insert
                             End If
