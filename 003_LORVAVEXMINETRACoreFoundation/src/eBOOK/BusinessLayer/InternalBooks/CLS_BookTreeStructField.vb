@@ -194,7 +194,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .Coord_Y = 65
                     .Description = "Letra Del Campo"
                     .FieldName = "Letter"
-                    .FieldType = eBOOK.FieldTypeConstants.LongValue
+                    .FieldType = eBOOK.FieldTypeConstants.TextValue
                     .isMandatory = True
                     .Length = 50
                     .Letter = "L"
