@@ -516,7 +516,7 @@ Namespace eBook.BusinessLayer.InternalBooks
                     .Letter = String.Empty
                     .Read_Only = False
                     .SectionType = "E"
-                    .TabIndex = 36
+                    .TabIndex = 46
                     .Width = 300
 
                     Result.Add(field_HotKey)
