@@ -61,6 +61,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             MyBase.New()
 
             m_CLS_DashboardDAL = New CLS_DashboardDAL(ConnectionString)
+            m_CLS_DashboardQuestionDAL = New CLS_DashboardQuestionDAL With {.ConnectionString = ConnectionString}
         End Sub
 
 #End Region
@@ -87,6 +88,7 @@ Namespace eBook.BusinessLayer.InternalBooks
             End Get
             Set(value As String)
                 If m_CLS_DashboardDAL IsNot Nothing Then m_CLS_DashboardDAL.ConnectionString = value
+                If m_CLS_DashboardQuestionDAL IsNot Nothing Then m_CLS_DashboardQuestionDAL.ConnectionString = value
             End Set
         End Property
 
