@@ -242,9 +242,10 @@ Namespace eBook.BusinessLayer.InternalBooks
                     ' Reemplazos" field below is described the same way.
                     .Documentation = "Indica los parametros que se enviaran para reemplazar los valores en la Query de configuracion separados por comas"
                     .FieldName = "Parametros de Reemplazo"
-                    .FieldType = ENUM_Template_Field_Type.ENUM_EXTERNAL_TABLES
+                    .FieldType = ENUM_Template_Field_Type.ENUM_STRING
                     .isMandatory = True
                     .Length = 50
+                    .Letter = String.Empty
                     .Read_Only = False
                     .SectionType = "E"c
                     .TabIndex = 30
