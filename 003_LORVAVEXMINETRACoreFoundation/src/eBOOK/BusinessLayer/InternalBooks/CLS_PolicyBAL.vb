@@ -261,7 +261,7 @@ Public Class CLS_PolicyBAL
                     ' SE TIENE QUE CREAR LA SERIE Y FOLIO 1
                     Matricula = New CLS_MatriculaInfo
                     Matricula.Serie = Serie1
-                    Matricula.Descripcion = "Folio: " & Mid(Serie1, 1, 1) & "   Año: " & Mid(Serie1, 2, 10)
+                    Matricula.Descripcion = "Folio: " & m_IdCapturaContable.ToString & "   Año: " & anioStr
                     ' A new series starts at 1, which is the folio GetFolio returns for the first
                     ' capture under it.
                     Matricula.NextFol = 1
@@ -524,7 +524,7 @@ Public Class CLS_PolicyBAL
                 .Letter = "X"
                 .Read_Only = True
                 .SectionType = "E"c
-                .TabIndex = 20
+                .TabIndex = 24
                 myColl.Add(myEje)
             End With
 
