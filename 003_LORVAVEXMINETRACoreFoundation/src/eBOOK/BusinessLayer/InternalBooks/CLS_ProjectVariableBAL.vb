@@ -217,7 +217,7 @@ Public Class CLS_ProjectVariableBAL : Inherits CLS_InternalBook
             TemplateField.Coord_Y = 5
             TemplateField.Description = "Grupo Informacion"
             TemplateField.FieldName = "ProgramName"
-            TemplateField.FieldType = "System.Int16"
+            TemplateField.FieldType = "System.String"
             TemplateField.isMandatory = False
             TemplateField.Letter = String.Empty
             TemplateField.Read_Only = False
@@ -235,7 +235,7 @@ Public Class CLS_ProjectVariableBAL : Inherits CLS_InternalBook
             TemplateField.Coord_Y = 25
             TemplateField.Description = "Periodo de Informa"
             TemplateField.FieldName = "SectionName"
-            TemplateField.FieldType = "System.Int16"
+            TemplateField.FieldType = "System.String"
             TemplateField.isMandatory = True
             TemplateField.Length = 100
             TemplateField.Letter = String.Empty
@@ -253,7 +253,7 @@ Public Class CLS_ProjectVariableBAL : Inherits CLS_InternalBook
             TemplateField.Coord_Y = 45
             TemplateField.Description = "Nombre"
             TemplateField.FieldName = "VariableName"
-            TemplateField.FieldType = "System.Int16"
+            TemplateField.FieldType = "System.String"
             TemplateField.isMandatory = True
             TemplateField.Length = 50
             TemplateField.Letter = String.Empty
