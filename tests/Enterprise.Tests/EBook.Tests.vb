@@ -369,6 +369,9 @@ Public Class EBookInternalBooksTests
         Assert.Equal("<ana/>", bal.GetLayoutXml("Clientes", "Grid", String.Empty))
         Assert.Equal(id, bal.SaveUserLayout("ana", New CLS_eControlLayout_Info With {.FormName = "Clientes", .LayoutName = "Grid", .LayoutXml = "<ana2/>"}))
         Assert.Equal("<ana2/>", bal.GetLayoutXml("Clientes", "Grid", String.Empty))
+        ' A layout under another extra key is a row of its own.
+        Assert.NotEqual(id, bal.SaveUserLayout("ana", New CLS_eControlLayout_Info With {.FormName = "Clientes", .LayoutName = "Grid", .ExtraKey = "K7", .LayoutXml = "<k7/>"}))
+        Assert.Equal("<ana2/>", bal.GetLayoutXml("Clientes", "Grid", String.Empty))
         Assert.True(bal.GetLayout_Fha_cambio("Clientes", "Grid", String.Empty, False) > Date.MinValue)
         LORVAVEX.MINETRA.CoreFoundation.eBOOK.ModFunciones.DesignMode = True
         Try

@@ -168,7 +168,7 @@ Namespace eBOOK.BusinessLayer.InternalBooks
                 With EntityObject
                     ' A matching stored record is reused with its Id, so SaveLayout updates that
                     ' row instead of adding a new one.
-                    Dim Layout As CLS_eControlLayout_Info = GetUserLayout(UserName, .FormName, .LayoutName, String.Empty)
+                    Dim Layout As CLS_eControlLayout_Info = GetUserLayout(UserName, .FormName, .LayoutName, .ExtraKey)
                     If Layout Is Nothing Then Layout = New CLS_eControlLayout_Info
                     Layout.FormName = .FormName
                     Layout.LayoutName = .LayoutName
