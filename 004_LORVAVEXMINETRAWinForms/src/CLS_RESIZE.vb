@@ -53,8 +53,8 @@ Public Class CLS_RESIZE : Implements IDisposable
 
     'Dibuja 4 Esquinas de Redimension en el Objeto a Redimensionar
     Public Sub DrawVertices()
-        ' Each call creates four new boxes and overwrites the fields. ClearVertices then removes
-        ' only the latest set, and corners from an earlier call stay in the parent.
+        ' Each call first removes corners from an earlier call, then creates four new boxes.
+        Me.ClearVertices()
         Dim PosControl As Point
         Try
             'Obtenemos la Ubicacion del Objero a Redimesionar
@@ -190,14 +190,14 @@ Public Class CLS_RESIZE : Implements IDisposable
         Dim PosControl As Point
 
         ' The cursor is converted to the parent's client coordinates, the same space as Location.
-        ' Example: the cursor at (320,140) gives Height 135 and Width 315, and the corners are
-        ' then moved to the new size.
+        ' Example: a control at (100,50) with the cursor at (320,140) gives Height 85 and Width 215,
+        ' and the corners are then moved to the new size.
         PosControl = Me.SizeControl.Parent.PointToClient(Cursor.Position)
 
         'Previene los bordes superior izquierdo movediçzo hacia abajo a la derecha
         'el control de cambio de tamaño
-        Me.SizeControl.Height = PosControl.Y - 5
-        Me.SizeControl.Width = PosControl.X - 5
+        Me.SizeControl.Height = PosControl.Y - Me.SizeControl.Top - 5
+        Me.SizeControl.Width = PosControl.X - Me.SizeControl.Left - 5
 
         ' Dibuja los Objetos
         Me.DrawElements()
@@ -206,6 +206,9 @@ Public Class CLS_RESIZE : Implements IDisposable
 
     'Marca el objeto como liberado
     Protected Overridable Sub Dispose(disposing As Boolean)
+        If disposing AndAlso Not Me.disposedValue Then
+            Me.ClearVertices()
+        End If
         'La ponemos en True para indicar que ya se libero
         Me.disposedValue = True
     End Sub
