@@ -91,12 +91,9 @@ Public Class CRMMenuTests
 
         Using ui As New MessageBoxes(DialogResult.Yes), parent As New Form With {.IsMdiContainer = True}
             parent.Show()
-            ' A new version of the CRM (answered Yes): the progress window shows while the CRM's books are built.
+            ' A new version of the CRM (answered Yes): the progress window shows while the CRM's books are built, and closes after.
             Assert.Null(Perform(parent, "NUEVAVERSIONCRM"))
-            Using progress As xFrmProgress = Application.OpenForms.OfType(Of xFrmProgress)().Single()
-                Assert.False(progress.Visible)
-                Assert.Equal(100, CInt(progress.ProgressTable.Rows(0)("Porcentaje")))
-            End Using
+            Assert.Empty(Application.OpenForms.OfType(Of xFrmProgress)())
             Assert.Contains("CRM", CLS_AppExtAssemblyBookConfig.GetInstalledAssemblies([GLOBAL].CONFIG))
             Assert.True(New CLS_Book().GetId(Client.BookName) > 0)
             Assert.True(New CLS_Book().GetId(CLS_CRM.ContactsBookName) > 0)

@@ -314,8 +314,8 @@ Namespace CRM
                 If MessageBox.Show("Está seguro/a que desea crear una nueva versión de los documentos del CRM?", "Confirmación requerida", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     Dim cls As New CoreFoundation.CRM.BusinessLayer.CLS_CRM
                     ' The progress window is bound to the table that cls fills while it works. It
-                    ' is typed as Control, so only Show and Hide are used on it.
-                    Dim Frm As Control = New xFrmProgress(cls.ProgressTable)
+                    ' is typed as Control, so only Show, Hide and Dispose are used on it.
+                    Using Frm As Control = New xFrmProgress(cls.ProgressTable)
                     ' Shown without blocking, so the build below starts right away while the
                     ' window is visible.
                     Frm.Show()
@@ -326,6 +326,7 @@ Namespace CRM
                     ' The progress window is hidden only after the user dismisses the success
                     ' message.
                     Frm.Hide()
+                    End Using
                 End If
             Catch ex As Exception
                 MessageBox.Show($"Error al crear una nueva versión del CRM.  Detalle: {ex.Message}")
@@ -531,8 +532,7 @@ Namespace CRM
                                 Return .ShowDialog
                             End With
                         End Using
-                    Case 178
-                    Case 328
+                    Case 178, 328
                         Using frm As New ClientEditForm
                             With frm
                                 .ClientId = ClientId
