@@ -300,8 +300,14 @@ Public Class CLS_ControlsLayouts
                 End If
                 If prop IsNot Nothing AndAlso obj IsNot Nothing Then
                     Dim defaultValues() As DefaultValueAttribute = prop.GetCustomAttributes(GetType(DefaultValueAttribute), False)
-                    If defaultValues.Count <= 0 OrElse defaultValues(0).Value.ToString() <> obj.ToString() Then
-                        obj = If(prop.PropertyType.IsEnum, obj, obj.ToString())
+                    If defaultValues.Count <= 0 OrElse defaultValues(0).Value Is Nothing OrElse defaultValues(0).Value.ToString() <> obj.ToString() Then
+                        If TypeOf obj Is Color Then
+                            obj = CType(obj, Color).ToArgb().ToString()
+                        ElseIf TypeOf obj Is Font Then
+                            obj = New FontConverter().ConvertToString(obj)
+                        Else
+                            obj = If(prop.PropertyType.IsEnum, obj, obj.ToString())
+                        End If
                         AddCustomProperty(PropertyName, obj)
                     End If
                 End If
