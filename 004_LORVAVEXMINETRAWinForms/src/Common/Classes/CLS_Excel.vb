@@ -86,8 +86,8 @@ Namespace Common.Classes
             Next
             ' The 65000 rows and 255 columns stay under the .xls limits of 65,536 rows and 256
             ' columns. Above either limit the content is xlsx whatever extension FileName has. The
-            ' ".xlsx" test is case-sensitive and matches anywhere in the path.
-            If rowCount > 65000 OrElse colCount > 255 OrElse FileName.Contains(".xlsx") Then
+            ' ".xlsx" test ignores case and looks at the end of the file name.
+            If rowCount > 65000 OrElse colCount > 255 OrElse FileName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) Then
                 'Exportando a .xlsx
                 exportOptions = New XlsxExportOptionsEx
                 ' The xlsx path exports through the GridControl, while the xls path below exports
@@ -378,8 +378,12 @@ Namespace Common.Classes
                 Throw New Exception("No se ha indicado el fichero que ha de generarse.")
             End If
 
-            ' Always writes the xls format, even when the chosen name ends in .xlsx.
-            TreeList.ExportToXls(FileName)
+            ' Writes the xlsx format when the chosen name ends in .xlsx, otherwise xls.
+            If FileName.EndsWith(".xlsx", StringComparison.OrdinalIgnoreCase) Then
+                TreeList.ExportToXlsx(FileName)
+            Else
+                TreeList.ExportToXls(FileName)
+            End If
         End Sub
 
 
@@ -471,10 +475,12 @@ Namespace Common.Classes
                             oNewRow = oDt.NewRow
                             For Each oColumn As DataColumn In oDt.Columns
                                 Try
-                                    ' The cell is looked up by the grid column's Name using the
-                                    ' DataPropertyName text. Any lookup or conversion failure is
+                                    ' The cell is taken from the visible grid column whose
+                                    ' DataPropertyName matches. Any lookup or conversion failure is
                                     ' swallowed, and that cell stays DBNull.
-                                    oNewRow.Item(oColumn.ColumnName) = oRow.Cells(oColumn.ColumnName).Value
+                                    For Each oGridColumn As DataGridViewColumn In dgvData.Columns
+                                        If oGridColumn.Visible AndAlso oGridColumn.DataPropertyName = oColumn.ColumnName Then oNewRow.Item(oColumn.ColumnName) = oRow.Cells(oGridColumn.Index).Value
+                                    Next
                                 Catch
                                 End Try
                             Next
