@@ -136,12 +136,15 @@ Namespace Common.Classes
                         .OverwritePrompt = True
                         .Title = Title
                         ' Preselects the suggested name. The value read back below is taken
-                        ' whichever button closed the dialog.
+                        ' only when the dialog is confirmed.
                         .FileName = FileName
                     End With
                     With dlg
-                        .ShowDialog()
-                        ResultFileName = .FileName
+                        If .ShowDialog() = DialogResult.OK Then
+                            ResultFileName = .FileName
+                        Else
+                            ResultFileName = String.Empty
+                        End If
                     End With
                 End Using
 
