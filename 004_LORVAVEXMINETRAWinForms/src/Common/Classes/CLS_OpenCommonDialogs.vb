@@ -58,13 +58,14 @@ Namespace Common.Classes
                     .SimpleDateEntryLayoutControlItem.Text = Prompt
                     If .ShowDialog = DialogResult.OK Then
                         SelectedDate = CDate(.SelectedDate)
+                    Else
+                        Return String.Empty
                     End If
                 End With
             End Using
 
-            ' On cancel SelectedDate keeps DateTime.MinValue, so that value is still returned and
-            ' not an empty string. The implicit Date-to-String conversion uses the current
-            ' culture.
+            ' On cancel an empty string is returned above. The implicit Date-to-String conversion
+            ' uses the current culture.
             Return SelectedDate
 
         End Function
