@@ -37,6 +37,7 @@ Namespace eBOOK
         Public Property Nombre As String
         Public Property ValidacionEspecial As String
         Public Property FuncionAutomatica As String
+        Public Property FuncionEspecial As String
         Public Property LinkaVista As Integer
         Public Property Multilinea As Boolean
         Public Property HourType As Boolean
