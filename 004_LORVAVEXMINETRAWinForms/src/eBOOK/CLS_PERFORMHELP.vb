@@ -313,6 +313,7 @@ Public Class CLS_PERFORMHELP
 
                 objExplorer.ShowDialog()
                 drv = objExplorer.SelectedRow
+                objExplorer.Dispose()
             End If
         Catch ex As Exception
             MessageBox.Show(My.Resources.Resources_ERR.Err012_GenericExecution & ex.Message)
@@ -423,6 +424,7 @@ Public Class CLS_PERFORMHELP
 
                 objExplorer.ShowDialog()
                 drv = objExplorer.SelectedRow
+                objExplorer.Dispose()
             End If
         Catch ex As Exception
             MessageBox.Show(My.Resources.Resources_ERR.Err012_GenericExecution & ex.Message)
