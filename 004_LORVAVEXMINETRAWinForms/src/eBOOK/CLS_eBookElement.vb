@@ -235,13 +235,14 @@ Public Class CLS_eBookElement
             Dim filtersInput As List(Of CLS_Schedules.FilterInput) = CLS_Schedules.GetFiltersInput(idCalendario, ParameterValues)
 
             CLS_Schedules.ShowSchedule(idCalendario, filtersInput)
+            Return True
 
         Catch ex As Exception
 
             ' Errors from loading filters or showing the calendar are shown to the user and not
             ' rethrown.
             MessageBox.Show(String.Format("Se presento el siguiente error: {0}", ex.Message), c_EXECPROC, MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Return True
+            Return False
 
         End Try
 
@@ -310,8 +311,11 @@ Public Class CLS_eBookElement
             xWait.Show()
             ' DoEvents lets the wait form paint before the blocking stored procedure call.
             Application.DoEvents()
-            SqlHelper.ExecuteStoredProcedure(String.Format("EXEC {0}", oInfo_ProcedureDb.Name), Answers, CONFIG.SystemConnectionString, 0)
-            xWait.Close()
+            Try
+                SqlHelper.ExecuteStoredProcedure(String.Format("EXEC {0}", oInfo_ProcedureDb.Name), Answers, CONFIG.SystemConnectionString, 0)
+            Finally
+                xWait.Close()
+            End Try
 
             MessageBox.Show("El procedimiento a sido ejecutado.", c_EXECPROC, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
@@ -368,11 +372,11 @@ Public Class CLS_eBookElement
 
                 Dim oGlobal_Variables As New List(Of String)
 
-                ' The values go into the array in the Hashtable's key enumeration order, which is
-                ' not sorted, so the array position need not match the ARG number.
+                ' The values go into the array in ordinal order of the Hashtable's keys, so ARG00
+                ' comes before ARG01 and so on.
                 For c As Integer = 0 To Answers.Count - 1
 
-                    oGlobal_Variables.Add(Answers(Answers.Keys.Cast(Of Object).ElementAtOrDefault(c)))
+                    oGlobal_Variables.Add(Answers(Answers.Keys.Cast(Of Object).OrderBy(Function(k) k.ToString(), StringComparer.Ordinal).ElementAtOrDefault(c)))
 
                 Next
 
