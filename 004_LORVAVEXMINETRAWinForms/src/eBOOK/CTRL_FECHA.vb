@@ -144,7 +144,7 @@ Public Class CTRL_FECHA
                     txtField.Text = IIf(Not m_objField.HourType, Now.ToShortDateString, Now.ToShortTimeString)
                 End If
             Catch ex As Exception
-                MessageBox.Show(String.Format(My.Resources.Mensajes.M7_137, ex.TargetSite.Name, ex.Message), My.Resources.Mensajes.M7_137, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show(String.Format("({0}) {1}", ex.TargetSite.Name, ex.Message), My.Resources.Mensajes.M7_137, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
                 Cursor = System.Windows.Forms.Cursors.Default
                 bContinua = True
