@@ -244,6 +244,9 @@ Partial Public Class CTRL_IntegratorCapture
                         Exit Sub
                     End If
                     Page.PanelEditor.Controls.Clear()
+                    If LoadTask.Result Is Nothing Then
+                        Exit Sub
+                    End If
                     Page.Editor = LoadTask.Result
                     Page.Editor.Dock = DockStyle.Fill
                     Dim BookCaptureCtrl As CTRL_BookCapture = TryCast(Page.Editor, CTRL_BookCapture)
@@ -386,7 +389,10 @@ Partial Public Class CTRL_IntegratorCapture
                         Dim MyControlItem As LayoutControlItem = Me.BookCapture.LayoutControl1.GetItemByControl(Page.Editor)
                         If MyControlItem IsNot Nothing Then
                             MyControlItem.Control = Nothing
-                            Me.BookCapture.LayoutControl1.HiddenItems.RemoveAt(Me.BookCapture.LayoutControl1.HiddenItems.IndexOf(MyControlItem))
+                            Dim HiddenIndex As Integer = Me.BookCapture.LayoutControl1.HiddenItems.IndexOf(MyControlItem)
+                            If HiddenIndex >= 0 Then
+                                Me.BookCapture.LayoutControl1.HiddenItems.RemoveAt(HiddenIndex)
+                            End If
                         End If
                         ' Puede ser que el layout no esta mostrando el control del Editor
 
@@ -533,6 +539,7 @@ Partial Public Class CTRL_IntegratorCapture
     ''' Guarda el documento principal y las paginas relacionadas.
     ''' </summary>
     Public Sub Save()
+        Dim DataCommitted As Boolean = False
         Try
             Me.ParentRibbonControl.Focus()
             If Me.FormIsValid Then
@@ -579,7 +586,10 @@ Partial Public Class CTRL_IntegratorCapture
                             End If
                         Next
                         SqlHelper.CHKConnections.CloseWithCommit()
+                        DataCommitted = True
                         MessageBox.Show(String.Format("Datos guardados correctamente."), Forms.CLS_Menu.TituloMensajes, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Else
+                        SqlHelper.CHKConnections.CloseWithRollBack()
                     End If
                 Catch ex As Exception
                     SqlHelper.CHKConnections.CloseWithRollBack()
@@ -594,7 +604,7 @@ Partial Public Class CTRL_IntegratorCapture
             MessageBox.Show(String.Format(Funciones.ErrorMessage, ex.Message), Forms.CLS_Menu.TituloMensajes, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             ' Si el proceso termino de forma satisfactoria.
-            If Me.ParentForm IsNot Nothing AndAlso Me.BookCapture.SavedDocument Then
+            If Me.ParentForm IsNot Nothing AndAlso DataCommitted Then
                 Me.ParentForm.DialogResult = DialogResult.OK
                 Me.ParentForm.Close()
             End If
@@ -1050,7 +1060,7 @@ Partial Public Class CTRL_IntegratorCapture
                 ' Analizar todos los Campos Relacionados.
                 If page.FieldsRelations IsNot Nothing AndAlso page.FieldsRelations.Count > 0 Then
                     For Each derel As CLS_IntegratorPage_Info.CLS_FieldRelation_Info In page.FieldsRelations
-                        If FieldsRelatedInformation.Find(Function(fr) Not String.IsNullOrWhiteSpace(fr.FieldName) AndAlso fr.FieldName.Equals(derel.ParentFieldName, StringComparison.OrdinalIgnoreCase)) Is Nothing Then
+                        If Not String.IsNullOrWhiteSpace(derel.ParentFieldName) AndAlso FieldsRelatedInformation.Find(Function(fr) Not String.IsNullOrWhiteSpace(fr.FieldName) AndAlso fr.FieldName.Equals(derel.ParentFieldName, StringComparison.OrdinalIgnoreCase)) Is Nothing Then
                             Dim FieldValue As Object = Me.BookCapture.BookDoc.dtEnc.AsEnumerable.ElementAtOrDefault(0)(derel.ParentFieldName)
                             FieldsRelatedInformation.Add(New ParentKeyFieldValue With {.FieldName = derel.ParentFieldName, .FieldValue = FieldValue})
                         End If
