@@ -219,6 +219,7 @@ Public Class IntegratorForm
                         CLS_ControlsLayouts.ResetLayout(pEventosEspeciales, pControlNameDatos, pIntegratorKey2)
 
                         Me.CtrlIntegratorCapture.CtrlEditorNotas.LayoutControl.RestoreDefaultLayout()
+                        Me.CtrlIntegratorCapture.uLayoutControl.RestoreDefaultLayout()
 
                         If Me.CtrlIntegratorCapture.PagesList IsNot Nothing Then
                             If Me.CtrlIntegratorCapture.PagesList.Count > 0 Then

@@ -88,6 +88,7 @@ Namespace DevExpress.XtraBars.Docking
         Implements ISupportInitialize
 
         Private _form As ContainerControl
+        Private _defaultLayout As Byte()
 
         Public Sub New()
         End Sub
@@ -163,6 +164,18 @@ Namespace DevExpress.XtraBars.Docking
             For Each p In _form.Controls.OfType(Of DockPanel)()
                 If Not Panels.Contains(p) Then Panels.Add(p)
             Next
+            Using ms As New IO.MemoryStream()
+                SaveLayoutToStream(ms)
+                _defaultLayout = ms.ToArray()
+            End Using
+        End Sub
+
+        ''' <summary>Puts the panels back as the designer left them.</summary>
+        Public Sub RestoreDefaultLayout()
+            If _defaultLayout Is Nothing Then Return
+            Using ms As New IO.MemoryStream(_defaultLayout)
+                RestoreLayoutFromStream(ms)
+            End Using
         End Sub
     End Class
 End Namespace
