@@ -107,7 +107,7 @@ Partial Class ProcessInfoRibbonForm
         '
         Me.bBtnGeneralExit.Caption = "Exit"
         Me.bBtnGeneralExit.Id = 7
-        Me.bBtnGeneralExit.ImageOptions.LargeImageIndex = 17
+        Me.bBtnGeneralExit.ImageOptions.LargeImageIndex = 7
         Me.bBtnGeneralExit.Name = "bBtnGeneralExit"
         ToolTipTitleItem1.Text = "Exit"
         ToolTipItem1.LeftIndent = 6
