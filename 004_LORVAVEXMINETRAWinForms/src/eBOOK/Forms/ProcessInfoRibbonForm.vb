@@ -84,7 +84,7 @@ Public Class ProcessInfoRibbonForm
                 If Me.DefaultCtrl_ButtonConfig1.Save > 0 Then
                     MessageBox.Show(TextMessage.SAVE_RECORD_SUCCESSFUL, String.Empty, MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Me.DialogResult = DialogResult.OK
-                    Me.Dispose()
+                    Me.Close()
                 End If
             Catch ex As Exception
                 MessageBox.Show(String.Format(TextMessage.PROCEDURE_ERROR, ex.Message))
