@@ -401,6 +401,10 @@ Public Class CC130010
 
         End If
 
+      Else
+
+        e.Valid = False
+
       End If
 
     Catch ex As Exception
