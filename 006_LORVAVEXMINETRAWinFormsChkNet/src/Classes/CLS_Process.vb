@@ -797,7 +797,7 @@ Public Class CLS_Process
                 Directory.CreateDirectory(LogFilePath)
                 ' SatelliteInfo must be set first; otherwise the call fails here, the error is
                 ' swallowed, and the name stays empty.
-                PathFiles._LogFullFileName = String.Format("{0}{1}{2}_{3}_{4}.txt", LogFilePath, PathFiles.LogFileName, SatelliteInfo.Satellite, SatelliteInfo.Version, Date.Now.ToString("ddMMyyyy_HHmmss"))
+                PathFiles._LogFullFileName = String.Format("{0}\{1}{2}_{3}_{4}.txt", LogFilePath, PathFiles.LogFileName, SatelliteInfo.Satellite, SatelliteInfo.Version, Date.Now.ToString("ddMMyyyy_HHmmss"))
             End If
         Catch ex As Exception
         End Try
@@ -817,7 +817,7 @@ Public Class CLS_Process
                 If Not Directory.Exists(LogFilePath) Then
                     Directory.CreateDirectory(LogFilePath)
                 End If
-                PathFiles._LogFullFileName = String.Format("{0}{1}{2}_{3}_{4}.txt", LogFilePath, PathFiles.LogFileName, SatelliteInfo.Satellite, SatelliteInfo.Version, Date.Now.ToString("ddMMyyyy_HHmmss"))
+                PathFiles._LogFullFileName = String.Format("{0}\{1}{2}_{3}_{4}.txt", LogFilePath, PathFiles.LogFileName, SatelliteInfo.Satellite, SatelliteInfo.Version, Date.Now.ToString("ddMMyyyy_HHmmss"))
             End If
 
             Dim sb As New Text.StringBuilder
