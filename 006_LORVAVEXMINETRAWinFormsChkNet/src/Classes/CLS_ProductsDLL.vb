@@ -70,6 +70,7 @@ Namespace Classes
                 Next
                 SaveXML(filters)
             Catch ex As Exception
+                Throw New Exception(String.Format("Error al actualizar el archivo DDLProduct.xml: {0}", ex.Message))
             End Try
         End Sub
 
