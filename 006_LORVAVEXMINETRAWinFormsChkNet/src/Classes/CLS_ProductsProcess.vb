@@ -44,8 +44,8 @@ Public Class CLS_ProductsProcess
         Try
             Dim data As DataTable = SqlHelper.ExecuteDatatable("select HAS_BACKUP_DATABASE_PERMISSION() 'HasBackupPermission'", CONFIG.SystemConnectionString)
 
-            If Not data Is Nothing AndAlso data.Rows.Count > 0 Then
-                Return True
+            If Not data Is Nothing AndAlso data.Rows.Count > 0 AndAlso Not IsDBNull(data.Rows(0)(0)) Then
+                Return Convert.ToBoolean(data.Rows(0)(0))
             End If
 
             Return False
@@ -61,7 +61,7 @@ Public Class CLS_ProductsProcess
     ''' <returns></returns>
     Public Shared Function IsLocalDB() As Boolean
         Try
-            Dim result = SqlHelper.ExecuteScalar("select @@VERSION like '%Microsoft SQL Server 11.0%'", CONFIG.SystemConnectionString)
+            Dim result = SqlHelper.ExecuteScalar("select case when @@VERSION like '%Microsoft SQL Server 11.0%' then 1 else 0 end", CONFIG.SystemConnectionString)
             ' When the scalar is Nothing, the function ends without an explicit Return and gives
             ' False.
             If Not result Is Nothing Then Return Convert.ToBoolean(Convert.ToInt16(result.ToString))
@@ -156,12 +156,16 @@ Public Class CLS_ProductsProcess
         Try
             Dim dtsParam = New Hashtable()
             dtsParam.Add("@plsNombre_DB", CONFIG.SystemDatabaseName)
+            Dim dtsParamEst = New Hashtable()
+            dtsParamEst.Add("@plsNombre_DB", New System.Data.SqlClient.SqlConnectionStringBuilder(CONFIG.EstuderConnectionString).InitialCatalog)
+            Dim dtsParamPass = New Hashtable()
+            dtsParamPass.Add("@plsNombre_DB", New System.Data.SqlClient.SqlConnectionStringBuilder(CONFIG.PassConnectionString).InitialCatalog)
             ' The first row of the second result set is read from each database. The regex keeps
             ' the first digit run only, so "1234 KB" becomes 1234 and "12.5" becomes 12. An empty
             ' second result set makes the row indexing throw, and that error is wrapped below.
             Dim size = Convert.ToDouble(Regex.Match(CStr(SqlHelper.GetDataSetFromStoredProcedure("usp_sistema_tamino_DB", dtsParam, CONFIG.SystemConnectionString, 90).Tables(1).AsEnumerable().ElementAtOrDefault(0)("size_lng")), "[0-9]+").Value)
-            Dim sizeEst = Convert.ToDouble(Regex.Match(SqlHelper.GetDataSetFromStoredProcedure("usp_sistema_tamino_DB", dtsParam, CONFIG.EstuderConnectionString, 90).Tables(1).AsEnumerable().ElementAtOrDefault(0)("size_lng").ToString(), "[0-9]+").Value)
-            Dim sizePasword = Convert.ToDouble(Regex.Match(SqlHelper.GetDataSetFromStoredProcedure("usp_sistema_tamino_DB", dtsParam, CONFIG.PassConnectionString, 90).Tables(1).AsEnumerable().ElementAtOrDefault(0)("size_lng").ToString(), "[0-9]+").Value)
+            Dim sizeEst = Convert.ToDouble(Regex.Match(SqlHelper.GetDataSetFromStoredProcedure("usp_sistema_tamino_DB", dtsParamEst, CONFIG.EstuderConnectionString, 90).Tables(1).AsEnumerable().ElementAtOrDefault(0)("size_lng").ToString(), "[0-9]+").Value)
+            Dim sizePasword = Convert.ToDouble(Regex.Match(SqlHelper.GetDataSetFromStoredProcedure("usp_sistema_tamino_DB", dtsParamPass, CONFIG.PassConnectionString, 90).Tables(1).AsEnumerable().ElementAtOrDefault(0)("size_lng").ToString(), "[0-9]+").Value)
 
             ' For example, (2048 + 1024 + 1024) / 1024 = 4, rounded to two decimals.
             Return Math.Round(((size + sizeEst + sizePasword) / 1024), 2)
@@ -431,8 +435,18 @@ Public Class CLS_ProductsProcess
         End Try
 
         ' Any error, including a network or authentication failure, returns Nothing just like "not
-        ' found". In DeleteProductoByWs that means the product contributes no files.
+        ' found". In DeleteProductoByWs that means the removed version contributes no deletion
+        ' candidates.
         Return result
+    End Function
+
+    Private Shared Function GetInstalacionRequerida(ByVal Satellite As String, ByVal Version As String) As ProductsService.CLS_InstalacionInfo
+        Using proxyServices As New ProductsService.Service
+            proxyServices.AuthSoapHdValue = New ProductsService.AuthSoapHd
+            proxyServices.AuthSoapHdValue.UserName = CLS_Encryption.Encrypt(UserNameWebService)
+            proxyServices.AuthSoapHdValue.Password = CLS_Encryption.Encrypt(PasswordWebService)
+            Return proxyServices.GetInstalacion(Satellite, Version)
+        End Using
     End Function
     ''' <summary>
     ''' Errors are swallowed, and the result is Nothing in that case.
@@ -469,12 +483,12 @@ Public Class CLS_ProductsProcess
             ' The core version is read from athcoreResource.exe in the startup folder. If that
             ' file is absent, this throws, the catch returns False, and no file is deleted.
             Dim versionOficial As String = FileVersionInfo.GetVersionInfo(Path.Combine(Application.StartupPath, "athcoreResource.exe")).FileVersion
-            Dim modulesData As ProductsService.CLS_InstalacionInfo = GetURLBySatelliteVersion(LORVAVEX.MINETRA.WinForms.Chk_Net.Classes.NameSatellites.SatelliteNucleo, versionOficial)
+            Dim modulesData As ProductsService.CLS_InstalacionInfo = GetInstalacionRequerida(LORVAVEX.MINETRA.WinForms.Chk_Net.Classes.NameSatellites.SatelliteNucleo, versionOficial)
             Dim listaArchivosNucleoActuales As ProductsService.CLS_ArchivoInfo() = If(modulesData Is Nothing, Nothing, If(modulesData.Archivos IsNot Nothing AndAlso modulesData.Archivos.Count > 0, modulesData.Archivos, Nothing))
 
             Dim listaArchivosNuevos As ProductsService.CLS_ArchivoInfo() = Nothing
             If Not String.IsNullOrWhiteSpace(newVersion) Then
-                Dim dataNew As ProductsService.CLS_InstalacionInfo = GetURLBySatelliteVersion(programCode, newVersion)
+                Dim dataNew As ProductsService.CLS_InstalacionInfo = GetInstalacionRequerida(programCode, newVersion)
                 listaArchivosNuevos = If(dataNew Is Nothing, Nothing, If(dataNew.Archivos IsNot Nothing AndAlso dataNew.Archivos.Count > 0, dataNew.Archivos, Nothing))
             End If
 
@@ -496,7 +510,7 @@ Public Class CLS_ProductsProcess
                     ' A satellite whose exe is not in the startup folder adds nothing to the
                     ' required list.
                     Dim ver As String = If(File.Exists(pathExe), FileVersionInfo.GetVersionInfo(pathExe).FileVersion, Nothing)
-                    Dim data2 As ProductsService.CLS_InstalacionInfo = If(ver IsNot Nothing, GetURLBySatelliteVersion(sat.ProgramCode, ver), Nothing)
+                    Dim data2 As ProductsService.CLS_InstalacionInfo = If(ver IsNot Nothing, GetInstalacionRequerida(sat.ProgramCode, ver), Nothing)
                     Dim listArchivosTotalPendientes As ProductsService.CLS_ArchivoInfo() = If(data2 IsNot Nothing AndAlso data2.Archivos IsNot Nothing AndAlso data2.Archivos.Count > 0, data2.Archivos, Nothing)
                     If listArchivosTotalPendientes IsNot Nothing Then
                         listArchivosTotalRequeridos.AddRange(listArchivosTotalPendientes)
