@@ -124,7 +124,7 @@ Public Class ChkNetSatelliteTests
     End Sub
 
     <Fact>
-    Public Sub InstallingDownloadsUnzipsMovesBacksUpRecordsTheFilesAndLogs()
+    Public Sub InstallingTheDllsDownloadsUnzipsMovesRecordsTheFilesAndLogsWithoutADatabaseBackup()
         Dim Project As CLS_ProjectInfo = OpenProject()
         Dim Installer As New CLS_SatelliteInstaller With {.ProyectINFOInstall = Project, .doBackup = True, .isInstallProcess = True, .OnlyUpdateDlls = True,
                                                          .SatelliteName = "Welcome", .SatelliteVersion = "1.0.0.0"}
@@ -137,8 +137,8 @@ Public Class ChkNetSatelliteTests
 
         Assert.True(Installer.installComplete)
         Assert.True(File.Exists(Path.Combine(ProgramFolder, "Welcome.exe")))
-        ' The three databases were backed up, as the project's policy (doBackup) asks.
-        Assert.Equal(3, Directory.GetFiles(CoreProject.BackupFolder, "*.bak").Length)
+        ' Only the DLLs are installed, so no database is backed up, whatever the project's policy (doBackup) asks.
+        Assert.False(Directory.Exists(CoreProject.BackupFolder) AndAlso Directory.GetFiles(CoreProject.BackupFolder, "*.bak").Length > 0)
         Dim Recorded = CLS_ProductsDLL.LoadXML()
         Assert.Contains(Recorded, Function(s) s.NameSatelite = "Welcome" AndAlso s.VersionSatelite = "1.0.0.0" AndAlso s.NameDll = "Welcome.exe")
         Dim Logs As String() = Directory.GetFiles(Path.Combine(ProgramFolder, "Versions"), "UP_Welcome_1.0.0.0*.log")

@@ -392,8 +392,6 @@ Namespace Classes
 
                 If Not doBackup Then
                     backupFlag = False
-                Else
-                    backupFlag = True
                 End If
 
 
@@ -480,8 +478,6 @@ Namespace Classes
 
                 If Not doBackup Then
                     backupFlag = False
-                Else
-                    backupFlag = True
                 End If
 
                 'Backup de DB
@@ -905,6 +901,8 @@ Namespace Classes
 
                                 CallBack = New CLS_BackgroundCallBack()
                                 CallBack.RunMethod(New Threading.Thread(Sub() NameForm.Close_Form()))
+
+                                Return flagInstall
 
                             End If
                         End If
@@ -1661,6 +1659,7 @@ Namespace Classes
                                         .StartInfo.UseShellExecute = False
                                         .StartInfo.RedirectStandardOutput = True
                                         .Start()
+                                        .BeginOutputReadLine()
 
                                         Dim cancelTokenSource = New CancellationTokenSource()
                                         Dim cancelToken As CancellationToken
@@ -2257,6 +2256,8 @@ Namespace Classes
 
                 Private _newVersion As String
 
+                Private ReadOnly _logTimeStamp As String = Now.ToString("__yyyy-MM-dd__HH-mm-ss")
+
                 ''' <summary>"Lorvavex.sys".</summary>
                 ''' <remarks>No se elimina de la ruta principal al accualizar un satélite.</remarks>
                 Public Const LorvavexSys As String = "Lorvavex.sys"
@@ -2279,7 +2280,7 @@ Namespace Classes
                 ''' <summary>Retorna el archivo de log de la actualización.</summary>
                 Public ReadOnly Property LogFullFileName As String
                     Get
-                        Return Path.Combine(MainPath, FolderName.Versions, String.Format("{0}_{1}_{2}{3}.log", "UP", _satelliteName, _newVersion, Now.ToString("__yyyy-MM-dd__HH-mm-ss")))
+                        Return Path.Combine(MainPath, FolderName.Versions, String.Format("{0}_{1}_{2}{3}.log", "UP", _satelliteName, _newVersion, _logTimeStamp))
                     End Get
                 End Property
 
