@@ -386,11 +386,13 @@ Partial Public Class DownloadSatellitesXtraUserControl
 
                     MessageBox.Show(e.Response.MssgGral, My.Resources.STATE_COMPLETE, MessageBoxButtons.OK, MessageBoxIcon.Information)
 
-                ' On error the splash is hidden and the guard released without showing a message.
+                ' On error the splash is hidden, the guard released and the error message shown.
                 Case My.Resources.STATE_ERROR
                     _isRefresh = True
                     Me.Cursor = Cursors.Default
                     _ctrlCurrentLoading.Hide()
+
+                    MessageBox.Show(e.Response.MssgGral, My.Resources.STATE_ERROR, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             End Select
         Catch ex As Exception
