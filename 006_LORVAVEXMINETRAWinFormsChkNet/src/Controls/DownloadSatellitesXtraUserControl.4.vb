@@ -66,7 +66,7 @@ Namespace Controls
 
 				' Obtener la version Actual del Ensamblado que Contiene a este Manejador
 				Dim tmpCurrentLocalAssemblyInfo As String = CLS_ProductsProcess.GetAssemblyVersion("SATELLITEMANAGERv4.exe")
-				Dim tmpCurrentLocalAssemblyVersion As Version = New Version(CStr(IIf(String.IsNullOrEmpty(tmpCurrentLocalAssemblyInfo), "0.0.0.0", tmpCurrentLocalAssemblyInfo.Trim)))
+				Dim tmpCurrentLocalAssemblyVersion As Version = New Version(CStr(If(String.IsNullOrEmpty(tmpCurrentLocalAssemblyInfo), "0.0.0.0", tmpCurrentLocalAssemblyInfo.Trim)))
 
 				'Compare the version numbers. If the remote version is a newer version than the one installed
 				If tmpCurrentLocalAssemblyVersion < tmpRemoteAssemblyVersion Then
@@ -122,7 +122,7 @@ Namespace Controls
 					Dim tmpInfo As New DirectoryInfo(tmpZipFolder)
 					For Each tmpFile As FileInfo In tmpInfo.GetFiles
 						Dim targetPath As String = Path.Combine(tmpActualAssembly, tmpFile.Name)
-						If tmpFile.Name.ToLower.Contains("SATELLITEMANAGERv4") AndAlso File.Exists(targetPath) Then
+						If tmpFile.Name.ToLower.Contains("satellitemanagerv4") AndAlso File.Exists(targetPath) Then
 							File.Delete(targetPath)
 						End If
 
@@ -227,7 +227,7 @@ Namespace Controls
 				' systems shell, which defaults to True for .NET applications. To start
 				' some processes like a bat file, you must set UseShellExecute to false
 				StartApp.StartInfo.UseShellExecute = False
-				StartApp.StartInfo.RedirectStandardOutput = True
+				StartApp.StartInfo.RedirectStandardOutput = False
 
 				' Start the application
 				StartApp.Start()
