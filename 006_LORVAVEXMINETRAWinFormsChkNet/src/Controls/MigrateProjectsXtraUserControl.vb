@@ -310,7 +310,7 @@ Public Class MigrateProjectsXtraUserControl
                     btnLoadProyectos.Enabled = True
             End Select
         Catch ex As Exception
-            MessageBox.Show(String.Format("Exception in Load_svrProyectosHandler ", ex.Message), _
+            MessageBox.Show(String.Format("Exception in Load_svrProyectosHandler {0}", ex.Message), _
                 "Minetra", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
@@ -502,14 +502,13 @@ Public Class MigrateProjectsXtraUserControl
                                 _dtProjectsImport.Select(String.Format("ID={0}", _Projects.Rows(idxRow)("ID")))
 
                                 If rowsOut IsNot Nothing AndAlso rowsOut.Length > 0 Then
-                                    objProcessStatus.Progress += 0.8
+                                    objProcessStatus.Progress += 0.6
                                     Call FireProcess(objProcessStatus)
                                     _dtProjectsImport.ImportRow(_Projects.AsEnumerable().ElementAtOrDefault(idxRow))
                                     rowsImport = _dtProjectsImport.Select(String.Format("ID={0}", _Projects.Rows(idxRow)("ID")))
                                     If rowsImport.Length > 0 Then
                                         rowsImport(0)("Envio") = "True"
                                     End If
-                                    idxProject += 1
                                 Else
                                     Dim groupsFound As Boolean = AppendGroups(CLS_GROUP.GetAllGroups(SQLConn))
                                     objProcessStatus.Progress += 0.2
@@ -574,7 +573,7 @@ Public Class MigrateProjectsXtraUserControl
                         Catch ex As Exception
                             With objProcessStatus
                                 .Status = Classes.Funciones.StatusProcess.Fail
-                                .Index = idxRow
+                                .Index = idxProject
                                 ' Rounds partial progress up to the next whole project, e.g. 2.4
                                 ' becomes 3.
                                 .Progress = Math.Ceiling(.Progress)
@@ -599,6 +598,9 @@ Public Class MigrateProjectsXtraUserControl
                 objProcessStatus.Progress = Math.Ceiling(objProcessStatus.Progress)
                 objProcessStatus.ProjectId = CInt(_currentProjectId)
                 objProcessStatus.MessageError = String.Format("Error importing data: {0}", ex.Message)
+                Call FireProcess(objProcessStatus)
+                obj.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "errorprocess", .StrValue = objProcessStatus.MessageError})
+                obj.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = "EndProcess"})
             End If
 
         Finally
@@ -721,7 +723,7 @@ Public Class MigrateProjectsXtraUserControl
                 ' Groups match on both Descripcion and EstudiosId, first against the central
                 ' groups, then against groups queued by earlier projects, so a group shared by two
                 ' projects is queued once.
-                Dim sqlfilter As String = String.Format("Descripcion='{0}' and EstudiosId={1}", dr("Descripcion"), dr("EstudiosId"))
+                Dim sqlfilter As String = String.Format("Descripcion='{0}' and EstudiosId={1}", dr("Descripcion").ToString().Replace("'", "''"), dr("EstudiosId"))
 
                 Dim rowsDes As DataRow() = _dtGroupsDesc.Select(sqlfilter)
                 If rowsDes.Length = 0 Then
@@ -879,7 +881,7 @@ Public Class MigrateProjectsXtraUserControl
                     dr("Email") = dr("Email").ToString().ToLower()
                     ' Users match on Usuario, first centrally, then among users queued by earlier
                     ' projects.
-                    Dim userfilter As String = String.Format("Usuario='{0}'", dr("Usuario"))
+                    Dim userfilter As String = String.Format("Usuario='{0}'", dr("Usuario").ToString().Replace("'", "''"))
 
                     Dim rowsDes As DataRow() = _dtUsersDesc.Select(userfilter)
                     If rowsDes.Length = 0 Then
@@ -1064,7 +1066,7 @@ Public Class MigrateProjectsXtraUserControl
                                     Dim userfilter As String = String.Format("IdinTable='{0}' And ProjectIdMinetra ={1}", drp("IdMinetra"), drp("ProjectIdMinetra"))
 
                                     arrRow = _dtUserGroups.Select(userfilter)
-                                    Dim gtest As String = String.Format("IdinTable='{0}'", drp("Descripcion"))
+                                    Dim gtest As String = String.Format("IdinTable='{0}'", drp("Descripcion").ToString().Replace("'", "''"))
 
                                     arrGroups = _dtGroupsDesc.Select(gtest)
 
@@ -1271,7 +1273,7 @@ Public Class MigrateProjectsXtraUserControl
                         _ProjectBL.SerializeProjects(projects)
                     End If
                     MessageBox.Show(String.Concat("The migration process has finished.", Environment.NewLine, "The projects were sent to the server."),
-                        "Minetra", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+                        "Minetra", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     ' Set only after the whole import finished.
                     Complete = True
             End Select
