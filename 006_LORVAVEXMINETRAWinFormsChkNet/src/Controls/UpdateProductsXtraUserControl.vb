@@ -85,6 +85,7 @@ Public Class UpdateProductsXtraUserControl
 
             ' Both tables are fetched again and replace the earlier ones, so a reload starts from
             ' fresh rows.
+            _dataSet.Relations.Clear()
             _dataSet.Tables.Clear()
             Me._dataTable_Projects = CType(_GetProjects(), DataTable)
             Me._dataTable_Projects.TableName = "GridView_Projects"
