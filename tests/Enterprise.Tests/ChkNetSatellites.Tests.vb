@@ -292,7 +292,7 @@ Public Class ChkNetSatelliteTests
     End Sub
 
     <Fact>
-    Public Sub TheCataloguesUpdateButtonShowsTheProjectsProductsWithTheirStateAndKeyInTheProductsDialog()
+    Public Sub TheCataloguesProductsButtonShowsTheProjectsProductsWithTheirStateAndKeyInTheProductsDialog()
         Dim Project As CLS_ProjectInfo = OpenProject()
         Call New CLS_SatelliteBAL().RegisterSatellite("Welcome", "1.0.0.0")
         Dim Cards As String() = Nothing, KeyAsked As String = Nothing
@@ -310,7 +310,7 @@ Public Class ChkNetSatelliteTests
                                                              SetupUi.CallMember(Products, "OnCellContentClick", New DataGridViewCellEventArgs(Products.Columns("InstallLayoutViewColumn").Index, 2))
                                                              f.Close()
                                                          End Sub)
-                                 CType(SetupUi.Member(Grid.FindForm(), "bbiUpdate"), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                                 CType(SetupUi.Member(Grid.FindForm(), "bbiPackages"), DevExpress.XtraBars.BarButtonItem).PerformClick()
                              End Sub)
         Assert.Equal({"Agenda/False/", "athcore/False/", "Reports/False/", "Welcome/True/No ha sido Registrado"}, Cards)
         Assert.Equal("Registrar Licencia del Producto Reports", KeyAsked)
@@ -318,7 +318,7 @@ Public Class ChkNetSatelliteTests
 
     ''' <summary>
     ''' The catalogue window (xCNC100014) on the project, on a window thread (SetupUi), once its
-    ''' Products button has listed the catalogue; Act gets its message boxes and card grid.
+    ''' Update button has listed the catalogue; Act gets its message boxes and card grid.
     ''' </summary>
     Private Shared Sub InCatalogue(ByVal Project As CLS_ProjectInfo, ByVal Act As Action(Of MessageBoxes, GridControl))
         SetupUi.RunOnUiThread(
@@ -326,11 +326,11 @@ Public Class ChkNetSatelliteTests
                 Using Ui As New MessageBoxes(DialogResult.Yes), Window As New xCNC100014 With {.Project = Project}
                     Window.Show()
                     ' Xvfb has no window manager to activate the window, as a user's click would. The
-                    ' first activation refreshes the stored rows in the background; then Products.
+                    ' first activation refreshes the stored rows in the background; then Update.
                     SetupUi.CallMember(Window, "OnActivated", EventArgs.Empty)
                     Dim Refresh = Function() CType(SetupUi.Member(Window, "bgwUpdateDB"), CLS_BackgroundCallBack).ThreadToRun
                     Assert.True(SetupUi.PumpUntil(Function() Not Refresh().IsAlive))
-                    CType(SetupUi.Member(Window, "bbiPackages"), DevExpress.XtraBars.BarButtonItem).PerformClick()
+                    CType(SetupUi.Member(Window, "bbiUpdate"), DevExpress.XtraBars.BarButtonItem).PerformClick()
                     Dim Grid As GridControl = FindControl(Of GridControl)(Window)
                     Assert.True(SetupUi.PumpUntil(Function() Not Refresh().IsAlive AndAlso Grid.MainView.RowCount = 4), String.Join(" | ", Ui.Texts))
                     Act(Ui, Grid)

@@ -80,10 +80,10 @@ Public Class xCNC100014
     End Sub
 
     ''' <summary>
-    ''' This handler runs on bbiUpdate clicks and opens the xProducts dialog modally over the host
+    ''' This handler runs on bbiPackages clicks and opens the xProducts dialog modally over the host
     ''' form.
     ''' </summary>
-    Private Sub bbiPackages_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiUpdate.ItemClick
+    Private Sub bbiPackages_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiPackages.ItemClick
         If bEnableEvents Then
             bEnableEvents = False
             Me.Cursor = Cursors.WaitCursor
@@ -110,7 +110,7 @@ Public Class xCNC100014
         End If
     End Sub
 
-    Private Sub bbiUpdate_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiPackages.ItemClick
+    Private Sub bbiUpdate_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles bbiUpdate.ItemClick
 
         ' Events are not disabled here, because passing True makes the worker fire step "0", which
         ' disables them. The cursor is reset by step "-2".
