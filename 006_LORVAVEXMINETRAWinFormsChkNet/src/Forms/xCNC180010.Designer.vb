@@ -137,7 +137,7 @@ Partial Class xCNC180010
         Me.Vistaminetra1.Columns.AddRange(New DevExpress.XtraGrid.Columns.GridColumn() {Me.GridColumn36, Me.convConfigurationName, Me.convCreationDate, Me.convVersions, Me.GridColumn44})
         Me.Vistaminetra1.GridControl = Me.xCNC180010_fill_Fill_Panel
         Me.Vistaminetra1.GroupPanelText = "xCNC180010_Fill_by_that_column (Arrastre una columna para agruparla por ella.)"
-        Me.Vistaminetra1.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "CreationDate", Me.convCreationDate, "Suma_de_Versiones")})
+        Me.Vistaminetra1.GroupSummary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridGroupSummaryItem(DevExpress.Data.SummaryItemType.Count, "CreationDate", Me.convCreationDate, "Cantidad: {0}")})
         Me.Vistaminetra1.Name = "Vistaminetra1"
         Me.Vistaminetra1.OptionsBehavior.AllowAddRows = DevExpress.Utils.DefaultBoolean.[False]
         Me.Vistaminetra1.OptionsBehavior.AllowDeleteRows = DevExpress.Utils.DefaultBoolean.[False]
@@ -171,7 +171,7 @@ Partial Class xCNC180010
         Me.convCreationDate.Caption = "CreationDate"
         Me.convCreationDate.FieldName = "CreationDate"
         Me.convCreationDate.Name = "convCreationDate"
-        Me.convCreationDate.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "CreationDate", "Suma_de_Versiones")})
+        Me.convCreationDate.Summary.AddRange(New DevExpress.XtraGrid.GridSummaryItem() {New DevExpress.XtraGrid.GridColumnSummaryItem(DevExpress.Data.SummaryItemType.Count, "CreationDate", "Cantidad: {0}")})
         Me.convCreationDate.ToolTip = "Fecha en la cual el proyecto fue creado por primera vez."
         Me.convCreationDate.Visible = True
         Me.convCreationDate.VisibleIndex = 2
