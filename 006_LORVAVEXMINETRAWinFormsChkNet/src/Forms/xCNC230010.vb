@@ -178,6 +178,8 @@ Public Class xCNC230010
               e.ErrorText = Strings.Messages.Answer.SystemFailToCreate
               e.Valid = False
             End If
+          Else
+            e.Valid = False
           End If
         Catch ex As Exception
           e.ErrorText = ex.Message
