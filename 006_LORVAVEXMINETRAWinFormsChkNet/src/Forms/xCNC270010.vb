@@ -557,7 +557,7 @@ Namespace Forms
                 If Not Result Then
                     Dim MesageInform As String = String.Empty
                     If ProcessCanceled Then
-                        MesageInform = "Se realizó la instalacion de la dependencia"
+                        MesageInform = "Se canceló la instalación del Satelite {0}"
                     Else
 
                         MesageInform = "No se realizó la instalación del Satelite {0}"
