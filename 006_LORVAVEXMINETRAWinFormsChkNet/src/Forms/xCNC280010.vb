@@ -62,7 +62,7 @@ Partial Public Class xCNC280010
 
     Dim lbEnableForm As Boolean
     Dim lvNameForm As Form
-    Dim lbAutomatic As String
+    Dim lbAutomatic As String = CStr(False)
 
     Dim SatelliteProjectList As New List(Of CLS_SatelliteInstaller.CLS_ProjectInfo)
     Dim SatelliteProductList As List(Of CLS_SatelliteInstaller.CLS_ProductInfo)
