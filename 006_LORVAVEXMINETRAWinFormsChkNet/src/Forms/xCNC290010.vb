@@ -32,12 +32,12 @@ Public Class xCNC290010
             sMemoTexto = System.Text.RegularExpressions.Regex.Replace(CStr(sMemoTexto), "<[A-Za-z0-9/ā]*>", String.Empty)
             ' Only the named entities listed here are turned into characters; any others stay as
             ' literal text.
-            Dim sMemoTexto1 As String = sMemoTexto.ToString.Replace("&Ntilde;", "Ñ").Replace("&agrave;", "à").Replace("&euro;", Chr(145))
+            Dim sMemoTexto1 As String = sMemoTexto.ToString.Replace("&Ntilde;", "Ñ").Replace("&agrave;", "à").Replace("&euro;", ChrW(&H20AC))
             sMemoTexto1 = sMemoTexto1.Replace("&pound;", "£").Replace("&yen;", "¥")
             sMemoTexto1 = sMemoTexto1.Replace("&Icirc;", "Î").Replace("&Ucirc;", "Û")
             sMemoTexto1 = sMemoTexto1.Replace("&Aring;", "Å").Replace("&Igrave;", "Ì")
             sMemoTexto1 = sMemoTexto1.Replace("&Ograve;", "Ò").Replace("&Yacute;", "Ý")
-            sMemoTexto1 = sMemoTexto1.Replace("&Auml;", "Ä").Replace("&Euml;", "Ï")
+            sMemoTexto1 = sMemoTexto1.Replace("&Auml;", "Ä").Replace("&Euml;", "Ë")
             sMemoTexto1 = sMemoTexto1.Replace("&Ouml;", "Ö").Replace("&Uuml;", "Ü")
             Dim rRowFile As EditorRow = AddVGridRow(False, "Histórico", sMemoTexto1)
             ' Each call adds a new repository item, so every memo row gets its own editor.
