@@ -144,7 +144,7 @@ Public Class xCNC300010
             bEnableEvents = False
             Try
                 If MessageBox.Show("¿Desea cancelar la salida del asistente?" + Environment.NewLine + "Su proceso será cancelado", eSystemMessageCaption.Evsato, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                    e.Cancel = True
+                    e.Cancel = False
                 Else
                     e.Cancel = True
                 End If
@@ -376,10 +376,11 @@ Public Class xCNC300010
                 ' License must hold the serial key before CreateUser is called.
                 Me.BasicCreateSuperUserUserControl1.License = Me.LicenseInfo.SerialKey
                 Me.BasicCreateSuperUserUserControl1.CreateUser()
+                ' Abort is sent only when the ID is above zero, so the wizard advances only then.
+                cs.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = CLS_BackgroundResponse.eStepCustom.Abort})
+            Else
+                cs.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = CLS_BackgroundResponse.eStepCustom.MessageCustom, .StrValue = "No fue posible crear el usuario administrador"})
             End If
-            ' Abort is sent whether or not the ID is above zero, so the wizard advances in both
-            ' cases.
-            cs.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = CLS_BackgroundResponse.eStepCustom.Abort})
         Catch ex As Exception
             If cs.CancellationPending Then
                 cs.FireEvent(New CLS_BackgroundResponseInfo With {.StepCustom = CLS_BackgroundResponse.eStepCustom.False})
