@@ -12,8 +12,7 @@ Namespace eBook
 
 #Region "ESCALAR_PROC"
         ''' <summary>
-        ''' Errors never reach the caller. A failed save only shows a message box, so callers cannot
-        ''' detect it.
+        ''' A failed save shows a message box and then passes the error on to the caller.
         ''' </summary>
         Public Shared Sub GUARDAR_(ByVal CVE_BLOQ As Integer, ByVal NUM_DOC As Integer)
             Dim CONN_ As SqlConnection = Nothing
@@ -37,6 +36,7 @@ Namespace eBook
                 End With
             Catch EX_PROC As Exception
                 MessageBox.Show("ERR6689: " & EX_PROC.Message)
+                Throw
             Finally
                 ' CONN_ or COMM_ stays Nothing if construction fails, so each is checked before
                 ' cleanup. A failed Open still disposes the connection.
@@ -70,6 +70,7 @@ Namespace eBook
                 End With
             Catch EX_PROC As Exception
                 MessageBox.Show("ERR8147: " & EX_PROC.Message)
+                Throw
             Finally
                 If CONN_ IsNot Nothing Then CONN_.Close()
                 If COMM_ IsNot Nothing Then COMM_.Dispose()
