@@ -46,10 +46,10 @@ Namespace eBOOK.EntityObjects.InternalBooks
             End Get
             Set(value As String)
                 Dim fullPath As String
-                If value.Contains("") Then
+                If System.IO.Path.IsPathRooted(value) Then
                     fullPath = value
                 Else
-                    fullPath = Application.StartupPath & "" & value
+                    fullPath = System.IO.Path.Combine(Application.StartupPath, value)
                 End If
                 _ExeFullPath = fullPath
             End Set
