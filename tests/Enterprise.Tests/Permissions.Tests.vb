@@ -166,5 +166,9 @@ Public Class PermissionsTests
         Assert.False(Again.HasPermission("MENU_A"))
         Assert.True(Again.HasPermission("ARG_B"))
         Assert.Single(CLS_ITEM_PERMITS.GetMenuOptionGroupPermissions("PERF2"))
+        SqlHelper.ExecuteNonQuery("DELETE FROM SEG_PERFILES WHERE CODIGO_USUARIO = 'luis'; INSERT INTO SEG_PERFILES (CODIGO_USUARIO, PERFIL_CODIGO) VALUES ('luis', 'PERF1')", Db.Connection)
+        Assert.True(CLS_ITEM_PERMITS.GetMenuOptionPermissions("luis", "2", "ARG_B", Db.Connection).HasPermission("2", "ARG_B"))
+        Assert.False(CLS_ITEM_PERMITS.GetMenuOptionPermissions("luis", "3", "OPC_D", Db.Connection).HasPermission("3", "OPC_D"))
+        Assert.False(CLS_ITEM_PERMITS.GetMenuOptionPermissions("nobody", "2", "ARG_B", Db.Connection).HasPermission("2", "ARG_B"))
     End Sub
 End Class

@@ -122,7 +122,7 @@ Public Class CLS_ITEM_PERMITS
                     If TablePermits.Rows.Count > 0 Then
                         For Each RowTemp As DataRow In TablePermits.Rows
                             Dim PermitTemp As New CLS_ITEM_PERMITS.CLS_ITEM_INFO()
-                            PermitTemp.Type = RowTemp("TIPO_ITEM").ToString()
+                            PermitTemp.Type = ItemType
                             PermitTemp.Code = RowTemp("ITEM").ToString()
                             .Items.Add(PermitTemp)
                         Next
@@ -141,8 +141,8 @@ Public Class CLS_ITEM_PERMITS
         Return GetMenuOptionPermissionsTable(UserLogin, ItemType, OptionKey, CONFIG.PassConnectionString)
     End Function
     ''' <summary>
-    ''' The result describes one requested item for the user's group. It does not list all of the
-    ''' group's items.
+    ''' The result describes one requested item when the user's group holds it, and is empty
+    ''' otherwise. It does not list all of the group's items.
     ''' </summary>
     Public Shared Function GetMenuOptionPermissionsTable(UserLogin As String, ItemType As String, OptionKey As String, PassConnectionString As String) As DataTable
         Try
@@ -154,11 +154,12 @@ Public Class CLS_ITEM_PERMITS
             ' makes the batch fail.
             SQL.AppendLine(String.Format("DECLARE @TIPO_ITEM INT ='{0}' ", Replace(ItemType, "'", "''")))
             SQL.AppendLine("DECLARE @ITEMS TABLE(PERFIL_CODIGO VARCHAR(20), ITEM VARCHAR(100), COD_TIPO_ITEM INT, TIPO_ITEM VARCHAR(100), ORDEN_TIPO_ITEM INT) ")
-            ' If the user has no SEG_PERFILES row, @PERFIL_USUARIO stays NULL and the returned
-            ' PERFIL_CODIGO is NULL.
+            ' If the user has no SEG_PERFILES row, @PERFIL_USUARIO stays NULL and no row is
+            ' returned.
             SQL.AppendLine("DECLARE @PERFIL_USUARIO VARCHAR(20) SELECT @PERFIL_USUARIO=[PERFIL_CODIGO] FROM SEG_PERFILES WHERE [CODIGO_USUARIO]=@CODIGO_USUARIO ")
             ' This SELECT has no FROM, so exactly one row is always inserted.
             SQL.AppendLine("INSERT INTO @ITEMS ([PERFIL_CODIGO], [ITEM], [COD_TIPO_ITEM] ) SELECT [PERFIL_CODIGO]=@PERFIL_USUARIO, [ITEM]=@ITEM, [COD_TIPO_ITEM]=@TIPO_ITEM ")
+            SQL.AppendLine("DELETE FROM @ITEMS WHERE NOT EXISTS( SELECT 1 FROM SEG_ITENS_PERFIL WHERE [PERFIL_CODIGO]=@PERFIL_USUARIO AND [TIPO_ITEM]=@TIPO_ITEM AND [ITEM]=@ITEM ) ")
             ' The type description and sort order come from SEG_TIPOS_ITEM. Both stay NULL when
             ' the type code is unknown.
             SQL.AppendLine("UPDATE @ITEMS SET [TIPO_ITEM]=[AC].[DESCRIPCION], [ORDEN_TIPO_ITEM]=[AC].[ORDEN] FROM SEG_TIPOS_ITEM AS [AC] WHERE [COD_TIPO_ITEM]=[AC].[TIPO_ITEM] ")
