@@ -137,7 +137,7 @@ Public Class EBookRegistryTests
         Dim books As New CLS_Book()
         Assert.Equal("LIBRO DE SERVICIO", books.GetBookType(New CLS_BookInfo()))
         Assert.Equal("LIBRO MENSUAL", books.GetBookType(New CLS_BookInfo With {.IsExcelBook = True, .IsVirtualBook = True, .isMonthlyBook = True}))
-        Assert.Equal(" PARA ", books.GetBookType(New CLS_BookInfo With {.IsInternalBook = True, .isMonthlyBook = True, .IsForModule = True}))
+        Assert.Equal("LIBRO PARA NOMINA", books.GetBookType(New CLS_BookInfo With {.IsInternalBook = True, .isMonthlyBook = True, .IsForModule = True, .ModuleName = "NOMINA"}))
         Assert.Equal("LIBRO DE ESPACIO DE TRABAJO", books.GetBookType(New CLS_BookInfo With {.IsExcelBook = True, .IsInternalBook = True, .IsWorkSpace = True}))
     End Sub
 End Class
@@ -171,8 +171,8 @@ Public Class EBookDefaultBooksTests
         Dim stateField = CLS_Template_Fields.FindBy(New CLS_Template_Fields With {.TemplateId = book.TemplateId, .FieldName = "state_id"}).OrderBy(Function(f) f.Id).First()
         Dim rfcField = CLS_Template_Fields.FindBy(New CLS_Template_Fields With {.TemplateId = book.TemplateId, .FieldName = "rfc"}).Single()
         Assert.Equal(State.GetOrCreateHelp(), stateField.HelpId)
-        Assert.Equal("rfc", stateField.ParentField)
-        Assert.Equal(Country.GetOrCreateHelp(), rfcField.HelpId)
+        Assert.Equal("country_id", stateField.ParentField)
+        Assert.Equal(Trabajador.GetOrCreateRFCHelp(), rfcField.HelpId)
     End Sub
 
     <Fact>
@@ -368,6 +368,9 @@ Public Class EBookInternalBooksTests
         Dim id As Integer = bal.SaveUserLayout("ana", New CLS_eControlLayout_Info With {.FormName = "Clientes", .LayoutName = "Grid", .ExtraKey = "", .LayoutXml = "<ana/>"})
         Assert.Equal("<ana/>", bal.GetLayoutXml("Clientes", "Grid", String.Empty))
         Assert.Equal(id, bal.SaveUserLayout("ana", New CLS_eControlLayout_Info With {.FormName = "Clientes", .LayoutName = "Grid", .LayoutXml = "<ana2/>"}))
+        Assert.Equal("<ana2/>", bal.GetLayoutXml("Clientes", "Grid", String.Empty))
+        ' A layout under another extra key is a row of its own.
+        Assert.NotEqual(id, bal.SaveUserLayout("ana", New CLS_eControlLayout_Info With {.FormName = "Clientes", .LayoutName = "Grid", .ExtraKey = "K7", .LayoutXml = "<k7/>"}))
         Assert.Equal("<ana2/>", bal.GetLayoutXml("Clientes", "Grid", String.Empty))
         Assert.True(bal.GetLayout_Fha_cambio("Clientes", "Grid", String.Empty, False) > Date.MinValue)
         LORVAVEX.MINETRA.CoreFoundation.eBOOK.ModFunciones.DesignMode = True
