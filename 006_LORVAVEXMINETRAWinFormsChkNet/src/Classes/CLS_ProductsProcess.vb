@@ -157,9 +157,9 @@ Public Class CLS_ProductsProcess
             Dim dtsParam = New Hashtable()
             dtsParam.Add("@plsNombre_DB", CONFIG.SystemDatabaseName)
             Dim dtsParamEst = New Hashtable()
-            dtsParamEst.Add("@plsNombre_DB", New System.Data.SqlClient.SqlConnectionStringBuilder(CONFIG.EstuderConnectionString).InitialCatalog)
+            dtsParamEst.Add("@plsNombre_DB", CONFIG.DbEstuder)
             Dim dtsParamPass = New Hashtable()
-            dtsParamPass.Add("@plsNombre_DB", New System.Data.SqlClient.SqlConnectionStringBuilder(CONFIG.PassConnectionString).InitialCatalog)
+            dtsParamPass.Add("@plsNombre_DB", CONFIG.DbPass)
             ' The first row of the second result set is read from each database. The regex keeps
             ' the first digit run only, so "1234 KB" becomes 1234 and "12.5" becomes 12. An empty
             ' second result set makes the row indexing throw, and that error is wrapped below.
