@@ -422,15 +422,7 @@ Public Class CLS_ProductsProcess
     Public Shared Function GetURLBySatelliteVersion(ByVal Satellite As String, ByVal Version As String) As ProductsService.CLS_InstalacionInfo
         Dim result As ProductsService.CLS_InstalacionInfo = Nothing
         Try
-            Using proxyServices As New ProductsService.Service
-                proxyServices.AuthSoapHdValue = New ProductsService.AuthSoapHd
-                proxyServices.AuthSoapHdValue.UserName = CLS_Encryption.Encrypt(UserNameWebService)
-                proxyServices.AuthSoapHdValue.Password = CLS_Encryption.Encrypt(PasswordWebService)
-                Dim data As ProductsService.CLS_InstalacionInfo = proxyServices.GetInstalacion(Satellite, Version)
-                If Not data Is Nothing Then
-                    result = data
-                End If
-            End Using
+            result = GetInstalacionRequerida(Satellite, Version)
         Catch
         End Try
 
