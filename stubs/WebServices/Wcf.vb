@@ -124,8 +124,8 @@ Namespace WebServicesStandIn
         End Function
 
         ''' <summary>
-        ''' datos: base64 of the gzip of the column names "uname^...^license|" followed by rows
-        ''' "^idbita^...^license|". Stores each row; returns the ids of the rows it could not store.
+        ''' datos: base64 of the gzip of the column names "uname^...^license|" followed by rows of the
+        ''' same columns. Stores each row; returns the ids of the rows it could not store.
         ''' </summary>
         Private Function SaveStatistics(ByVal datos As String) As List(Of Integer)
             Dim text As String
@@ -141,15 +141,15 @@ Namespace WebServicesStandIn
             Dim rows As XElement = Load("Statistics")
             Dim failed As New List(Of Integer)
             For Each record In records.Skip(1).Where(Function(r) r <> "")
-                ' A row holds the columns from ubita on (ubita itself empty), idbita second.
                 Dim values() As String = record.Split("^"c)
                 Dim id As Integer = 0
-                If values.Length > 1 Then Integer.TryParse(values(1), id)
-                If values.Length <> names.Length - 3 Then
+                Dim idIndex As Integer = Array.IndexOf(names, "idbita")
+                If idIndex >= 0 AndAlso values.Length > idIndex Then Integer.TryParse(values(idIndex), id)
+                If values.Length <> names.Length Then
                     failed.Add(id)
                     Continue For
                 End If
-                rows.Add(New XElement("row", names.Skip(3).Select(Function(n, i) New XElement(n, values(i)))))
+                rows.Add(New XElement("row", names.Select(Function(n, i) New XElement(n, values(i)))))
             Next
             rows.Save(Path.Combine(folder, "Statistics.xml"))
             Return failed

@@ -105,8 +105,6 @@ Public Class xCNC260010
                     WizardPage2.AllowBack = False
                     WizardPage2.AllowCancel = False
 
-                    ' When the configuration is invalid, e.Valid and ErrorText are left unchanged
-                    ' here.
                     If CreateProjectXtraUserControl1.ValidateActualConfiguration Then
                         SetProgramMessage(LORVAVEX.MINETRA.Core.Language.ResourceManagerCore.GetString("I_CreateDatabasesWaitMessage"))
                         If CreateProjectXtraUserControl1.CreateProject Then
@@ -116,6 +114,8 @@ Public Class xCNC260010
                             e.ErrorText = LORVAVEX.MINETRA.CoreFoundation.Chk_Net.Code.ResourceManagerChkNet.GetString("E_UNSUCCESFUL_PROJECT_CREATION")
                             e.Valid = False
                         End If
+                    Else
+                        e.Valid = False
                     End If
 
                 Catch ex As Exception

@@ -37,11 +37,7 @@ Public Class CLS_ServerZeroClient
         Property ResquestType As eRequestType
         Property Description As String
         Property Data As String
-        ''' <summary>
-        ''' SpecifyKind relabels the value without converting it. A local 10:00 is stored as 10:00
-        ''' marked UTC.
-        ''' </summary>
-        Private _RequestDate As Date = Date.SpecifyKind(Now, DateTimeKind.Utc)
+        Private _RequestDate As Date = Date.UtcNow
         Property RequestDate As Date
             Get
                 ' The Kind is reapplied on read, so a value set with another Kind still reports
@@ -69,7 +65,7 @@ Public Class CLS_ServerZeroClient
         Property OK As Boolean
         Property Description As String
         Property Data As String
-        Private _ResponseDate As Date = Date.SpecifyKind(Now, DateTimeKind.Utc)
+        Private _ResponseDate As Date = Date.UtcNow
         Property ResponseDate As Date
             Get
                 Return Date.SpecifyKind(_ResponseDate, DateTimeKind.Utc)

@@ -417,8 +417,8 @@ Public Class CLS_PERMISOS
                 For Each row As DataRow In dt.Rows
                     ' ALLOW comes back as the text 'True' or 'False' and VB converts it to
                     ' Boolean. A number can appear in more than one row, e.g. 'False' from the
-                    ' user part and 'True' from a position. The flag ends as the last row read.
-                    Permisos.PERMIT(row("POPE_VALO")) = row("ALLOW")
+                    ' user part and 'True' from a position. A 'True' from any row grants it.
+                    Permisos.PERMIT(row("POPE_VALO")) = Permisos.PERMIT(row("POPE_VALO")) OrElse row("ALLOW")
                 Next
             End If
         End If

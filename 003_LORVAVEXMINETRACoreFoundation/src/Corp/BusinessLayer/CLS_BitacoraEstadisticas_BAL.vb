@@ -88,7 +88,7 @@ Namespace Corp.BusinessLayer
                     Dim builder As New StringBuilder("uname^utitle^uinitial^ubita^idbita^datebita^typebita^descbita^mobibita^formbita^elmtbita^version^usrname^projectid^license|")
                     For Each row As DataRow In dt.Rows
                         Dim bita As CLS_BitacoraEstadisticas_Info = Me.gw.GetBitacora(row)
-                        builder.Append("^")
+                        builder.Append("^^^^")
                         builder.AppendFormat("{0}^", bita.Id)
                         builder.AppendFormat("{0}^", bita.CreationDate.ToString("yyyy-MM-dd HH:mm:ss"))
                         builder.AppendFormat("{0}^", Integer.Parse(bita.LogType))
