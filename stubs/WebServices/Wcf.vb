@@ -140,10 +140,10 @@ Namespace WebServicesStandIn
             Dim names() As String = records(0).Split("^"c)
             Dim rows As XElement = Load("Statistics")
             Dim failed As New List(Of Integer)
+            Dim idIndex As Integer = Array.IndexOf(names, "idbita")
             For Each record In records.Skip(1).Where(Function(r) r <> "")
                 Dim values() As String = record.Split("^"c)
                 Dim id As Integer = 0
-                Dim idIndex As Integer = Array.IndexOf(names, "idbita")
                 If idIndex >= 0 AndAlso values.Length > idIndex Then Integer.TryParse(values(idIndex), id)
                 If values.Length <> names.Length Then
                     failed.Add(id)
